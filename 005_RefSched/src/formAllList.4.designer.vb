@@ -1,0 +1,49 @@
+Partial Class formAllList
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ddlTeamsTeamType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents RefsTab As System.Windows.Forms.TabPage
+    Friend WithEvents grpSelRefs As System.Windows.Forms.GroupBox
+    Friend WithEvents ddlRefsClass As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlRefsCity As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlRefsActive As System.Windows.Forms.ComboBox
+    Friend WithEvents DGRefs As System.Windows.Forms.DataGridView
+    Friend WithEvents GrpBtnRefs As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDisplayRefs As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteRefs As System.Windows.Forms.Button
+    Friend WithEvents btnAddRefs As System.Windows.Forms.Button
+    Friend WithEvents SchClubTab As System.Windows.Forms.TabPage
+    Friend WithEvents grpBtnSchClub As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDisplaySchClub As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteSchClub As System.Windows.Forms.Button
+    Friend WithEvents btnAddSchClub As System.Windows.Forms.Button
+    Friend WithEvents grpSelSchClub As System.Windows.Forms.GroupBox
+    Friend WithEvents ddlSchClubsCity As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlSchClubsState As System.Windows.Forms.ComboBox
+    Friend WithEvents DGSchClubs As System.Windows.Forms.DataGridView
+    Friend WithEvents TeamsTab As System.Windows.Forms.TabPage
+    Friend WithEvents grpBtnTeams As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDisplayTeams As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteTeams As System.Windows.Forms.Button
+    Friend WithEvents btnAddTeams As System.Windows.Forms.Button
+    Friend WithEvents grpSelTeams As System.Windows.Forms.GroupBox
+    Friend WithEvents ddlTeamsClass As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlTeamsSchClub As System.Windows.Forms.ComboBox
+    Friend WithEvents DGTeams As System.Windows.Forms.DataGridView
+    Friend WithEvents GamesTab As System.Windows.Forms.TabPage
+    Friend WithEvents btnDisplayGames As System.Windows.Forms.Button
+    Friend WithEvents btnDeleteGames As System.Windows.Forms.Button
+    Friend WithEvents btnAddGames As System.Windows.Forms.Button
+    Friend WithEvents grpSelGames As System.Windows.Forms.GroupBox
+    Friend WithEvents ddlGamesStatus As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlGamesSchClub As System.Windows.Forms.ComboBox
+    Friend WithEvents ddlGamesRef As System.Windows.Forms.ComboBox
+    Friend WithEvents DGGames As System.Windows.Forms.DataGridView
+End Class
