@@ -1,5 +1,5 @@
 Imports EvroVan.GSubs
-Imports System.Data.OleDb
+Imports OleDb
 Public Class clsETEleTab
     Dim I As Integer, J As Integer
     Public NAtFlds, NAtFldsO, NAtFldsExt As Integer

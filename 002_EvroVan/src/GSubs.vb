@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Windows.Forms
 
 
@@ -702,7 +702,7 @@ L8:
     End Function
 
 
-    Public Shared Function OpenTable(ByVal Sql As String, ByRef DataTbl As DataTable, ByVal cnn As System.Data.OleDb.OleDbConnection) As Boolean
+    Public Shared Function OpenTable(ByVal Sql As String, ByRef DataTbl As DataTable, ByVal cnn As OleDb.OleDbConnection) As Boolean
         Dim myDataAdapter As OleDbDataAdapter = New OleDbDataAdapter(Sql, cnn)
         Dim myDataSet As DataSet
         Dim dtLocalTbl As DataTable

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.IO
 Imports Microsoft.Office.Interop
 Imports System.Windows.Forms

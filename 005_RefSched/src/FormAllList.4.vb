@@ -3,7 +3,7 @@ Option Explicit On
 Imports GenSubs
 
 Imports System.Math
-Imports System.Data.OleDb
+Imports OleDb
 
 Imports System.Runtime.InteropServices
 Imports VB = Microsoft.VisualBasic

@@ -4,10 +4,10 @@ Option Explicit On
 Imports RefSched.clsGlobals
 Imports ET
 Imports System.IO
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
-Imports System.Data.SqlClient
+Imports SqlClient
 
 Partial Public Class formAllList
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,5 @@
 #Region "Imports statements"
-Imports System.Data.SqlClient
+Imports SqlClient
 #End Region
 
 ''' <summary>

@@ -1,7 +1,7 @@
 Imports GenSubs.clsMisc
 Imports ET.clsTime
 Imports ET.clsTime.dFormat
-Imports System.Data.OleDb
+Imports OleDb
 
 Imports VB = Microsoft.VisualBasic
 
@@ -207,7 +207,7 @@ Public Class clsRef
         Return GetFldsFromDBSql() & " Where Chp_ID=" & Chp_ID.ToString & Constraints & " Order by Lastname,Firstname "
     End Function
 
-    Public Overrides Sub GetData(ByVal Rw As System.Data.OleDb.OleDbDataReader)
+    Public Overrides Sub GetData(ByVal Rw As OleDb.OleDbDataReader)
         ItemID = Rw("Ref_ID")
         DID = 0
         ItemText = ""

@@ -1,5 +1,5 @@
 Imports GenSubs.safestring
-Imports System.Data.OleDb
+Imports OleDb
 
 <Serializable()> _
 Public Class clsSchClub

@@ -1,6 +1,6 @@
 Imports RSCode.clsDbo
 Imports GenSubs.safestring
-Imports System.Data.OleDb
+Imports OleDb
 
 <Serializable()> _
 Public Class clsSite

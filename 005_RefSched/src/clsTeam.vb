@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports OleDb
 
 <Serializable()> Public Class clsTeam
     Inherits clsItem

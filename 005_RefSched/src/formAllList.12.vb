@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+Imports SqlClient
 Imports GenSubs
 
 Imports RSCode

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Net.Mail
-Imports System.Data.OleDb
+Imports OleDb
 
 Imports GenSubs
 

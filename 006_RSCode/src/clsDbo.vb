@@ -1,9 +1,9 @@
 Option Strict Off
-Imports System.Data.OleDb
+Imports OleDb
 Imports ADODB
 Imports ADOX
 Imports System.IO
-Imports System.Data.SqlClient
+Imports SqlClient
 
 ''' <summary>
 ''' One instance holds a single OleDb connection, plus the cmd and Dr fields that most methods
@@ -1650,7 +1650,7 @@ Public Class clsDbo
             Else
                 strSql = "Select Image_Content from RS_Players where Player_ID =" & Item_ID.ToString
             End If
-            cmd = New System.Data.OleDb.OleDbCommand(strSql, cnn)
+            cmd = New OleDb.OleDbCommand(strSql, cnn)
             cmd.CommandType = CommandType.Text
 
             drImg = GenGetReader(strSql)
@@ -1691,7 +1691,7 @@ Public Class clsDbo
 
         If Ref_ID > 0 Then
             strSql = "Select Image_Content from RS_Refs where Ref_ID =" & Ref_ID.ToString
-            cmd = New System.Data.OleDb.OleDbCommand(strSql, cnn)
+            cmd = New OleDb.OleDbCommand(strSql, cnn)
             cmd.CommandType = CommandType.Text
 
             drImg = GenGetReader(strSql)
@@ -2718,7 +2718,7 @@ Public Class clsDbo
         End If
         ' OleDb parameters are bound by position, not by name, so they must be added in the order
         ' the placeholders appear: Image_Content, then Image_Size.
-        cmd = New System.Data.OleDb.OleDbCommand(strSql, cnn)
+        cmd = New OleDb.OleDbCommand(strSql, cnn)
         cmd.CommandType = CommandType.Text
         Dim imgData2 As OleDbParameter = New OleDbParameter("@Image_Content", OleDbType.Binary, Image_Bytes.Length)
         ' An array of 0 or 1 byte stores NULL in Image_Content, while Image_Size still receives

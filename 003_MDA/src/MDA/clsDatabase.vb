@@ -1,7 +1,7 @@
 Option Strict Off
 Imports EvroVan.GSubs
 
-Imports System.Data.OleDb
+Imports OleDb
 
 Namespace MDA
 ''' <summary>
@@ -11,9 +11,9 @@ Namespace MDA
 Public Class clsDatabase
 
   Const MaxDim As Integer = 7
-  Public Cnn As System.Data.OleDb.OleDbConnection
-  Public Cmd As System.Data.OleDb.OleDbCommand
-  Public Dr As System.Data.OleDb.OleDbDataReader
+  Public Cnn As OleDb.OleDbConnection
+  Public Cmd As OleDb.OleDbCommand
+  Public Dr As OleDb.OleDbDataReader
   Public DBI As New EvroVan.clsDBAccessInfo
   Public NDim As Integer
   ''' <summary>
@@ -153,7 +153,7 @@ Public Class clsDatabase
     Dim CmdS As String
 
     Dim OldDBExists As Integer      'Changed from NewDBExists with code modification on 2/26/14
-    Dim SSCnn As System.Data.SqlClient.SqlConnection = Nothing
+    Dim SSCnn As SqlClient.SqlConnection = Nothing
 
     Dim CmdMsg As MsgBoxResult      '?????? Variables being used for different purposes (I don't like this even though its allowed in VB.NET)
     Try
@@ -163,12 +163,12 @@ Public Class clsDatabase
         CnnS = "Server=" & DBI.strServer & ";uid=" & DBI.strUsername _
                   & ";pwd=" & DBI.strPassword & ";database=master"
       End If
-      SSCnn = New System.Data.SqlClient.SqlConnection(CnnS)
+      SSCnn = New SqlClient.SqlConnection(CnnS)
       SSCnn.Open()
       ' USE master makes the count work whatever the login's default database is.
       CmdS = "USE master " & "SELECT Count(*) FROM sys.databases WHERE [name]='" & Replace(DatabaseName, "'", "''") & "'"
       ' ExecuteScalar returns an Object; Option Strict Off turns the count into an Integer.
-      OldDBExists = New System.Data.SqlClient.SqlCommand(CmdS, SSCnn).ExecuteScalar()
+      OldDBExists = New SqlClient.SqlCommand(CmdS, SSCnn).ExecuteScalar()
     Catch ex As Exception
       ' If the check fails, the user decides whether the database exists. Cancel aborts the
       ' create.
@@ -206,7 +206,7 @@ Public Class clsDatabase
       Try
         ' A closing bracket is doubled so the name cannot end the bracketed identifier.
         CmdS = "CREATE DATABASE [" & Replace(DatabaseName, "]", "]]") & "]"
-        Dim SSCmd As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(CmdS, SSCnn)
+        Dim SSCmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(CmdS, SSCnn)
         SSCmd.ExecuteNonQuery()
         Return True
       Catch ex As Exception
@@ -551,9 +551,9 @@ Public Class clsDatabase
   ''' Returns Nothing on failure, after a message unless bInform is False. Disposing Cmd leaves the
   ''' reader usable.
   ''' </summary>
-  Public Function GenGetReader(ByVal Sql As String, Optional ByVal bInform As Boolean = True) As System.Data.OleDb.OleDbDataReader
+  Public Function GenGetReader(ByVal Sql As String, Optional ByVal bInform As Boolean = True) As OleDb.OleDbDataReader
     Dim Cmd As New OleDb.OleDbCommand(Sql, Cnn)
-    Dim Dr As System.Data.OleDb.OleDbDataReader = Nothing
+    Dim Dr As OleDb.OleDbDataReader = Nothing
 
     Try
       Dr = Cmd.ExecuteReader()

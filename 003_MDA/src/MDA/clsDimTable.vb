@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports EvroVan.GSubs
 
 Namespace MDA
@@ -8,7 +8,7 @@ Namespace MDA
 ''' </summary>
 Public Class clsDimTable
   Public DB As clsDatabase
-  Public Dr As System.Data.OleDb.OleDbDataReader
+  Public Dr As OleDb.OleDbDataReader
   Public MaxTitLen As Integer = 40
   Public DimTit As String
   Public NAtrs As Integer

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.data.SqlClient
 Imports EvroVan
 Imports EvroVan.GSubs

@@ -1,5 +1,5 @@
 Option Strict Off
-Imports System.Data.OleDb
+Imports OleDb
 Imports EvroVan.GSubs
 
 Namespace MDA
@@ -9,7 +9,7 @@ Namespace MDA
 ''' </summary>
 Public Class clsNumbersTable
   Public DB As clsDatabase
-  Public Dr As System.Data.OleDb.OleDbDataReader
+  Public Dr As OleDb.OleDbDataReader
 
   Public Sub New(ByVal DBin As clsDatabase)
     DB = DBin
