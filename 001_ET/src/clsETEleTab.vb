@@ -18,7 +18,7 @@ Public Class clsETEleTab
     Public IdxFld, Name, Desc As String
     Private UName, TableNameOnly, TableName As String
     Public DefaultUName As String
-    Friend bNameAsked As Boolean = False
+    Public bNameAsked As Boolean = False
     Public bDateTrunc As Boolean = False
     Public DT As DataTable
     Public DV As DataView

@@ -464,7 +464,7 @@ L8:
         Dquery = DDirI
         If Right(Dquery, 1) <> "\" Then Dquery = Dquery & "\"
         Do
-            Timee = Timer
+            Timee = DateAndTime.Timer
             Timee = Timee * 100
             i = Timee
             Namee = Str(i)

@@ -99,6 +99,8 @@ Public Class clsDbo
             xlWkBk = xlApp.Workbooks.Item(1)
             xlWkSs = xlWkBk.Worksheets(1)
             Path = xlWkSs.Name
+            ' The first sheet's name is handed back in place of the file name.
+            ExcelFile = Path
             xlWkSs = Nothing
             xlWkBk = Nothing
 

@@ -146,7 +146,7 @@ Public Class formTeamAddEdit
         Return bRtn
     End Function
 
-    Public Function CheckUniqueName(ByRef Username As String, ByVal UserType As String) As Boolean Implements BaseItemAddEditForm.CheckUniqueName
+    Public Function CheckUniqueName(ByRef Username As String, ByVal UserType As String) As Boolean
         Dim sql1 As String = ""
         Dim sql2 As String = ""
         ' Both names blank give "," after trimming, so a coach with no name skips the uniqueness

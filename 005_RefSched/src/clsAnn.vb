@@ -25,10 +25,10 @@ Public Class clsAnn : Inherits clsItem
         Return "Insert into RS_Announcements (DID,RefAuthor_ID,Ann_Date,Message,Ann_Hide,Chp_ID ) values (" + DID.ToString + "," + IRefAssignerID.ToString + ",'" + Replace(Ann_Date, "'", "''") + "','" + Replace(Ann_Message, "'", "''") + "','" + Replace(Ann_Hide, "'", "''") + "', " + clsGlobals.Chp_ID.ToString + " )"
     End Function
     Public Overrides Function SavetoDBSql() As String
-        Return "Update RS_SchClubs Set RefAuthor_ID=" + IRefAssignerID.ToString + ", Ann_Date='" + Replace(Ann_Date, "'", "''") + "', Message='" + Replace(Ann_Message, "'", "''") + "', Ann_Hide='" + Replace(Ann_Hide, "'", "''") + "' Where Ann_ID=" + IAnn_ID2.ToString
+        Return "Update RS_Announcements Set RefAuthor_ID=" + IRefAssignerID.ToString + ", Ann_Date='" + Replace(Ann_Date, "'", "''") + "', Message='" + Replace(Ann_Message, "'", "''") + "', Ann_Hide='" + Replace(Ann_Hide, "'", "''") + "' Where Ann_ID=" + IAnn_ID2.ToString
     End Function
     Public Overrides Function RemoveFromDBSql() As String
-        Return "Delete from RS_SchClubs where RS_SchClubs.SchClub_ID=" & ItemID
+        Return "Delete from RS_Announcements where RS_Announcements.Ann_ID=" & ItemID
     End Function
     Public Overrides Function GetFldsFromDBSql() As String
         Return "Select *, SchClubName+'' as ItemText from RS_SchClubs "

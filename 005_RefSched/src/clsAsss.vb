@@ -155,7 +155,7 @@ Public Class clsAsss
             ImpDataSrc = ImpDS
             setDoImports(True)
 
-            If Not OpenSetupImpDSCols() Then
+            If Not OpenSetupImpDSCols(bOpenDb2) Then
 
                 Return False
             End If

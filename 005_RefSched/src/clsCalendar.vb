@@ -444,7 +444,7 @@ Public Class clsCalendar
                                     iGameOfDay += 1
                                     ' False selects the screen form of the game text; the HTML
                                     ' writer passes True.
-                                    MLabl(G.Item(False, Ref, Team), DayBox(iBox).ILeft, DayBox(iBox).ITop + ICH + (fntText.Height * iGameOfDay), 1, fntText)
+                                    MLabl(G.CalText(False, Ref, Team), DayBox(iBox).ILeft, DayBox(iBox).ITop + ICH + (fntText.Height * iGameOfDay), 1, fntText)
                                     iGamesInMonth += 1
                                 Next
 
@@ -548,7 +548,7 @@ Public Class clsCalendar
                             Sw.Write("<ol>")
                             For Each G In ThisDaysGames
                                 iGameOfDay += 1
-                                Sw.Write("<li>" & G.Item(True, Ref, Team) & "</li>")
+                                Sw.Write("<li>" & G.CalText(True, Ref, Team) & "</li>")
                                 iGamesInMonth += 1
                             Next
                             Sw.Write("</ol>")

@@ -1,4 +1,3 @@
-Imports RSCode.clsDbo
 
 
 Public Class clsGames

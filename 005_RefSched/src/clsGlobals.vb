@@ -108,6 +108,7 @@ Public Class clsGlobals
     Public Shared NLeaguesUsed As Integer = 0
     ' 1.61 Added. 
     Public Const MaxRefs As Integer = 6
+    Public Const br As String = vbCrLf   'Line break in message texts
     ''' <summary>
     ''' Ref i sits in column BaseGameColumns + i, so Ref1 is column 13 and Ref6 is column 18.
     ''' </summary>
@@ -350,7 +351,7 @@ Public Class clsGlobals
 
         XSites.ChkUniqueGameSiteNames()
         ' This menu item is shown only for Access databases.
-        frmMain.tsmiSSSS.Visible = Not Dbo.bIsDbSqlServer
+        frmMain.tsmiVELLENIX.Visible = Not Dbo.bIsDbSqlServer
         ' With email not configured, the reminder timer keeps whatever state it had.
         If IsGmailSet(False, False) = True Then
             frmMain.TmrReminderEmail.Enabled = DBPrefs.bSendReminderEmail

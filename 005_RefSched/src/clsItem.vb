@@ -17,6 +17,14 @@ Public Class clsItem
   Public Drow As DataRow
   Public Constraints As String = ""
   Public ItemType As String = "Item"
+  ''' <summary>
+  ''' Calendar kinds held in clsGlobals.ICalType; formAllList.CalFunction reads 1 as ref, 2 as team
+  ''' and 3 as site calendars. Player calendars are their team's.
+  ''' </summary>
+  Public Enum CalendarTypes
+    PlayerFormat = 2
+    CalPerGame = 3
+  End Enum
   Public Sub New()
 
   End Sub

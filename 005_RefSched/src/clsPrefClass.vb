@@ -66,6 +66,8 @@ Public Class clsPrefClass
 	' Initialize
 	Public Sub New()
 		Dim StartupPath As String = System.IO.Path.GetPathRoot(System.Windows.Forms.Application.StartupPath)
+		' On Linux the root is "/", where a user may not write; the user's home stands in for it.
+		If StartupPath = "/" Then StartupPath = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/"
     	Dim strPrefDir As String = StartupPath & "RefScheduler"
 
     	CreateFolder(strPrefDir, strPrefDir)

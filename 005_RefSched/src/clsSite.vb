@@ -1,4 +1,3 @@
-Imports RSCode.clsDbo
 Imports GenSubs.safestring
 Imports OleDb
 

@@ -226,14 +226,14 @@ Public Class formAssAddEdit
 
     End Sub
 
-    Public Sub Setup()
+    Public Sub Setup() Implements BaseItemAddEditForm.Setup
         Call LoadItems()
         Call LoadRefs2Assign_All()
         Position()
         HP.HelpNamespace = HelpFile
     End Sub
 
-    Function ChkSave(ByRef Msg As String, ByRef bNotifyAsk As Boolean) As Boolean
+    Function ChkSave(ByRef Msg As String, ByRef bNotifyAsk As Boolean) As Boolean Implements BaseItemAddEditForm.ChkSave
         Dim Found As Boolean
         Dim Refs As New ArrayList
         Dim RefsToCheck As New ArrayList
@@ -316,7 +316,7 @@ Public Class formAssAddEdit
         End If
     End Function
 
-    Function SaveItem() As Boolean
+    Function SaveItem() As Boolean Implements BaseItemAddEditForm.SaveItem
         Dim R As clsRef
         Dim OldRef As clsRef
         Dim EmailSent As Boolean = False

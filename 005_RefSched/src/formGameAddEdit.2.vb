@@ -31,7 +31,7 @@ Partial Public Class formGameAddEdit
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
-        AskSave()
+        AskSave(False)
     End Sub
     Private Sub cmbGames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbItems.SelectedIndexChanged
         LoadItem(cmbItems.SelectedItem)
@@ -342,7 +342,7 @@ Partial Public Class formGameAddEdit
     ''' Fills the lists and labels that stay fixed across games. The Load handler fills only the ref
     ''' class list.
     ''' </summary>
-    Public Sub Setup()
+    Public Sub Setup() Implements BaseItemAddEditForm.Setup
         chkAvailRefs.Checked = DBPrefs.bAvailableRefsOnly
         LoadItems()
         LoadOrgLimit()

@@ -34,7 +34,7 @@ Partial Public Class formGameAddEdit
 
     End Sub
 
-    Public Function SaveItem() As Boolean
+    Public Function SaveItem() As Boolean Implements BaseItemAddEditForm.SaveItem
         'Called by fMain.SaveAllData; and cmdSave_Click (to save), and CmdAddNew_Click (to first save previous item).
         Dim bSaved As Boolean
         Dim bAssChanged As Boolean 'Refs Assigned to Game: Essential Change
@@ -486,7 +486,7 @@ Partial Public Class formGameAddEdit
             End If
         End If
     End Sub
-    Public Sub LoadItem(ByVal Name As String)
+    Public Sub LoadItem(ByVal Name As String) Implements BaseItemAddEditForm.LoadItem
         'Puts Text on screeen for one clsGame item
         'Called by LoadItems() [of this form).
 

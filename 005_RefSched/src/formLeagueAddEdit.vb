@@ -267,7 +267,7 @@ Public Class formLeagueAddEdit
     ''' The choices are the distinct team types and league names for the current Chp_ID, then
     ''' AvlLeagues. Entries from AvlLeagues are added even if the query already returned them.
     ''' </summary>
-    Public Sub LoadLeagues() Implements BaseItemAddEditForm.LoadLeagues
+    Public Sub LoadLeagues()
         'Preload Unique leagues to Choose from. 
         Me.cmbLeague.Items.Clear()
         Me.cmbLeague.Items.Add("(new)") 'Add row=0 (new) data to the List.
@@ -286,7 +286,7 @@ Public Class formLeagueAddEdit
             Me.cmbLeague.Items.Add(AvlLeagues(i))
         Next
     End Sub
-    Public Sub Setup()
+    Public Sub Setup() Implements BaseItemAddEditForm.Setup
         LoadItems()
         LoadLeagues()
         Position()

@@ -397,4 +397,711 @@ Partial Public Class formMain
         Dim bIsSS As Boolean = True
         Import_Chapter(bIsSS)
     End Sub
+
+    Private Sub formMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        HP.HelpNamespace = HelpFile
+        LabelDatabase()
+        pnlDate.Text = Now.ToString(Pref.Display_mmddyy_Date)
+        Timer1.Enabled = True
+
+        ' The list window comes up with the database that the start opened.
+        If Dbo.bDBOpen Then
+            frmAll2.InitAllTables()
+            frmAll2.Show()
+        End If
+    End Sub
+
+    Private Sub formMain_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' The list window and the add/edit forms only hide themselves until gClosing is set.
+        gClosing = True
+        Pref.Write()
+    End Sub
+
+    Private Sub formMain_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        ' KeyPreview is on, so the main window sees the keys first. F1 itself is no KeyPress; the
+        ' form's HelpProvider (HP, HelpNamespace set in Load) shows the help for it.
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        pnlDate.Text = Now.ToString(Pref.Display_mmddyy_Date)
+    End Sub
+
+    Private Sub TmrReminderEmail_Tick(sender As Object, e As EventArgs) Handles TmrReminderEmail.Tick
+        ' OpenDatabase enables the timer, so the check runs once, shortly after a database opens.
+        TmrReminderEmail.Enabled = False
+        ChkAndSendReminderEmail()
+    End Sub
+
+    Private Sub tsmiOpenExistingDB_Click(sender As Object, e As EventArgs) Handles tsmiOpenExistingDB.Click, tsbOpen.Click
+        Dim DBRes As Boolean
+
+        OF1.InitialDirectory = Pref.DBDir
+        OF1.FileName = ""
+        OF1.Title = "Enter the Access Database to Open."
+        OF1.CheckFileExists = True
+        OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
+        OF1.FilterIndex = 1
+
+        If OF1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+
+        ' The current database is held so it can be reopened if the new one fails to open.
+        HoldPreviousDB()
+
+        Dbo.CloseDB()
+        Dbo.bIsDbSqlServer = False
+        Dbo.DbName = OF1.FileName
+
+        DBRes = OpenDatabase(True)
+
+        If DBRes Then
+            frmAll2.InitAllTables()
+            frmAll2.Show()
+        Else
+            Dbo.CloseDB()
+            If DboHold.bDBOpen Then
+                ReOpenPreviousDB()
+            Else
+                LabelDatabase()
+            End If
+        End If
+    End Sub
+
+    Private Sub tsmiCreateNewDB_Click(sender As Object, e As EventArgs) Handles tsmiCreateNewDB.Click, tsbNew.Click
+        CreatNewDatabaseMain(False)
+    End Sub
+
+    Private Sub tsmiProgramPreferences_Click(sender As Object, e As EventArgs) Handles tsmiProgramPreferences.Click
+        Pref.Edit()
+    End Sub
+
+    Private Sub DatabasePreferencesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DatabasePreferencesToolStripMenuItem.Click
+        Dim frmP As New formPreferencesDB(Me)
+        frmP.ShowDialog()
+    End Sub
+
+    Private Sub tsmiExit_Click(sender As Object, e As EventArgs) Handles tsmiExit.Click
+        ' Closing the main window ends the program; its Closing handler keeps the preferences.
+        Me.Close()
+    End Sub
+
+    Private Sub tsmiImportRefsAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsAccess.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Access Database to Import the Refs from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XRefs.Import(True, DSrc.AccessSS)
+                blnRefsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportRefsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsExcel.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Excel file to Import the Refs from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+            OF1.FilterIndex = 2
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XRefs.Import(False, DSrc.Excel)
+                blnRefsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportRefsText_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsText.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Text File to Import the Refs from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.txt|*.txt|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XRefs.Import(False, DSrc.Text)
+                blnRefsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportSchoolsAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsAccess.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Access Database to Import the " & DBPrefs.strOrgTypes & " from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XSchClubs.Import(True, DSrc.AccessSS)
+                blnSchClubsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportSchoolsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsExcel.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Excel file to Import the " & DBPrefs.strOrgTypes & " from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+            OF1.FilterIndex = 2
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XSchClubs.Import(False, DSrc.Excel)
+                blnSchClubsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportSchoolsText_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsText.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Text File to Import the " & DBPrefs.strOrgTypes & " from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.txt|*.txt|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XSchClubs.Import(False, DSrc.Text)
+                blnSchClubsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportTeamsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportTeamsExcel.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Excel file to Import the Teams from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+            OF1.FilterIndex = 2
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XTeams.Import(False, DSrc.Excel)
+                blnSchClubsChanged = True
+                blnTeamsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportTeamsText_Click(sender As Object, e As EventArgs) Handles tsmiImportTeamsText.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Text File to Import the Teams from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.txt|*.txt|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XTeams.Import(False, DSrc.Text)
+                blnSchClubsChanged = True
+                blnTeamsChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportGamesAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesAccess.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Access Database to Import the Games from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XGames.Import(True, DSrc.AccessSS)
+                ' Assignments are the games' ref slots, so they change with the games.
+                blnGamesChanged = True
+                blnAsssChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportGamesExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesExcel.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Excel file to Import the Games from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+            OF1.FilterIndex = 2
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XGames.Import(False, DSrc.Excel)
+                blnGamesChanged = True
+                blnAsssChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportGamesText_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesText.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Text File to Import the Games from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.txt|*.txt|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XGames.Import(False, DSrc.Text)
+                blnGamesChanged = True
+                blnAsssChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportAssignmentsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportAssignmentsExcel.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Excel file to Import the Assignments from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+            OF1.FilterIndex = 2
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XAsss.Import(False, DSrc.Excel)
+                ' An assignment row can add its game, as clsAsss.Import does.
+                blnGamesChanged = True
+                blnAsssChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiImportAssignmentsText_Click(sender As Object, e As EventArgs) Handles tsmiImportAssignmentsText.Click
+        Try
+            OF1.InitialDirectory = Pref.DBDir
+            OF1.FileName = ""
+            OF1.Title = "Enter the Text File to Import the Assignments from."
+            OF1.CheckFileExists = True
+            OF1.Filter = "*.txt|*.txt|*.*|*.*"
+            OF1.FilterIndex = 1
+
+            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ImportFileName = OF1.FileName
+                XAsss.Import(False, DSrc.Text)
+                blnGamesChanged = True
+                blnAsssChanged = True
+                frmAll2.InitTables()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsbShowListAllForm_Click(sender As Object, e As EventArgs) Handles tsbShowListAllForm.Click
+        ' Reloads the item lists as well as the grids (the button's tool tip).
+        frmAll2.InitAllItemsTables()
+        frmAll2.Show()
+        frmAll2.Activate()
+    End Sub
+
+    Private Sub tsmiViewAllList_Click(sender As Object, e As EventArgs) Handles tsmiViewAllList.Click
+        frmAll2.InitAllTables()
+        frmAll2.Show()
+        frmAll2.Activate()
+    End Sub
+
+    Private Sub tsmiViewRefForm_Click(sender As Object, e As EventArgs) Handles tsmiViewRefForm.Click
+        frmRef.Setup()
+        frmRef.ShowDialog()
+        frmAll2.InitTables()
+    End Sub
+
+    Private Sub tsmiViewSchoolClubs_Click(sender As Object, e As EventArgs) Handles tsmiViewSchoolClubs.Click
+        frmSch.Setup()
+        frmSch.ShowDialog()
+        frmAll2.InitTables()
+    End Sub
+
+    Private Sub tsmiViewTeams_Click(sender As Object, e As EventArgs) Handles tsmiViewTeams.Click
+        frmTeam.Setup()
+        frmTeam.ShowDialog()
+        frmAll2.InitTables()
+    End Sub
+
+    Private Sub tsmiViewGames_Click(sender As Object, e As EventArgs) Handles tsmiViewGames.Click
+        frmGame.Setup()
+        frmGame.ShowDialog()
+        frmAll2.InitTables()
+    End Sub
+
+    Private Sub tsmiViewAssignments_Click(sender As Object, e As EventArgs) Handles tsmiViewAssignments.Click
+        frmAss.Setup()
+        frmAss.ShowDialog()
+        frmAll2.InitTables()
+    End Sub
+
+    Private Sub tsmiToolBar_Click(sender As Object, e As EventArgs) Handles tsmiToolBar.Click
+        tsmiToolBar.Checked = Not tsmiToolBar.Checked
+        ToolStrip1.Visible = tsmiToolBar.Checked
+    End Sub
+
+    Private Sub tsmiStatusBar_Click(sender As Object, e As EventArgs) Handles tsmiStatusBar.Click
+        tsmiStatusBar.Checked = Not tsmiStatusBar.Checked
+        stbMain.Visible = tsmiStatusBar.Checked
+    End Sub
+
+    Private Sub tsmiRefsExcel_Click(sender As Object, e As EventArgs) Handles tsmiRefsExcel.Click
+        frmAll2.OutputExcel(Subject.Refs)
+    End Sub
+
+    Private Sub tsmiRefsText_Click(sender As Object, e As EventArgs) Handles tsmiRefsText.Click
+        frmAll2.PutOutTextList(Subject.Refs)
+    End Sub
+
+    Private Sub tsmiSchClubsExcel_Click(sender As Object, e As EventArgs) Handles tsmiSchClubsExcel.Click
+        frmAll2.OutputExcel(Subject.SchoolClubs)
+    End Sub
+
+    Private Sub tsmiSchClubsText_Click(sender As Object, e As EventArgs) Handles tsmiSchClubsText.Click
+        frmAll2.PutOutTextList(Subject.SchoolClubs)
+    End Sub
+
+    Private Sub tsmiTeamsExcel_Click(sender As Object, e As EventArgs) Handles tsmiTeamsExcel.Click
+        frmAll2.OutputExcel(Subject.Teams)
+    End Sub
+
+    Private Sub tsmiTeamsText_Click(sender As Object, e As EventArgs) Handles tsmiTeamsText.Click
+        frmAll2.PutOutTextList(Subject.Teams)
+    End Sub
+
+    Private Sub tsmiSitesText_Click(sender As Object, e As EventArgs) Handles tsmiSitesText.Click
+        frmAll2.PutOutTextList(Subject.Sites)
+    End Sub
+
+    Private Sub tsmiGamesExcel_Click(sender As Object, e As EventArgs) Handles tsmiGamesExcel.Click
+        frmAll2.OutputExcel(Subject.Games)
+    End Sub
+
+    Private Sub tsmiGamesText_Click(sender As Object, e As EventArgs) Handles tsmiGamesText.Click
+        frmAll2.PutOutTextList(Subject.Games)
+    End Sub
+
+    Private Sub tsmiAssignmentsExcel_Click(sender As Object, e As EventArgs) Handles tsmiAssignmentsExcel.Click
+        frmAll2.OutputExcel(Subject.Assignments)
+    End Sub
+
+    Private Sub tsmiAssignmentsText_Click(sender As Object, e As EventArgs) Handles tsmiAssignmentsText.Click
+        frmAll2.PutOutTextList(Subject.Assignments)
+    End Sub
+
+    ''' <summary>
+    ''' The list Subject of the list window's current tab. The tab texts carry a count, so the tab
+    ''' page itself is compared. False for a tab with no list export (Videos).
+    ''' </summary>
+    Private Function CurrentTabSubject(ByRef elist As Subject) As Boolean
+        Dim tp As TabPage = frmAll2.TC.SelectedTab
+        If tp Is frmAll2.RefsTab Then
+            elist = Subject.Refs
+        ElseIf tp Is frmAll2.SchClubTab Then
+            elist = Subject.SchoolClubs
+        ElseIf tp Is frmAll2.LeaguesTab Then
+            elist = Subject.Leagues
+        ElseIf tp Is frmAll2.TeamsTab Then
+            elist = Subject.Teams
+        ElseIf tp Is frmAll2.SitesTab Then
+            elist = Subject.Sites
+        ElseIf tp Is frmAll2.GamesTab Then
+            elist = Subject.Games
+        ElseIf tp Is frmAll2.AsssTab Then
+            elist = Subject.Assignments
+        ElseIf tp Is frmAll2.PlayersTab Then
+            elist = Subject.Players
+        Else
+            Return False
+        End If
+        Return True
+    End Function
+
+    Private Sub tsbListCurrentTab_Click(sender As Object, e As EventArgs) Handles tsbListCurrentTab.Click
+        Dim elist As Subject
+        If CurrentTabSubject(elist) Then frmAll2.PutOutTextList(elist)
+    End Sub
+
+    Private Sub tsbExcelCurrentTab_Click(sender As Object, e As EventArgs) Handles tsbExcelCurrentTab.Click
+        Dim elist As Subject
+        If CurrentTabSubject(elist) Then frmAll2.OutputExcel(elist)
+    End Sub
+
+    Private Sub tsmiRefSchedulesExcel_Click(sender As Object, e As EventArgs) Handles tsmiRefSchedulesExcel.Click
+        Try
+            frmAll2.ExportRefScheds("Excel")
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Exporting Ref Schedules to Excel." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiRefSchedulesText_Click(sender As Object, e As EventArgs) Handles tsmiRefSchedulesText.Click
+        Try
+            frmAll2.ExportRefScheds("Text")
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Exporting Ref Schedules to Text." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiTeamSchedulesExcel_Click(sender As Object, e As EventArgs) Handles tsmiTeamSchedulesExcel.Click
+        Try
+            frmAll2.ExportTeamScheds("Excel")
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Exporting Team Schedules to Excel." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiTeamSchedulesText_Click(sender As Object, e As EventArgs) Handles tsmiTeamSchedulesText.Click
+        Try
+            frmAll2.ExportTeamScheds("Text")
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Exporting Team Schedules to Text." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsbExcelRefSch_Click(sender As Object, e As EventArgs) Handles tsbExcelRefSch.Click
+        tsmiRefSchedulesExcel.PerformClick()
+    End Sub
+
+    Private Sub tsbExcelTeamSch_Click(sender As Object, e As EventArgs) Handles tsbExcelTeamSch.Click
+        tsmiTeamSchedulesExcel.PerformClick()
+    End Sub
+
+    Private Sub tsmiPrintRefsExcel_Click(sender As Object, e As EventArgs) Handles tsmiPrintRefsExcel.Click
+        frmAll2.PrintRefScheds("Excel")
+    End Sub
+
+    Private Sub tsmiPrintRefsText_Click(sender As Object, e As EventArgs) Handles tsmiPrintRefsText.Click
+        frmAll2.PrintRefScheds("Text")
+    End Sub
+
+    Private Sub tsmiPrintTeamExcel_Click(sender As Object, e As EventArgs) Handles tsmiPrintTeamExcel.Click
+        frmAll2.PrintTeamScheds("Excel")
+    End Sub
+
+    Private Sub tsmiPrintTeamText_Click(sender As Object, e As EventArgs) Handles tsmiPrintTeamText.Click
+        frmAll2.PrintTeamScheds("Text")
+    End Sub
+
+    Private Sub tsmiPrinterSetup_Click(sender As Object, e As EventArgs) Handles tsmiPrinterSetup.Click
+        Try
+            Dim PrintDocument1 As New System.Drawing.Printing.PrintDocument
+            PSD.Document = PrintDocument1
+            PSD.PageSettings = PSDPageSettings
+            PSD.PrinterSettings = PSDPrinterSettings
+            If PSD.ShowDialog() = DialogResult.OK Then
+                PSDPageSettings = PSD.PageSettings
+                PSDPrinterSettings = PSD.PrinterSettings
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Printer Setup encountered a problem:" & vbCrLf & vbCrLf & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub tsmiCreateTeams_Click(sender As Object, e As EventArgs) Handles tsmiCreateTeams.Click
+        ' Teams can only be created once there is something to contain them
+        If XSchClubs.oItems.Count > 1 Then
+            Dim f As New formCreateTeams
+            f.ShowDialog()
+            Exit Sub
+        End If
+        MessageBox.Show("No " & DBPrefs.strOrgTypes & " have been defined yet." & vbCrLf & "This menu item creates teams for the currently defined " & DBPrefs.strOrgTypes & ".  First define the " & DBPrefs.strOrgTypes & " to contain the teams.", "No " & DBPrefs.strOrgTypes & " defined to contain the Teams.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub tsmiCreateGames_Click(sender As Object, e As EventArgs) Handles tsmiCreateGames.Click
+        Dim f As New formCreateGames
+        f.ShowDialog()
+    End Sub
+
+    Private Sub tsmiSetAssignments_Click(sender As Object, e As EventArgs) Handles tsmiSetAssignments.Click
+        Dim f As New formSetAssignments
+        f.ShowDialog()
+    End Sub
+
+    Private Sub tsbHelp_Click(sender As Object, e As EventArgs) Handles tsbHelp.Click
+        HP.HelpNamespace = HelpFile
+        Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.TableOfContents)
+    End Sub
+
+    Private Sub tsmiHelpContents_Click(sender As Object, e As EventArgs) Handles tsmiHelpContents.Click
+        HP.HelpNamespace = HelpFile
+        Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.TableOfContents)
+    End Sub
+
+    Private Sub tsmiHelpIndex_Click(sender As Object, e As EventArgs) Handles tsmiHelpIndex.Click
+        HP.HelpNamespace = HelpFile
+        Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.Index)
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
+        Dim f As New formAbout
+        f.ShowDialog()
+    End Sub
+
+    Private Sub RefSchedulerWebPageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RefSchedulerWebPageToolStripMenuItem.Click
+        Dim strWebSite As String = "https://www.selrorex.com/Ref_Scheduler.aspx"
+        StartProcess(strWebSite)
+    End Sub
+
+    Private Sub RefSchedulerOnlineViewerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RefSchedulerOnlineViewerToolStripMenuItem.Click
+        Dim strWebSite As String = "https://www.selrorex.com/Ref_Schedule_Viewer.aspx"
+        StartProcess(strWebSite)
+    End Sub
+
+    Private Sub ContactBraveLioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ContactBraveLioToolStripMenuItem.Click
+        Dim strWebSite As String = "https://www.selrorex.com/Contact.aspx"
+        StartProcess(strWebSite)
+    End Sub
+
+    Private Sub tsmiEmailRefsExcel_Click(sender As Object, e As EventArgs) Handles tsmiEmailRefsExcel.Click
+        Try 'Emails the Ref Schedules
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailRefScheds("Excel")
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing Ref Schedules." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiEmailRefsText_Click(sender As Object, e As EventArgs) Handles tsmiEmailRefsText.Click
+        Try
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailRefScheds("Text")
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing Ref Schedules." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsbMailRefSch_Click(sender As Object, e As EventArgs) Handles tsbMailRefSch.Click
+        tsmiEmailRefsExcel.PerformClick()
+    End Sub
+
+    Private Sub tsmiEmailTeamsExcel_Click(sender As Object, e As EventArgs) Handles tsmiEmailTeamsExcel.Click
+        Try 'Emails the Team Schedules
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailTeamScheds("Excel")
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing Team Schedules." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiEmailTeamsText_Click(sender As Object, e As EventArgs) Handles tsmiEmailTeamsText.Click
+        Try
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailTeamScheds("Text")
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing Team Schedules." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsbMailTeamSch_Click(sender As Object, e As EventArgs) Handles tsbMailTeamSch.Click
+        tsmiEmailTeamsExcel.PerformClick()
+    End Sub
+
+    Private Sub tsmiEmailRefsInternetPasswords_Click(sender As Object, e As EventArgs) Handles tsmiEmailRefsInternetPasswords.Click
+        Try
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailRefPasswords()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing Ref Internet Passwords." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub CheckSendReminderEmailsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckSendReminderEmailsToolStripMenuItem.Click
+        Try
+            If IsGmailSet(True, True) Then
+                ' Asked for by hand, so the check runs even where the automatic one would not.
+                bSendReminderEmailForce = True
+                ChkAndSendReminderEmail()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Sending Reminder Emails." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
+
+    Private Sub tsmiCurrentDatabase_Click(sender As Object, e As EventArgs) Handles tsmiCurrentDatabase.Click
+        Try
+            If IsGmailSet(True, True) Then
+                frmAll2.EmailCurrentDatabase()
+            End If
+        Catch Ex As Exception
+            MessageBox.Show("Unexpected Exception while Emailing the Current Database." & vbCrLf & vbCrLf & Ex.Message, "Unexpected Exception",
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
 End Class

@@ -136,7 +136,7 @@ Partial Class formMain
     Friend WithEvents tsmiImportSchoolsExcel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiImportSchoolsText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiEmailRefsInternetPasswords As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tsmiSSSS As ToolStripMenuItem
+    Friend WithEvents tsmiVELLENIX As ToolStripMenuItem
     Friend WithEvents tsmiCurrentDatabase As ToolStripMenuItem
     Friend WithEvents tsmiSetAssignments As ToolStripMenuItem
     Friend WithEvents tsmiViewAssignments As ToolStripMenuItem

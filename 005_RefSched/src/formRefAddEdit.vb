@@ -274,7 +274,7 @@ Public Class formRefAddEdit
     ''' Runs before the form is shown. The date formats come from Pref and are applied after the
     ''' first item is loaded.
     ''' </summary>
-    Public Sub Setup()
+    Public Sub Setup() Implements BaseItemAddEditForm.Setup
         'sets up the form to load the first item, BEFORE showing form
         LoadItems()
 
@@ -1092,7 +1092,7 @@ Public Class formRefAddEdit
         End If
 
     End Sub
-    Public Sub NextItem()
+    Public Sub NextItem() Implements BaseItemAddEditForm.NextItem
         If Me.ChgItem Then
             AskSave(True)
         End If
@@ -1105,7 +1105,7 @@ Public Class formRefAddEdit
             MessageBox.Show("That's the last one.")
         End If
     End Sub
-    Public Sub PreviousItem()
+    Public Sub PreviousItem() Implements BaseItemAddEditForm.PreviousItem
         If Me.ChgItem Then
             AskSave(True)
         End If

@@ -311,7 +311,7 @@ Public Class formSiteAddEdit
 
     End Sub
 
-    Public Sub LoadSchClubs() Implements BaseItemAddEditForm.LoadSchClubs
+    Public Sub LoadSchClubs()
         XSchClubs.LoadComboWithItems(cmbSchClub, False)
         ' Select the first entry before trying curItem's group, so the combo has a selection even
         ' when that name is absent.

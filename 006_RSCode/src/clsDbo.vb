@@ -1202,8 +1202,8 @@ Public Class clsDbo
 
     ''' <summary>
     ''' Only an Access file can be handled here, because the connection string is always Jet. The
-    ''' table is created only when ADOX cannot find one named UnAvailableDays; an existing one is
-    ''' left untouched.
+    ''' table is created only when ADOX cannot find one named RS_UnAvailableDays, the table Open
+    ''' probes for; an existing one is left untouched.
     ''' </summary>
     Public Sub AddUnAvailableDaysTable()
         ' Version 12 Updates  
@@ -1223,14 +1223,13 @@ Public Class clsDbo
         Try
             ' A failed lookup is the only trigger for creating the table, so the lookup must throw
             ' when the table is missing.
-            adoTbl = adoCat.Tables("UnAvailableDays")
+            adoTbl = adoCat.Tables("RS_UnAvailableDays")
 
         Catch ex As Exception
             ' - Create the UnAvailableDays table.
             adoTbl = New ADOX.Table
 
-            ' This creates the table under the name without the RS_ prefix.
-            adoTbl.Name = "UnAvailableDays"
+            adoTbl.Name = "RS_UnAvailableDays"
             adoTbl.Columns.Append("Ref_ID", ADOX.DataTypeEnum.adInteger)
             adoTbl.Columns.Append("Chp_ID", ADOX.DataTypeEnum.adInteger)
             adoTbl.Columns.Append("UnAvailableDay", ADOX.DataTypeEnum.adDate)
@@ -1889,6 +1888,15 @@ Public Class clsDbo
         End If
 
         SqlTeamName = SqlNvl(SqlTeamName, "'None'")
+    End Function
+
+    ''' <summary>
+    ''' A game's site name: Site_ID 0 means the home team's site and shows 'HomeTeamSite', any
+    ''' other game the GameSite of its RS_Sites row. The query joins RS_Games as G and RS_Sites
+    ''' as Si, as the game lists do.
+    ''' </summary>
+    Public Function SqlGameSiteName() As String
+        SqlGameSiteName = Sqliif("G.Site_ID=0", "'HomeTeamSite'", "Si.GameSite")
     End Function
 
     Public Function SqlDateTime(ByVal dte As Date) As String

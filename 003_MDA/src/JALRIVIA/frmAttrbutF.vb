@@ -17,9 +17,9 @@ Friend Class frmAttrbutF
 	Dim NSrch As Integer
 	Dim ISrchSel() As Integer
     Dim AtName As String
-    Public Selat As clsJALRIVIAEleTab
+    Public Selat As Object
 
-    Public Sub Setup(ByRef SelAtI As clsJALRIVIAEleTab)
+    Public Sub Setup(ByRef SelAtI As Object)
         ICancel = 0
         Selat = SelAtI
         NSrch = Selat.NAvl
@@ -38,7 +38,7 @@ Friend Class frmAttrbutF
     ''' numbers. SelAtO must be that same list. Since ISrchSel(I) &gt;= I, compacting in place never
     ''' reads a slot it has already overwritten.
     ''' </summary>
-    Public Sub Retrn(ByRef NFndO As Integer, ByRef SelAtO As clsJALRIVIAEleTab, ByRef IRtn As Integer)
+    Public Sub Retrn(ByRef NFndO As Integer, ByRef SelAtO As Object, ByRef IRtn As Integer)
         IRtn = ICancel
         ' On cancel, NFndO and SelAtO are left untouched.
         If ICancel <> 0 Then Exit Sub

@@ -9,7 +9,7 @@ Friend Class frmTitOrderF
     Inherits System.Windows.Forms.Form
     'For module 'Selection Menu Mod', returns cancelled status
     Public ICancel As Integer ' 0= ok; 1=cancel
-    Public Selat As clsJALRIVIAEleTab
+    Public Selat As Object
     Public NAtSrt As Integer
     Public NAtDsp As Integer
     Public IChanged As Integer

@@ -235,6 +235,7 @@ Public Class ExcelExport
 
     Private Sub chkJustNum_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkJustNum.CheckedChanged
         Dim ICol, OKCtr, ClbAggCnt As Integer
+        Dim bOK As Boolean
         'Reload Aggregate list box.
         clbAgg.Items.Clear()
         ClbAggCnt = clbColumns.Items.Count

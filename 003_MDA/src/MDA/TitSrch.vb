@@ -44,14 +44,14 @@ Friend Class TitSrch
     Public Desc As String
     ''' <summary>
     ''' strSrchA and ISrchSel are 1-based with slot 0 unused; strSrchA(I) is the display text for
-    ''' Selat.AvlID(I).
+    ''' Selat.IAvl(I).
     ''' </summary>
     Private strSrchA() As String
     Private ISrchSel() As Integer
     Public NSrch As Integer
     Public NFnd As Integer
     Public ICancel As Integer
-    Private Selat As clsMDAEleTab
+    Private Selat As Object
 
     Public Sub New()
         MyBase.New()
@@ -89,7 +89,7 @@ Friend Class TitSrch
         End Set
     End Property
 
-    Public Sub Setup(ByRef SelAtI As clsMDAEleTab, ByRef Frm As System.Windows.Forms.Form)
+    Public Sub Setup(ByRef SelAtI As Object, ByRef Frm As System.Windows.Forms.Form)
         'Fills the strSrchA array from the values in Selat
         'Assume the same number of AvlSel values in selat
 
@@ -101,7 +101,7 @@ Friend Class TitSrch
         ReDim strSrchA(NSrch)
         Dim I As Integer
         For I = 1 To NSrch
-            strSrchA(I) = Selat.Display(Selat.AvlID(I))
+            strSrchA(I) = Selat.Display(Selat.IAvl(I))
         Next I
 
         'Placement of this screen
@@ -125,7 +125,7 @@ Friend Class TitSrch
             ' Compacts in place: ISrchSel is ascending and ISrchSel(I) >= I, so each source slot
             ' is read before it is overwritten. Matches at 2 and 5 give AvlID(1) = old AvlID(2),
             ' AvlID(2) = old AvlID(5) and NAvl 2.
-            Selat.AvlID(I) = Selat.AvlID(ISrchSel(I))
+            Selat.IAvl(I) = Selat.IAvl(ISrchSel(I))
         Next I
         Selat.IFullTable = 0 'Not a full table for good map plotting - may already be 0
         Return

@@ -4,7 +4,7 @@ Imports OleDb
 Imports System.data.SqlClient
 Imports EvroVan
 Imports EvroVan.GSubs
-Imports EvroVan.frmShowStat
+Imports MDA.frmShwStat
 Imports MDAccess
 
 Namespace MDA

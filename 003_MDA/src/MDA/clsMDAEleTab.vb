@@ -90,7 +90,7 @@ Public Class clsMDAEleTab
     Private J As Integer
     Dim tmp As String
 
-    Friend bNameAsked As Boolean = False   ' whether the Name has been asked for
+    Public bNameAsked As Boolean = False   ' whether the Name has been asked for
     Private UName As String
     Public DefaultUName As String   ' default user name
     Public TableNameOnly As String           ' Table Name Without the User Name
@@ -1530,6 +1530,7 @@ Public Class clsMDAEleTab
         Dim CVals(,) As String = {{""}}
         Dim SelTits() As String = {""}
         Dim ITotFlg(0) As Boolean
+        Dim bOK As Boolean
 
         'bEEJustNum is set if there are any numeric values or no start field
         SelTab = GetSelectedTable(True)   'exports all elements if none selected

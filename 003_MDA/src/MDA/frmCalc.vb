@@ -66,7 +66,7 @@ Public Class frmCalc
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ' switch dimensions
-        Selat = SelAts.Item(TabControl1.SelectedIndex + 1)
+        Selat = SelAts.Itm(TabControl1.SelectedIndex + 1)
         LoadCalcs()
     End Sub
 

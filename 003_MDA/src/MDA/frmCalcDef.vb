@@ -997,7 +997,7 @@ Public Class frmCalcDef
         Dim j As Integer = 0
         Dim BEleTab As clsMDAEleTab
 
-        BEleTab = Selats.Item(cmbDim.SelectedIndex + 1)
+        BEleTab = Selats.Itm(cmbDim.SelectedIndex + 1)
         cmbBaseElement.Items.Clear()
         For i = 1 To BEleTab.NElmt
             cmbBaseElement.Items.Add(BEleTab.IDFullTitle(i))
@@ -1018,7 +1018,7 @@ Public Class frmCalcDef
         Dim j As Integer = 0
         Dim BEleTab As clsMDAEleTab
 
-        BEleTab = Selats.Item(cmbPDDim.SelectedIndex + 1)
+        BEleTab = Selats.Itm(cmbPDDim.SelectedIndex + 1)
         cmbPDBaseElement.Items.Clear()
         For i = 1 To BEleTab.NElmt
             cmbPDBaseElement.Items.Add(BEleTab.IDFullTitle(i))
@@ -1092,7 +1092,7 @@ Public Class frmCalcDef
             If TabControl1.TabPages.Contains(tPercentDifference) = False Then TabControl1.TabPages.Add(tPercentDifference)
             If TabControl1.TabPages.Contains(tPercentDiffPreviousPeriod) = False Then TabControl1.TabPages.Add(tPercentDiffPreviousPeriod)
 
-            Selat1 = Selats.Item(Selats.IMeasDim)
+            Selat1 = Selats.Itm(Selats.IMeasDim)
             cmbMeasure.Items.Clear()
             For i = 1 To NEleNonCalcs
                 cmbMeasure.Items.Add(Selat1.IDFullTitle(i))

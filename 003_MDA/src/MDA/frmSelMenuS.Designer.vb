@@ -611,21 +611,21 @@ Partial Class frmSelMenuS
     Public WithEvents cmdOrgiz As System.Windows.Forms.Button
     Public WithEvents chkHier As System.Windows.Forms.CheckBox
     Public WithEvents frmMid As System.Windows.Forms.Panel
-    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Public WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents SearchMenu As System.Windows.Forms.ContextMenu
     Friend WithEvents SearchByName As System.Windows.Forms.MenuItem
     Friend WithEvents SearchByAtt As System.Windows.Forms.MenuItem
     Friend WithEvents lvAvl As System.Windows.Forms.ListView
-    Friend WithEvents lvAvlwTv As System.Windows.Forms.ListView
+    Public WithEvents lvAvlwTv As System.Windows.Forms.ListView
     Friend WithEvents lvSel As System.Windows.Forms.ListView
     Public WithEvents btnOK As System.Windows.Forms.Button
     Public WithEvents btnHelp As System.Windows.Forms.Button
     Public WithEvents btnCancel As System.Windows.Forms.Button
     Public WithEvents frmMain As System.Windows.Forms.GroupBox
     Friend WithEvents TabStrip1 As System.Windows.Forms.TabControl
-    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Public WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Public WithEvents btnExcel As System.Windows.Forms.Button
-    Friend WithEvents HP As System.Windows.Forms.HelpProvider
+    Public WithEvents HP As System.Windows.Forms.HelpProvider
     Public WithEvents btnMDAccess As System.Windows.Forms.Button
     Public WithEvents btnCalc As System.Windows.Forms.Button
 #End Region

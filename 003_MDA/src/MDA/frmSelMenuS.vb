@@ -12,11 +12,11 @@ Namespace MDA
 ''' refer to the table held in Selat, so switching Selat switches which selection every routine
 ''' edits.
 ''' </summary>
-Friend Class frmSelMenuS
+Public Class frmSelMenuS
 Inherits System.Windows.Forms.Form
     Const Lb_SetHorizontalExtent As Short = &H194S
-    Public SelAts As clsMDAEleTabs
-    Public Selat As clsMDAEleTab
+    Public SelAts As Object
+    Public Selat As Object
     Public PNodes As New Collection
     ''' <summary>
     ''' PNodes is keyed by tvAvl node Tag and LVPnodes by lvAvlwTv item Tag. Keys have the form
@@ -219,7 +219,7 @@ Inherits System.Windows.Forms.Form
             Selat.NAvl = Selat.NElmt
             ' The full table is the identity list: position IEle of ISelAvl holds element IEle.
             For IEle = 1 To Selat.NAvl
-                Selat.ISelAvl(IEle) = IEle
+                Selat.IAvl(IEle) = IEle
             Next IEle
             Selat.IFullTable = True
             ' LoadAvl only fills a view that is empty, so the old tree and lists must be cleared
@@ -238,7 +238,7 @@ Inherits System.Windows.Forms.Form
         If Nse Then
             Selat.NAvl = Nse
             For N = 1 To Nse
-                Selat.ISelAvl(N) = Ise(N)
+                Selat.IAvl(N) = Ise(N)
             Next N
             Selat.IFullTable = False
             ClearTree()
@@ -376,7 +376,7 @@ Inherits System.Windows.Forms.Form
                 GetSelAddPos(NewPos)
                 ' Row e.Index maps to position e.Index+1 of ISelAvl, so lvAvl rows must stay in
                 ' ISelAvl order.
-                AddSelection(Selat.ISelAvl(e.Index + 1), NewPos, True)
+                AddSelection(Selat.IAvl(e.Index + 1), NewPos, True)
             ElseIf e.CurrentValue = CheckState.Checked And e.NewValue = CheckState.Unchecked Then
                 ' Rows in both lists carry the tag "ID<element>", which identifies the lvSel row
                 ' to remove.
@@ -976,7 +976,7 @@ Inherits System.Windows.Forms.Form
         Else
             ' Group rows show the group's sort attribute at level ILev. Their keys come from
             ' LVwTVNode_Key, which LoadAvl starts at NElmt+1.
-            lItem = New ListViewItem(Selat.AtDesc(IEleNum, Selat.IAtrSrtP(ILev), 0), 0)
+            lItem = New ListViewItem(CStr(Selat.AtDesc(IEleNum, Selat.IAtrSrtP(ILev), 0)), 0)
             LVwTVNode_Key = LVwTVNode_Key + 1
             lItem.Tag = "ID" & LVwTVNode_Key.ToString
         End If
@@ -1137,10 +1137,10 @@ Inherits System.Windows.Forms.Form
                     MakeLVHeading(Selat.NAtrSrt, lvAvl)
                     Dim lItems(Selat.NAvl - 1) As ListViewItem
                     For ISelAvl = 1 To Selat.NAvl
-                        lItems(ISelAvl - 1) = CreateLVItemforIEle(Selat.ISelAvl(ISelAvl))
+                        lItems(ISelAvl - 1) = CreateLVItemforIEle(Selat.IAvl(ISelAvl))
                         ' Elements already selected start checked; AddLvItemsNoCheck keeps these
                         ' checks from being treated as new picks.
-                        If Selat.IseF(Selat.ISelAvl(ISelAvl)) Then
+                        If Selat.IseF(Selat.IAvl(ISelAvl)) Then
                             lItems(ISelAvl - 1).Checked = True
                         End If
                         ProgressBar1.Value = ISelAvl
@@ -1158,7 +1158,7 @@ Inherits System.Windows.Forms.Form
                     ProgressBarSetup(Selat.NAvl)
                     Dim TmpWdth As Integer
                     For ISelAvl = 1 To Selat.NAvl
-                        Dim temp As String = Selat.Display(Selat.ISelAvl(ISelAvl))
+                        Dim temp As String = Selat.Display(Selat.IAvl(ISelAvl))
                         Title = temp
                         lbAvl.Items.Add(Title)
                         TmpWdth = CInt(tempGraphics.MeasureString(lbAvl.Items(ISelAvl - 1).ToString(), lbAvl.Font).Width)
@@ -1476,8 +1476,8 @@ Inherits System.Windows.Forms.Form
 
                         For N = 1 To Selat.NAvl
 
-                            lItems(N - 1) = CreateLVItemforIEle(Selat.ISelAvl(N))
-                            Selat.AddSel(Selat.ISelAvl(N), N)
+                            lItems(N - 1) = CreateLVItemforIEle(Selat.IAvl(N))
+                            Selat.AddSel(Selat.IAvl(N), N)
                         Next
                         AddLvItemsNoCheck(lvSel, lItems)
 
@@ -1489,8 +1489,8 @@ Inherits System.Windows.Forms.Form
                         lbSel.Items.Clear()
                         Selat.SetZeroSel()
                         For N = 1 To Selat.NAvl
-                            lbSel.Items.Insert(N - 1, Selat.Display(Selat.ISelAvl(N)))
-                            Selat.AddSel(Selat.ISelAvl(N), Nse + 1)
+                            lbSel.Items.Insert(N - 1, Selat.Display(Selat.IAvl(N)))
+                            Selat.AddSel(Selat.IAvl(N), Nse + 1)
                         Next N
                         Nse = Selat.NAvl
                     End If
@@ -1586,7 +1586,7 @@ Inherits System.Windows.Forms.Form
                         End If
                     Else ' Redo the flat checked list
                         For AddCount = 1 To Selat.NAvl
-                            If Not Selat.IseF(Selat.ISelAvl(AddCount)) Then
+                            If Not Selat.IseF(Selat.IAvl(AddCount)) Then
                                 lvAvl.Items(AddCount - 1).Checked = False
                             End If
                         Next
@@ -1628,7 +1628,7 @@ Inherits System.Windows.Forms.Form
                     ' was added.
                     If AvailEleSel(N) Then
                         NCheck = NCheck + 1
-                        I2Add(NCheck) = Selat.ISelAvl(N)
+                        I2Add(NCheck) = Selat.IAvl(N)
 
                     End If
                 Next N
@@ -1933,7 +1933,7 @@ ExitPoint:
     Public Function CreateLVItemforIEle(ByVal IEle As Integer) As ListViewItem
         Dim JJ As Integer
         With Selat
-            CreateLVItemforIEle = New ListViewItem(.GetAtDesc(IEle, .IAtrDspP(1)), 3)
+            CreateLVItemforIEle = New ListViewItem(CStr(.GetAtDesc(IEle, .IAtrDspP(1))), 3)
             CreateLVItemforIEle.Text = .GetAtDesc(IEle, .IAtrDspP(1))
             For JJ = 2 To .NAtrDsp
                 ' Display attribute numbers above NAtFlds are not stored fields; those columns
@@ -2035,7 +2035,7 @@ ExitPoint:
         Else
             If lbAvl.Items.Count > 0 Then
                 For IIA = 1 To Selat.NAvl
-                    Dim temp As String = Selat.Display(Selat.ISelAvl(IIA))
+                    Dim temp As String = Selat.Display(Selat.IAvl(IIA))
 
                 Next IIA
             End If
