@@ -154,8 +154,7 @@ Public Class MDATests
             DBI.strDbFile = Tmp.File("copy.mdb")
             Assert.False(M.DbCopy2NewMDA(DBI, False, 1, Nothing, 0))
             M.DbClose()
-            Assert.Equal(1, Closer.Shown.Count)
-            Assert.StartsWith("MDA Database Build Completed.|", Closer.Shown(0))
+            Assert.Equal("MDA Database Build Completed.", String.Join(" / ", Closer.Shown).Split("|"c)(0))
 
             Dim M2 As MDA.clsMDA = OpenCube(DBI.strDbFile)
             Assert.Equal(2, M2.NElmtA(1))
@@ -166,7 +165,7 @@ Public Class MDATests
             Assert.Equal(Cell(3, 1), Read(M2, 2, 1))
             Assert.Equal(Cell(1, 2), Read(M2, 1, 2))
             M2.DbClose()
-            Assert.Equal(1, Closer.Shown.Count)
+            Assert.Single(Closer.Shown)
         End Using
     End Sub
 

@@ -17,8 +17,28 @@ Namespace OleDb
         ''' <summary>The path as this machine spells it (backslashes become slashes off Windows).</summary>
         Friend Function LocalPath(ByVal p As String) As String
             p = p.Trim().Trim(""""c)
-            If IO.Path.DirectorySeparatorChar = "/"c Then p = p.Replace("\"c, "/"c)
-            Return p
+            If IO.Path.DirectorySeparatorChar <> "/"c Then Return p
+            p = p.Replace("\"c, "/"c)
+            ' Jet finds a file whatever the case of its name (as MONO_IOMAP=all does for .NET's own IO)
+            Dim parts() As String = p.Split("/"c)
+            Dim cur As String = If(p.StartsWith("/"), "/", "")
+            For i As Integer = 0 To parts.Length - 1
+                If parts(i) = "" Then Continue For
+                Dim dir As String = If(cur = "", ".", cur)
+                Dim seg As String = parts(i)
+                If parts(i) <> "." AndAlso parts(i) <> ".." AndAlso IO.Directory.Exists(dir) Then
+                    Dim names As New List(Of String)
+                    For Each e As String In IO.Directory.GetFileSystemEntries(dir)
+                        names.Add(IO.Path.GetFileName(e))
+                    Next
+                    If Not names.Contains(seg) Then
+                        Dim m As String = names.Find(Function(x) String.Equals(x, parts(i), StringComparison.OrdinalIgnoreCase))
+                        If m IsNot Nothing Then seg = m
+                    End If
+                End If
+                cur = If(cur = "", seg, If(cur.EndsWith("/"), cur & seg, cur & "/" & seg))
+            Next
+            Return cur
         End Function
 
         ''' <summary>The folder that stands for the SQL Server (REFSCHED_SQLSERVER_DIR).</summary>
@@ -908,7 +928,6 @@ Namespace OleDb
             While flat.Count > 0 AndAlso flat(flat.Count - 1).IsOp(";")
                 flat.RemoveAt(flat.Count - 1)
             End While
-            flat.RemoveAll(Function(t) t.IsWord("GO"))
             ' USE db [next statement]
             While flat.Count >= 2 AndAlso flat(0).IsWord("USE")
                 cnn.ChangeDatabase(flat(1).Name)

@@ -96,7 +96,9 @@ Namespace OleDb
                 Dim db As String = Key(b, "Database", "Initial Catalog")
                 If provider.StartsWith("MSDAORA") Then db = mSource
                 If db = "" Then db = "master"
-                OpenFile(JetSql.ServerDbFile(db, True), db)
+                Dim f As String = JetSql.ServerDbFile(db, provider.StartsWith("MSDAORA"))
+                If f Is Nothing Then Throw New Exception("Cannot open database """ & db & """ requested by the login. The login failed.")
+                OpenFile(f, db)
             Else
                 If mSource = "" Then Throw New Exception("The connection string has no Data Source.")
                 Dim f As String = JetSql.LocalPath(mSource)
@@ -300,7 +302,10 @@ Namespace OleDb
         Public Overrides Function ExecuteNonQuery() As Integer
             Dim isDdl As Boolean
             Dim c As SqliteCommand = MakeCommand(isDdl)
-            If c Is Nothing Then Return -1
+            If c Is Nothing Then
+                If isDdl Then JetSql.SyncDateTriggers(mCnn.Inner)
+                Return -1
+            End If
             Using c
                 Dim n As Integer = c.ExecuteNonQuery()
                 If isDdl Then
@@ -325,8 +330,14 @@ Namespace OleDb
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim isDdl As Boolean
             Dim c As SqliteCommand = MakeCommand(isDdl)
-            If c Is Nothing Then Return New OleDbDataReader(Nothing)
-            Dim r As OleDbDataReader = New OleDbDataReader(c.ExecuteReader())
+            If c Is Nothing Then
+                If isDdl Then JetSql.SyncDateTriggers(mCnn.Inner)
+                Return New OleDbDataReader(Nothing)
+            End If
+            Dim r As OleDbDataReader
+            Using c
+                r = New OleDbDataReader(c.ExecuteReader())
+            End Using
             If isDdl Then JetSql.SyncDateTriggers(mCnn.Inner)
             Return r
         End Function
