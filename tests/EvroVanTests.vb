@@ -5,6 +5,7 @@ Imports System.IO
 Imports EvroVan
 Imports Xunit
 
+<Collection("EvroVan and MDA")>
 Public Class EvroVanTests
 
     ''' <summary>A workbook whose first sheet (People) is not the first by name.</summary>

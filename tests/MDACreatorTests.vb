@@ -56,7 +56,13 @@ End Class
 ''' </summary>
 Public Class MDACreatorTests
 
+    ''' <summary>Opens an Access file, first making it (as the program does, through ADOX) when missing.</summary>
     Friend Shared Function Jet(file As String) As OleDbConnection
+        If Not IO.File.Exists(file) Then
+            Dim cat As New ADOX.Catalog
+            cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file & ";")
+            cat.ActiveConnection = Nothing
+        End If
         Dim cnn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file & ";")
         cnn.Open()
         Return cnn

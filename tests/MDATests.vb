@@ -8,6 +8,7 @@ Imports Xunit
 ''' The MDA engine's jobs on an Access file: a 2-dimension cube, Product (Apple, Banana, Cherry;
 ''' attribute Color) by Region (North, South), with cell (p, r) = 10 * p + r.
 ''' </summary>
+<Collection("EvroVan and MDA")>
 Public Class MDATests
 
     Private Shared Function Cell(ByVal P As Integer, ByVal R As Integer) As Double
@@ -134,6 +135,38 @@ Public Class MDATests
             Assert.Empty(L)
             C.GetAggElements(M.EleTabs(1), C.Value2, L)
             Assert.Empty(L)
+            M.DbClose()
+            Assert.Empty(Closer.Shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CalculatedElements_ShareAndDivision_UseTheirStoredValues()
+        Using Tmp As New TempFolder, Closer As New MsgBoxCatcher
+            Dim File As String = MakeCube(Tmp, Closer)
+            Dim M As MDA.clsMDA = OpenCube(File)
+            Dim Et As MDA.clsMDAEleTab = M.EleTabs(1)
+            ' Share: element Value1 as a percentage of the same element at element Value3 of
+            ' dimension Value2 (Apple in each Region as % of Apple North).
+            Dim Shr As New MDA.clsCalculation
+            Shr.Title = "Apple % of North"
+            Shr.IType = MDA.CalcType.Share
+            Shr.Value1 = "1" : Shr.Value2 = "2" : Shr.Value3 = "1"
+            Et.Calcs.Add(Shr)
+            ' Division: Apple / Banana in dimension Value1, times the factor Value4.
+            Dim Dv As New MDA.clsCalculation
+            Dv.Title = "Half Apple per Banana"
+            Dv.IType = MDA.CalcType.Division
+            Dv.Value1 = "1" : Dv.Value2 = "1" : Dv.Value3 = "2" : Dv.Value4 = "0.5"
+            Et.Calcs.Add(Dv)
+            Et.PutCalcs(True)
+            M.DbClose()
+
+            M = OpenCube(File)
+            Assert.Equal(Cell(1, 2) / Cell(1, 1) * 100.0, Read(M, 4, 2), 9)
+            Assert.Equal(100.0, Read(M, 4, 1), 9)
+            Assert.Equal(Cell(1, 1) / Cell(2, 1) * 0.5, Read(M, 5, 1), 9)
+            Assert.Equal(Cell(1, 2) / Cell(2, 2) * 0.5, Read(M, 5, 2), 9)
             M.DbClose()
             Assert.Empty(Closer.Shown)
         End Using

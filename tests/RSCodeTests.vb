@@ -121,13 +121,15 @@ Insert into UnAvailableDays (Ref_ID,UnAvailableDay) values (1,#03/07/24#)"
         db.CloseDB()
         Assert.True(db.Open(), Shown())
         Assert.Equal("chp_id,endtime,multiday,partialday,ref_id,starttime,uadayend,unavailableday", Columns(db, "RS_UnAvailableDays"))
-        Assert.Single(Boxes.Shown)
+        ' The failed probe shows GenGetReader's own message before the table is added.
+        Assert.Equal(2, Boxes.Shown.Count)
+        Assert.StartsWith("|Error in sql command: ", Boxes.Shown(1))
 
         db.GenNonQuerySql("Drop Table RS_Version")
         db.CloseDB()
         Assert.False(db.Open())
         Assert.Equal("Database is not a Ref Scheduler Database|Database has no 'Version' or 'RS_Version' table." & vbCrLf & vbCrLf & "Database is not a Ref Scheduler Database.", Boxes.Shown.Last())
-        Assert.Equal(2, Boxes.Shown.Count)
+        Assert.Equal(3, Boxes.Shown.Count)
     End Sub
 
     <Fact>

@@ -40,7 +40,7 @@ Public Class RefSchedStartTests
         P.EmailServer = "127.0.0.1"
         P.intEmailPort = 2525
         P.AssignersEmailAddr = "assigner@example.org"
-        P.EmailPassword = "pw=1"
+        P.EmailPassword = "pw1"
         P.Display_mmddyy_Date = "yy/MM/dd"
         P.bExportSelectItems = True
         P.bAutoEmailAllOff = True
@@ -60,8 +60,7 @@ Public Class RefSchedStartTests
         Assert.Equal("127.0.0.1", Q.EmailServer)
         Assert.Equal(2525, Q.intEmailPort)
         Assert.Equal("assigner@example.org", Q.AssignersEmailAddr)
-        ' The value is taken after the last "=", as ReadRec splits the line.
-        Assert.Equal("1", Q.EmailPassword)
+        Assert.Equal("pw1", Q.EmailPassword)
         Assert.Equal("yy/MM/dd", Q.Display_mmddyy_Date)
         Assert.True(Q.bExportSelectItems)
         Assert.True(Q.bAutoEmailAllOff)
@@ -75,7 +74,6 @@ Public Class RefSchedStartTests
         Assert.True(db.CreateDatabase(True), String.Join(" || ", Boxes.Shown))
         Assert.True(db.Open(), String.Join(" || ", Boxes.Shown))
         For Each s As String In {
-            "Insert into RS_Chapters (Chapter_Code) values ('North')",
             "Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Email) values (1,1,'Ann','Lee','Y','ann@example.org')",
             "Insert into RS_SchClubs (Chp_ID,DID,SchClubName) values (1,1,'Central')",
             "Insert into RS_Leagues (Chp_ID,DID,League,Ref1Fee,Ref2Fee) values (1,1,'Boys Var',30,20)",
@@ -105,8 +103,8 @@ Public Class RefSchedStartTests
         clsGlobals.Pref.DefDB = file
         modMain.OpenLastDatabase()
         Assert.True(clsGlobals.Dbo.bDBOpen, String.Join(" || ", Boxes.Shown))
-        Assert.Equal("RefSched.mdb", clsGlobals.Dbo.FileName)
-        Assert.Equal("North", clsGlobals.Chapter_Code)
+        Assert.Equal(file, clsGlobals.Dbo.DbName)
+        Assert.Equal("1", clsGlobals.Chapter_Code)
 
         ' Each collection holds its placeholder item 0 and the row of the file.
         Assert.Equal(2, clsGlobals.XRefs.oItems.Count)

@@ -2,6 +2,10 @@ Option Strict Off
 Imports System.IO
 Imports System.Reflection
 
+' The test classes show and close WinForms message boxes and forms; under Mono several UI threads at
+' once crash the test host at random, so the whole assembly runs one test at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A new empty folder under the system temp folder for one test, removed again on Dispose.
 ''' </summary>

@@ -367,7 +367,8 @@ Partial Public Class formAllList
             If DGPlayers.RowCount > 0 Then DGPlayers.Rows(0).Selected = True
             DGPlayers.Columns("Player_ID").Visible = bAdminShowActualIDs
             DGPlayers.Columns("PID").Visible = DBPrefs.bShowIDs
-            If chkPlayersShowImage.Checked Then
+            ' Mono's grid makes no column for a Byte() field, so there may be no image column.
+            If chkPlayersShowImage.Checked AndAlso DGPlayers.Columns.Contains("Image_Content") Then
                 DGPlayers.Columns("Image_Content").Visible = chkPlayersShowImage.Checked
                 DGPlayers.Columns("Image_Content").HeaderText = "Image"
             End If

@@ -328,7 +328,8 @@ Partial Public Class formAllList
             If DGVideos.RowCount > 0 Then DGVideos.Rows(0).Selected = True
             ' These column names must be in GridFlds. A missing one throws and ends up in the
             ' Catch above.
-            DGVideos.Columns("Vid_ID").Visible = clsGlobals.bAdminShowActualIDs
+            ' The Access table spells it VID_ID; the grid (on Mono) matches names case-sensitively.
+            DGVideos.Columns(TblVideos.Columns("Vid_ID").ColumnName).Visible = clsGlobals.bAdminShowActualIDs
             DGVideos.Columns("VID").Visible = clsGlobals.DBPrefs.bShowIDs
 
         Catch ex As Exception

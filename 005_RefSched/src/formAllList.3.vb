@@ -265,7 +265,8 @@ Partial Public Class formAllList
             ' Column lookups by name throw if a column is absent; the Catch below reports it.
             DGRefs.Columns("Ref_ID").Visible = bAdminShowActualIDs
             DGRefs.Columns("RID").Visible = DBPrefs.bShowIDs
-            If chkShowImage.Checked Then
+            ' Mono's grid makes no column for a Byte() field, so there may be no image column.
+            If chkShowImage.Checked AndAlso DGRefs.Columns.Contains("Image_Content") Then
                 DGRefs.Columns("Image_Content").Visible = chkShowImage.Checked
                 DGRefs.Columns("Image_Content").HeaderText = "Image"
             End If

@@ -399,6 +399,8 @@ Partial Public Class formMain
     End Sub
 
     Private Sub formMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' F1 on the main window goes through the form's HelpProvider (HP, ShowHelp set in the
+        ' designer), which needs the help file's real place.
         HP.HelpNamespace = HelpFile
         LabelDatabase()
         pnlDate.Text = Now.ToString(Pref.Display_mmddyy_Date)
@@ -415,11 +417,6 @@ Partial Public Class formMain
         ' The list window and the add/edit forms only hide themselves until gClosing is set.
         gClosing = True
         Pref.Write()
-    End Sub
-
-    Private Sub formMain_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
-        ' KeyPreview is on, so the main window sees the keys first. F1 itself is no KeyPress; the
-        ' form's HelpProvider (HP, HelpNamespace set in Load) shows the help for it.
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick

@@ -37,10 +37,11 @@ Public Module modMain
 
         If Pref.DefDBType = "SS" Then
             ' Only the server and database are kept in the preferences, so the reopen uses
-            ' Windows authentication, as CreateDatabase does for a new Sql Server database.
+            ' Windows authentication, as formSSLogin sets it up.
             Dbo.bIsDbSqlServer = True
             Dbo.SSServer = Pref.DefSSServer
             Dbo.strCnn = "Provider=SQLOLEDB;Server=" & Pref.DefSSServer & ";Integrated security=SSPI;database=" & Pref.DefDB
+            Dbo.strSSCnn = "Server=" & Pref.DefSSServer & ";Initial Catalog=" & Pref.DefDB & ";Integrated Security=SSPI;"
         Else
             If Not IO.File.Exists(Pref.DefDB) Then Exit Sub
             Dbo.bIsDbSqlServer = False

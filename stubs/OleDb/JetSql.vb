@@ -182,11 +182,13 @@ Namespace OleDb
         Private mRegistered As Boolean
 
         Friend Sub RegisterFunctions()
-            If mRegistered Then Return
-            mRegistered = True
-            For Each t As Type In {GetType(FnPlus), GetType(FnFormat), GetType(FnCStr), GetType(FnCDate), GetType(FnConvert), GetType(FnDate)}
-                SqliteFunction.RegisterFunction(t)
-            Next
+            SyncLock GetType(JetSql)
+                If mRegistered Then Return
+                mRegistered = True
+                For Each t As Type In {GetType(FnPlus), GetType(FnFormat), GetType(FnCStr), GetType(FnConvert), GetType(FnDate)}
+                    SqliteFunction.RegisterFunction(t)
+                Next
+            End SyncLock
         End Sub
 
         ''' <summary>Jet's and T-SQL's +: numbers add, text joins, Null stays Null.</summary>
@@ -307,21 +309,8 @@ Namespace OleDb
             End Function
         End Class
 
-        <SqliteFunction(Name:="jetcdate", Arguments:=1, FuncType:=FunctionType.Scalar)>
-        Friend Class FnCDate
-            Inherits SqliteFunction
-            Public Overrides Function Invoke(ByVal args() As Object) As Object
-                Try
-                    Dim d As Object = ArgDate(args(0), False)
-                    If TypeOf d Is DBNull Then Return d
-                    Return IsoText(CDate(d))
-                Catch ex As Exception
-                    Return New Exception("Data type mismatch in criteria expression.")
-                End Try
-            End Function
-        End Class
-
-        ''' <summary>The value written into a DATETIME column (by the triggers SyncDateTriggers makes).</summary>
+        ''' <summary>Jet's CDate, and the value written into a DATETIME column (by the triggers that
+        ''' SyncDateTriggers makes): a date as ISO text.</summary>
         <SqliteFunction(Name:="jetdate", Arguments:=1, FuncType:=FunctionType.Scalar)>
         Friend Class FnDate
             Inherits SqliteFunction
@@ -392,15 +381,22 @@ Namespace OleDb
                     End While
                 End Using
             End Using
+            Dim want As New List(Of String())
             For Each t As String In tables
                 For Each col As String() In TableColumns(cnn, t)
-                    If DeclaredType(col(1)) IsNot GetType(Date) Then Continue For
-                    Dim n As String = "jetdt_" & t & "_" & col(0)
-                    If have.Contains(n & "_i") Then Continue For
-                    Dim body As String = " WHEN NEW." & Q(col(0)) & " IS NOT NULL BEGIN UPDATE " & Q(t) & " SET " & Q(col(0)) & " = jetdate(NEW." & Q(col(0)) & ") WHERE rowid = NEW.rowid; END"
-                    Exec(cnn, "CREATE TRIGGER " & Q(n & "_i") & " AFTER INSERT ON " & Q(t) & body)
-                    Exec(cnn, "CREATE TRIGGER " & Q(n & "_u") & " AFTER UPDATE OF " & Q(col(0)) & " ON " & Q(t) & body)
+                    If DeclaredType(col(1)) Is GetType(Date) Then want.Add({t, col(0), "jetdt_" & t & "_" & col(0)})
                 Next
+            Next
+            ' triggers left under old names by a renamed table or column go
+            For Each n As String In have
+                If n.StartsWith("jetdt_") AndAlso Not want.Exists(Function(w) String.Equals(n, w(2) & "_i", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(n, w(2) & "_u", StringComparison.OrdinalIgnoreCase)) Then Exec(cnn, "DROP TRIGGER " & Q(n))
+            Next
+            For Each w As String() In want
+                Dim t As String = w(0), col As String = w(1), n As String = w(2)
+                If have.Contains(n & "_i") Then Continue For
+                Dim body As String = " WHEN NEW." & Q(col) & " IS NOT NULL BEGIN UPDATE " & Q(t) & " SET " & Q(col) & " = jetdate(NEW." & Q(col) & ") WHERE rowid = NEW.rowid; END"
+                Exec(cnn, "CREATE TRIGGER " & Q(n & "_i") & " AFTER INSERT ON " & Q(t) & body)
+                Exec(cnn, "CREATE TRIGGER " & Q(n & "_u") & " AFTER UPDATE OF " & Q(col) & " ON " & Q(t) & body)
             Next
         End Sub
 
@@ -693,7 +689,7 @@ Namespace OleDb
                             l(i) = cs
                         Case "format$", "format" : t.Text = "jetformat"
                         Case "cstr" : t.Text = "jetcstr"
-                        Case "cdate" : t.Text = "jetcdate"
+                        Case "cdate" : t.Text = "jetdate"
                         Case "lcase" : t.Text = "lower"
                         Case "ucase" : t.Text = "upper"
                         Case "len" : t.Text = "length"
@@ -936,7 +932,7 @@ Namespace OleDb
                 If flat.Count > 0 AndAlso flat(0).IsOp(";") Then flat.RemoveAt(0)
             End While
             If flat.Count = 0 Then Return Nothing
-            If cnn.IsExcel Then ExcelNames(flat, db)
+            If cnn.IsExcel Then ExcelNames(flat)
             If cnn.IsTSql Then Catalogs(flat, cnn)
             For i As Integer = flat.Count - 2 To 0 Step -1
                 ' the dbo. schema prefix
@@ -1111,7 +1107,7 @@ Namespace OleDb
         ' ---------------------------------------------------------------- Excel
 
         ''' <summary>['Sheet1'], [Sheet1$], Sheet1$ name the sheet's table.</summary>
-        Private Sub ExcelNames(ByVal flat As List(Of Tok), ByVal db As SqliteConnection)
+        Private Sub ExcelNames(ByVal flat As List(Of Tok))
             For Each t As Tok In flat
                 If t.Kind <> TK.Word OrElse Not t.Text.StartsWith("[") Then Continue For
                 Dim n As String = t.Name.Trim("'"c)

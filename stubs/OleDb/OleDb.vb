@@ -78,33 +78,42 @@ Namespace OleDb
         Public Overrides Sub Open()
             If mState = ConnectionState.Open Then Throw New InvalidOperationException("The connection is already open.")
             JetSql.RegisterFunctions()
-            Dim b As New DbConnectionStringBuilder()
-            b.ConnectionString = mCnnStr
-            Dim provider As String = Key(b, "Provider").ToUpperInvariant()
-            Dim ext As String = Key(b, "Extended Properties")
-            mSource = Key(b, "Data Source", "Server", "Address", "Addr")
-            If ext.ToUpperInvariant().Contains("EXCEL") Then
-                IsExcel = True
-                Dim f As String = JetSql.LocalPath(mSource)
-                If Not IO.File.Exists(f) Then Throw New Exception("Could not find file '" & mSource & "'.")
-                Inner = New SqliteConnection("Data Source=:memory:;Version=3")
-                Inner.Open()
-                JetSql.LoadWorkbook(Inner, f)
-                mDatabase = IO.Path.GetFileNameWithoutExtension(f)
-            ElseIf provider.StartsWith("SQLOLEDB") OrElse provider.StartsWith("MSDAORA") OrElse (provider = "" AndAlso Key(b, "Server", "Address", "Addr", "Database", "Initial Catalog") <> "") Then
-                IsTSql = True
-                Dim db As String = Key(b, "Database", "Initial Catalog")
-                If provider.StartsWith("MSDAORA") Then db = mSource
-                If db = "" Then db = "master"
-                Dim f As String = JetSql.ServerDbFile(db, provider.StartsWith("MSDAORA"))
-                If f Is Nothing Then Throw New Exception("Cannot open database """ & db & """ requested by the login. The login failed.")
-                OpenFile(f, db)
-            Else
-                If mSource = "" Then Throw New Exception("The connection string has no Data Source.")
-                Dim f As String = JetSql.LocalPath(mSource)
-                If Not IO.File.Exists(f) Then Throw New Exception("Could not find file '" & mSource & "'.")
-                OpenFile(f, IO.Path.GetFileNameWithoutExtension(f))
-            End If
+            IsTSql = False
+            IsExcel = False
+            Try
+                Dim b As New DbConnectionStringBuilder()
+                b.ConnectionString = mCnnStr
+                Dim provider As String = Key(b, "Provider").ToUpperInvariant()
+                Dim ext As String = Key(b, "Extended Properties")
+                mSource = Key(b, "Data Source", "Server", "Address", "Addr")
+                If ext.ToUpperInvariant().Contains("EXCEL") Then
+                    IsExcel = True
+                    Dim f As String = JetSql.LocalPath(mSource)
+                    If Not IO.File.Exists(f) Then Throw New Exception("Could not find file '" & mSource & "'.")
+                    Inner = New SqliteConnection("Data Source=:memory:;Version=3")
+                    Inner.Open()
+                    JetSql.LoadWorkbook(Inner, f)
+                    mDatabase = IO.Path.GetFileNameWithoutExtension(f)
+                ElseIf provider.StartsWith("SQLOLEDB") OrElse provider.StartsWith("MSDAORA") OrElse (provider = "" AndAlso Key(b, "Server", "Address", "Addr", "Database", "Initial Catalog") <> "") Then
+                    IsTSql = True
+                    Dim db As String = Key(b, "Database", "Initial Catalog")
+                    If provider.StartsWith("MSDAORA") Then db = mSource
+                    If db = "" Then db = "master"
+                    Dim f As String = JetSql.ServerDbFile(db, provider.StartsWith("MSDAORA"))
+                    If f Is Nothing Then Throw New Exception("Cannot open database """ & db & """ requested by the login. The login failed.")
+                    OpenFile(f, db)
+                Else
+                    If mSource = "" Then Throw New Exception("The connection string has no Data Source.")
+                    Dim f As String = JetSql.LocalPath(mSource)
+                    If Not IO.File.Exists(f) Then Throw New Exception("Could not find file '" & mSource & "'.")
+                    OpenFile(f, IO.Path.GetFileNameWithoutExtension(f))
+                End If
+            Catch ex As Exception
+                If Inner IsNot Nothing Then Inner.Dispose()
+                Inner = Nothing
+                If TypeOf ex Is SqliteException AndAlso ex.Message.Contains("not a database") Then Throw New Exception("Unrecognized database format '" & mSource & "'.", ex)
+                Throw
+            End Try
             mState = ConnectionState.Open
         End Sub
 

@@ -307,6 +307,8 @@ Public Class clsDatabase
     Dim I, J As Integer
     Dim Atrs() As String
 
+    ' The parameter hides the field, which callers read after a Create (NumTable.Insert(.., DB2.NDim, ..)).
+    Me.NDim = NDim
     ReDim DimTables(NDim)
 
     Dim sdResult As DialogResult
