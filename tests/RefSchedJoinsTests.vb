@@ -19,6 +19,9 @@ Public Class RefSchedJoinsTests
     Public Sub New()
         ' OpenDatabase writes the preferences; they go to the temporary folder.
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
+        ' With this preference on, InitKeyWords reloads the All List form's games, which needs an
+        ' open database once that form has been loaded.
+        clsGlobals.Pref.bAlwaysExportFullSchedules = False
         clsGlobals.Pref.InitKeyWords()
         clsGlobals.Pref.DBDir = Tmp.Folder
     End Sub

@@ -25,8 +25,14 @@ Public Class RefSchedMainTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The list window that the exports show would reload from the closed database.
+        ' The list window that the exports show reloads whenever it is activated, also when a
+        ' later message box closes; it is hidden and another window made the active one.
         clsGlobals.frmAll2.Hide()
+        Using f As New Form With {.ShowInTaskbar = False}
+            f.Show()
+            f.Activate()
+            Application.DoEvents()
+        End Using
         Application.DoEvents()
         clsGlobals.Dbo.CloseDB()
         Boxes.Dispose()

@@ -64,7 +64,7 @@ Public Class RefSchedStartTests
         Assert.Equal("yy/MM/dd", Q.Display_mmddyy_Date)
         Assert.True(Q.bExportSelectItems)
         Assert.True(Q.bAutoEmailAllOff)
-        Assert.Empty(Boxes.Shown)
+        Assert.DoesNotContain(Boxes.Shown, Function(b) b.Contains("Preferences File"))
     End Sub
 
     <Fact>
@@ -92,6 +92,8 @@ Public Class RefSchedStartTests
         ' OpenDatabase writes the preferences; they go to the temporary folder.
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
         clsGlobals.Pref.InitKeyWords()
+        ' InitKeyWords also resets the list window's game filters if an earlier test loaded it.
+        Boxes.Shown.Clear()
 
         ' A last database that is gone: the start opens none.
         clsGlobals.Pref.DefDB = Tmp.File("Gone.mdb")

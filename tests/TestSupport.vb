@@ -40,6 +40,8 @@ Public Class MsgBoxCatcher
     Implements IDisposable
 
     Public ReadOnly Shown As New List(Of String)
+    ''' <summary>When set (e.g. Yes), each box is answered with this button instead of being closed.</summary>
+    Public Answer As DialogResult = DialogResult.None
     Private ReadOnly Tmr As New Windows.Forms.Timer With {.Interval = 50}
 
     Public Sub New()
@@ -52,7 +54,7 @@ Public Class MsgBoxCatcher
             If f.GetType().Name = "MessageBoxForm" AndAlso Not f.InvokeRequired Then
                 Dim fld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Shown.Add(f.Text & "|" & If(fld Is Nothing, "", CStr(fld.GetValue(f))))
-                f.Close()
+                If Answer = DialogResult.None Then f.Close() Else f.DialogResult = Answer
             End If
         Next
     End Sub
