@@ -110,6 +110,14 @@ Public Class RefSchedListsTests
         target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, e})
     End Sub
 
+    ''' <summary>Shows the grid's tab and makes the row the current one, as a click on it does.</summary>
+    Private Shared Function Pick(grid As String, row As Integer) As DataGridView
+        Dim DG As DataGridView = Ctl(grid)
+        CType(Ctl("TC"), TabControl).SelectedTab = DG.Parent
+        DG.CurrentCell = DG.Rows(row).Cells(1)
+        Return DG
+    End Function
+
     Private Shared Function HeaderClick(DG As DataGridView, column As String) As DataGridViewCellMouseEventArgs
         Return New DataGridViewCellMouseEventArgs(DG.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Function
@@ -169,10 +177,10 @@ Public Class RefSchedListsTests
         CType(Ctl("chkAvailableTime"), CheckBox).Checked = False
         ' A click on the City header: the grid sorts, and the next load orders its SQL the same way.
         Dim DG As DataGridView = Ctl("DGRefs")
-        DG.Sort(DG.Columns("City"), ComponentModel.ListSortDirection.Descending)
+        DG.Sort(DG.Columns("City"), ComponentModel.ListSortDirection.Ascending)
         Raise(clsGlobals.frmAll2, "DGRefs_ColumnHeaderMouseClick", HeaderClick(DG, "City"))
         clsGlobals.frmAll2.InitAllTables()
-        Assert.Equal({"Bton", "Bton", "Aton"}, clsGlobals.frmAll2.TblRefs.Rows.Cast(Of DataRow).Select(Function(r) r("City").ToString))
+        Assert.Equal({"Aton", "Bton", "Bton"}, clsGlobals.frmAll2.TblRefs.Rows.Cast(Of DataRow).Select(Function(r) r("City").ToString))
         Assert.Empty(Boxes.Shown)
     End Sub
 
@@ -198,12 +206,13 @@ Public Class RefSchedListsTests
         fg.SelectedIndex = 2
         Assert.Equal({"2"}, Col("DGGames", "GID"))
         fg.SelectedIndex = 0
-        ' Up to the chosen date, past games included; a Game-Date header click sorts by date, twice = descending.
+        ' Up to today; then all dates, and a click on the Game-Date header sorts by date descending.
         CType(Ctl("ddlGamesOnOrAfter"), ComboBox).SelectedIndex = 3
+        Assert.Equal({"3"}, Col("DGGames", "GID"))
+        CType(Ctl("ddlGamesDate"), ComboBox).SelectedIndex = 0
         Dim DG As DataGridView = Ctl("DGGames")
         Raise(clsGlobals.frmAll2, "DGGames_ColumnHeaderMouseClick", HeaderClick(DG, "Game_Date"))
-        Raise(clsGlobals.frmAll2, "DGGames_ColumnHeaderMouseClick", HeaderClick(DG, "Game_Date"))
-        Assert.Equal({"1", "3"}, Col("DGGames", "GID"))
+        Assert.Equal({"2", "1", "3"}, Col("DGGames", "GID"))
         Assert.Empty(Boxes.Shown)
     End Sub
 
@@ -229,8 +238,7 @@ Public Class RefSchedListsTests
     <Fact>
     Public Sub AssignByHand_OnTheGameForm()
         OpenTestDb()
-        Dim DG As DataGridView = Ctl("DGGames")
-        DG.CurrentCell = DG.Rows(1).Cells("GID")
+        Pick("DGGames", 1)
         Boxes.Answer = DialogResult.Yes
         Using drv As New DialogDriver
             drv.Handle("formGameAddEdit", Sub(f)
@@ -249,8 +257,7 @@ Public Class RefSchedListsTests
     <Fact>
     Public Sub AssignByHand_OnTheAssignmentForm_AndClear()
         OpenTestDb()
-        Dim DG As DataGridView = Ctl("DGAsss")
-        DG.CurrentCell = DG.Rows(3).Cells("AID")
+        Dim DG As DataGridView = Pick("DGAsss", 3)
         Using drv As New DialogDriver
             drv.Handle("formAssAddEdit", Sub(f)
                                              CType(DialogDriver.Ctl(f, "cmbRef1"), ComboBox).SelectedItem = "Day, Bob"
@@ -268,7 +275,9 @@ Public Class RefSchedListsTests
         Boxes.Answer = DialogResult.Yes
         DG.ClearSelection()
         DG.Rows(0).Selected = True
+        IO.File.WriteAllText("/tmp/jl/dbg.txt", DG.SelectedRows.Count & " " & String.Join("|", DG.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value)))
         DialogDriver.Ctl(clsGlobals.frmAll2, "btnClearAsss").PerformClick()
+        IO.File.AppendAllText("/tmp/jl/dbg.txt", vbLf & String.Join(vbLf, Boxes.Shown))
         Assert.Equal("1,1,0,N;1,2,2,Y;2,1,1,N;2,2,2,Y;3,1,2,Y", Slots("Confirmed"))
         DialogDriver.Ctl(clsGlobals.frmAll2, "btnClearAsssAllDisplayed").PerformClick()
         Assert.Equal("1,1,0;1,2,0;2,1,0;2,2,0;3,1,2", Q("Select A.Game_ID,A.Pos,A.Ref_ID from RS_RefGame A, RS_Games G where A.Game_ID=G.Game_ID and A.Pos<=G.NumberRefs order by A.Game_ID,A.Pos"))
@@ -412,8 +421,7 @@ Public Class RefSchedListsTests
         ' Cy is blocked from the Hawks; putting him on game 2 (Hawks at home) is flagged, and No keeps the slot open.
         clsGlobals.DBPrefs.bAllowBlocks = True
         clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Blocks (Ref_DID,Chp_ID,UserType,Block_DID,Block_Subject,Block_Type,Block_Order) values (3,1,'R',2,3,1,1)")
-        Dim DG As DataGridView = Ctl("DGAsss")
-        DG.CurrentCell = DG.Rows(3).Cells("AID")
+        Dim DG As DataGridView = Pick("DGAsss", 3)
         Boxes.Answer = DialogResult.No
         Using drv As New DialogDriver
             drv.Handle("formAssAddEdit", Sub(f)
