@@ -138,12 +138,13 @@ Public Class ETTests
             End Try
             Assert.Empty(boxes.Shown)
 
-            ' Detail rows, a total per (Ref, Paid) and per Ref, a blank row after each closed group.
+            ' Detail rows, a total per (Ref, Paid) and per Ref, a blank row after each closed group
+            ' (Excel takes the written "20.00" as the number 20).
             Using xl As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & tmp.File("Assignments_Report.xlsx") & ";Extended Properties=""Excel 12.0;HDR=YES;""")
                 xl.Open()
-                Assert.Equal({"Adams, A|N|G1|Confirmed|20.00", "Adams, A|N|||20.00", "||||",
-                              "Adams, A|Y|G2|Confirmed|25.00", "Adams, A|Y|G3|Confirmed|30.00", "Adams, A|Y|||55.00", "Adams, A||||75.00", "||||",
-                              "Baker, B|N|G4|Open|15.00", "Baker, B|N|||15.00", "Baker, B||||15.00"},
+                Assert.Equal({"Adams, A|N|G1|Confirmed|20", "Adams, A|N|||20", "||||",
+                              "Adams, A|Y|G2|Confirmed|25", "Adams, A|Y|G3|Confirmed|30", "Adams, A|Y|||55", "Adams, A||||75", "||||",
+                              "Baker, B|N|G4|Open|15", "Baker, B|N|||15", "Baker, B||||15"},
                              MDACreatorTests.Rows(xl, "Select Ref, Paid, GameTitle, Status, Fee From [Assignments_Report$]").Take(11))
             End Using
         End Using

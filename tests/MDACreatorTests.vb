@@ -32,12 +32,16 @@ Friend Class DialogDriver
 
     Private Sub Drive(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso Not f.InvokeRequired AndAlso Not Done.Contains(f) AndAlso Acts.ContainsKey(f.GetType().Name) Then
+            Dim name = f.GetType().Name
+            If f.Visible AndAlso Not f.InvokeRequired AndAlso Not Done.Contains(f) AndAlso name <> "MessageBoxForm" AndAlso (Acts.ContainsKey(name) OrElse f.Modal) Then
                 Done.Add(f)
                 Try
-                    Acts(f.GetType().Name)(f)
+                    If Not Acts.ContainsKey(name) Then Throw New Exception("unexpected dialog")
+                    Acts(name)(f)
                 Catch ex As Exception
-                    Errors.Add(f.GetType().Name & ": " & ex.ToString())
+                    ' A modal dialog the test does not expect is closed, so the job cannot hang on it;
+                    ' windows shown modeless (status, list windows) are left alone.
+                    Errors.Add(name & ": " & ex.ToString())
                     f.Close()
                 End Try
             End If
@@ -109,10 +113,18 @@ Public Class MDACreatorTests
                 Next
             End Using
 
-            ' Job 1: the stored query of the source descriptor gives the builder's table.
+            ' Job 1: with no stored query the SQL dialog opens on the file's table list; the user's
+            ' query gives the builder's table.
             Dim b = NewBuilder()
-            Dim dbi As New clsDBAccessInfo With {.IDatabaseType = 1, .strDbFile = src, .strDefQuery = "Select * From Sales Where Qty > 0"}
+            Dim dbi As New clsDBAccessInfo With {.IDatabaseType = 1, .strDbFile = src}
+            Dim tables As String = ""
+            drv.Handle("frmCreateTableFromSql", Sub(f)
+                                                    tables = String.Join(",", CType(DialogDriver.Ctl(f, "cmbTable"), ComboBox).Items.Cast(Of Object))
+                                                    DialogDriver.Ctl(f, "txtSql").Text = "Select * From Sales Where Qty > 0"
+                                                    DialogDriver.Ctl(f, "btnOK").PerformClick()
+                                                End Sub)
             Assert.True(b.SetCreateTableForms(dbi))
+            Assert.Equal("Sales", tables)
             Assert.Equal(5, b.DataTbl.Rows.Count)
 
             ' Job 2: the builder dialog picks two dimensions, two measures and all qualifying attributes.

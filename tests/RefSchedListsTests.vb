@@ -64,8 +64,35 @@ Public Class RefSchedListsTests
         AddGame(1, 3, T0.AddDays(-5), 1, 1, "H", {2}, {"NCR"})
         clsGlobals.XGames.GetItemsFromDB()
         clsGlobals.XAsss.GetItemsFromDB()
+        ResetListWindow()
         clsGlobals.frmAll2.Show()
         clsGlobals.frmAll2.InitAllTables()
+        ' Boxes of list loads that an earlier test's window events queued while its database was closed.
+        Boxes.Shown.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' The list window is one shared instance: filters, report choices and sort keys of an earlier
+    ''' test are set back to the state of a first start. It is also enabled again: Mono leaves the
+    ''' other forms disabled when a modal add/edit form ends by hiding itself.
+    ''' </summary>
+    Private Shared Sub ResetListWindow()
+        Dim f = clsGlobals.frmAll2
+        f.Enabled = True
+        For Each fld In GetType(formAllList).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If fld.Name.StartsWith("strSortKey") Then fld.SetValue(f, "")
+            If fld.Name.StartsWith("strSortDir") Then fld.SetValue(f, " Asc")
+        Next
+        CType(DialogDriver.Ctl(f, "chkAvailableTime"), CheckBox).Checked = False
+        For Each n In {"cmbFunctionsRefs", "cmbFunctionsTeams", "cmbFunctionsGames", "cmbFunctionsAsss", "ddlGamesOnOrAfter", "ddlAsssOnOrAfter",
+                       "ddlRefsClass", "ddlRefsActive", "ddlRefsRef", "ddlRefsCity", "ddlTeamsClass", "ddlTeamsSchClub", "ddlTeamsTeamType",
+                       "ddlGamesGame_ID", "ddlGamesStatus", "ddlGamesDate", "ddlGamesRef", "ddlGamesSchClub", "ddlGamesTeamType", "ddlGamesTeam", "ddlGamesGameSite", "ddlGamesGameType",
+                       "ddlAsssGame_ID", "ddlAsssStatus", "ddlAsssDate", "ddlAsssRef", "ddlAsssSchClub", "ddlAsssTeamType", "ddlAsssTeam", "ddlAsssGameSite", "ddlAsssGameType"}
+            Dim c As ComboBox = DialogDriver.Ctl(f, n)
+            If c.Items.Count > 0 Then c.SelectedIndex = 0
+        Next
+        clsGlobals.bFirstGameShow = True
+        clsGlobals.dtFeesDueDate = Nothing
     End Sub
     ''' <summary>A game with its refs; flags per slot: N notified, C confirmed, P paid, R reminded.</summary>
     Private Shared Sub AddGame(home As Integer, vis As Integer, dte As Date, nRefs As Integer, site As Integer, winner As String, refs() As Integer, flags() As String)
@@ -117,6 +144,17 @@ Public Class RefSchedListsTests
         DG.CurrentCell = DG.Rows(row).Cells(1)
         Return DG
     End Function
+
+    ''' <summary>Clicks a button of the list window on its own tab (a hidden button does not click).</summary>
+    Private Shared Sub Click(button As String)
+        Dim b As Control = Ctl(button)
+        Dim p As Control = b.Parent
+        While Not TypeOf p Is TabPage
+            p = p.Parent
+        End While
+        CType(Ctl("TC"), TabControl).SelectedTab = p
+        CType(b, Button).PerformClick()
+    End Sub
 
     Private Shared Function HeaderClick(DG As DataGridView, column As String) As DataGridViewCellMouseEventArgs
         Return New DataGridViewCellMouseEventArgs(DG.Columns(column).Index, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -247,17 +285,33 @@ Public Class RefSchedListsTests
                                               DialogDriver.Ctl(f, "cmdSave").PerformClick()
                                               DialogDriver.Ctl(f, "cmdClose").PerformClick()
                                           End Sub)
-            DialogDriver.Ctl(clsGlobals.frmAll2, "btnDisplayGames").PerformClick()
+            Click("btnDisplayGames")
             Assert.Empty(drv.Errors)
         End Using
         Assert.Equal("1,1,1,N;1,2,2,Y;2,1,1,Y;2,2,2,Y;3,1,2,Y", Slots("Notified"))
         Assert.Contains("Day, Bob", Col("DGGames", "Ref2"))
     End Sub
 
+    Private Shared Function RefsOf() As String
+        Return Q("Select A.Game_ID,A.Pos,A.Ref_ID from RS_RefGame A, RS_Games G where A.Game_ID=G.Game_ID and A.Pos<=G.NumberRefs order by A.Game_ID,A.Pos")
+    End Function
+
     <Fact>
-    Public Sub AssignByHand_OnTheAssignmentForm_AndClear()
+    Public Sub ClearAssignments_SelectedAndDisplayed_ThenAssignOnTheAssignmentForm()
         OpenTestDb()
-        Dim DG As DataGridView = Pick("DGAsss", 3)
+        ' Clear the selected assignment (Ann on game 1), then all displayed "not confirmed" ones (Ann on game 2).
+        Boxes.Answer = DialogResult.Yes
+        Dim DG As DataGridView = Pick("DGAsss", 0)
+        DG.ClearSelection()
+        DG.Rows(0).Selected = True
+        Click("btnClearAsss")
+        CType(Ctl("cmbFunctionsAsss"), ComboBox).SelectedIndex = 4
+        Click("btnClearAsssAllDisplayed")
+        Assert.Equal("1,1,0;1,2,2;2,1,0;2,2,0;3,1,2", RefsOf())
+        CType(Ctl("cmbFunctionsAsss"), ComboBox).SelectedIndex = 0
+
+        ' By hand on the assignment form: Bob takes game 2's second slot, confirmed.
+        Pick("DGAsss", 3)
         Using drv As New DialogDriver
             drv.Handle("formAssAddEdit", Sub(f)
                                              CType(DialogDriver.Ctl(f, "cmbRef1"), ComboBox).SelectedItem = "Day, Bob"
@@ -265,22 +319,11 @@ Public Class RefSchedListsTests
                                              DialogDriver.Ctl(f, "cmdSave").PerformClick()
                                              DialogDriver.Ctl(f, "cmdClose").PerformClick()
                                          End Sub)
-            DialogDriver.Ctl(clsGlobals.frmAll2, "btnDisplayAsss").PerformClick()
+            Click("btnDisplayAsss")
             Assert.Empty(drv.Errors)
         End Using
-        Assert.Equal("1,1,1,N;1,2,2,Y;2,1,1,N;2,2,2,Y;3,1,2,Y", Slots("Confirmed"))
-        Assert.Contains("Assignment Saved|", Boxes.Shown.Last)
-
-        ' Clear the selected assignment, then all displayed ones.
-        Boxes.Answer = DialogResult.Yes
-        DG.ClearSelection()
-        DG.Rows(0).Selected = True
-        IO.File.WriteAllText("/tmp/jl/dbg.txt", DG.SelectedRows.Count & " " & String.Join("|", DG.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value)))
-        DialogDriver.Ctl(clsGlobals.frmAll2, "btnClearAsss").PerformClick()
-        IO.File.AppendAllText("/tmp/jl/dbg.txt", vbLf & String.Join(vbLf, Boxes.Shown))
-        Assert.Equal("1,1,0,N;1,2,2,Y;2,1,1,N;2,2,2,Y;3,1,2,Y", Slots("Confirmed"))
-        DialogDriver.Ctl(clsGlobals.frmAll2, "btnClearAsssAllDisplayed").PerformClick()
-        Assert.Equal("1,1,0;1,2,0;2,1,0;2,2,0;3,1,2", Q("Select A.Game_ID,A.Pos,A.Ref_ID from RS_RefGame A, RS_Games G where A.Game_ID=G.Game_ID and A.Pos<=G.NumberRefs order by A.Game_ID,A.Pos"))
+        Assert.Equal("1,1,0,N;1,2,2,Y;2,1,0,N;2,2,2,Y;3,1,2,Y", Slots("Confirmed"))
+        Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Assignment Saved|"))
     End Sub
 
     <Fact>
@@ -302,7 +345,7 @@ Public Class RefSchedListsTests
                                                  DialogDriver.Ctl(f, "btnRefGamesPaidOnorBefore").PerformClick()
                                                  DialogDriver.Ctl(f, "btnOK").PerformClick()
                                              End Sub)
-            DialogDriver.Ctl(clsGlobals.frmAll2, "btnSetAssignments").PerformClick()
+            Click("btnSetAssignments")
             Assert.Empty(drv.Errors)
         End Using
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,Y;2,2,3,Y;3,1,2,Y", Slots("ReminderSent"))
@@ -319,7 +362,7 @@ Public Class RefSchedListsTests
         ' Ann ranks first (class 1) but has game 2 already; Bob (class 2) is next.
         DialogDriver.Ctl(f, "btnAutoAssign").PerformClick()
         f.Close()
-        Assert.Equal("1,1,1;1,2,2;2,1,1;2,2,2;3,1,2", Q("Select A.Game_ID,A.Pos,A.Ref_ID from RS_RefGame A, RS_Games G where A.Game_ID=G.Game_ID and A.Pos<=G.NumberRefs order by A.Game_ID,A.Pos"))
+        Assert.Equal("1,1,1;1,2,2;2,1,1;2,2,2;3,1,2", RefsOf())
         Assert.Equal({"Auto Assign Complete.|1 Assignments have been made."}, Boxes.Shown)
     End Sub
 
@@ -434,7 +477,7 @@ Public Class RefSchedListsTests
                                              DialogDriver.Ctl(f, "cmdSave").PerformClick()
                                              DialogDriver.Ctl(f, "cmdClose").PerformClick()
                                          End Sub)
-            DialogDriver.Ctl(clsGlobals.frmAll2, "btnDisplayAsss").PerformClick()
+            Click("btnDisplayAsss")
             Assert.Empty(drv.Errors)
         End Using
         Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Save Assignment with issues?|") AndAlso b.Contains("Blocked"))

@@ -20,19 +20,14 @@ Public Class RefSchedMainTests
     Public Sub New()
         ' OpenDatabase writes the preferences; they go to the temporary folder.
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
-        clsGlobals.Pref.InitKeyWords()
+        ' Set up once: InitKeyWords also reloads the list window's games once that is loaded.
+        If clsGlobals.Pref.KeyWordsI Is Nothing Then clsGlobals.Pref.InitKeyWords()
         clsGlobals.Pref.DBDir = Tmp.Folder
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The list window that the exports show reloads whenever it is activated, also when a
-        ' later message box closes; it is hidden and another window made the active one.
+        ' The list window that the program shows is hidden again before its database closes.
         clsGlobals.frmAll2.Hide()
-        Using f As New Form With {.ShowInTaskbar = False}
-            f.Show()
-            f.Activate()
-            Application.DoEvents()
-        End Using
         Application.DoEvents()
         clsGlobals.Dbo.CloseDB()
         Boxes.Dispose()
@@ -40,7 +35,7 @@ Public Class RefSchedMainTests
     End Sub
 
     ''' <summary>
-    ''' A database with one ref, two teams, a site and two games: game 1 starts in 20 hours, game 2
+    ''' A database with two refs, two teams, a site and two games: game 1 starts in 20 hours, game 2
     ''' in 10 days. Game 1 has refs in both positions (Ann, reminder not sent; Bob, already sent),
     ''' game 2 has Ann. It is opened as the program opens one (OpenDatabase).
     ''' </summary>

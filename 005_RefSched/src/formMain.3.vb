@@ -112,8 +112,8 @@ Partial Public Class formMain
         Cal.DrawCalendar()
 
         ' The filter comes from whichever tab is active in frmAll2, matched on the tab caption
-        ' text.
-        Select Case frmAll2.TC.SelectedTab.Text
+        ' text without the "  (count)" the list loads add to it.
+        Select Case frmAll2.TC.SelectedTab.Text.Split("("c)(0).Trim
 
             Case "Refs"
                 If frmAll2.ddlRefsRef.Text.ToUpper <> "ALL" Then
@@ -405,6 +405,10 @@ Partial Public Class formMain
         LabelDatabase()
         pnlDate.Text = Now.ToString(Pref.Display_mmddyy_Date)
         Timer1.Enabled = True
+        ' The Sql Server menu items follow the saved "Enable Sql Server Databases" preference, as
+        ' the Program Preferences window sets them.
+        tsmiOpenSSDB.Enabled = Pref.bSSEnable
+        tsmiCreateNewSSDB.Enabled = Pref.bSSEnable
 
         ' The list window comes up with the database that the start opened.
         If Dbo.bDBOpen Then

@@ -286,6 +286,8 @@ Public Class formPreferencesProg
     Public Sub SetDefaultFolderNames()
         Try
             Dim strRoot As String = Path.GetPathRoot(Application.StartupPath)
+            ' On Linux the root is "/", where a user may not write; the user's home stands in for it.
+            If strRoot = "/" Then strRoot = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/"
             If Not Directory.Exists(strRoot) Then strRoot = "C:\"
             If Pref.DBDir.Length = 0 Then Pref.DBDir = strRoot & "RefScheduler\Databases"
             If Pref.RefExDir.Length = 0 Then Pref.RefExDir = strRoot & "RefScheduler\RefSchedule"

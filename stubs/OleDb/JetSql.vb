@@ -155,6 +155,16 @@ Namespace OleDb
         Private ReadOnly JetZero As New Date(1899, 12, 30)
         Private ReadOnly SqlZero As New Date(1900, 1, 1)
 
+        ''' <summary>SQL Server reads a two-digit year with its "two digit year cutoff" 2049 ('03/05/30' is
+        ''' 2030); Jet, like the invariant culture, with 2029 (1930).</summary>
+        Private ReadOnly SqlCulture As CultureInfo = SqlServerCulture()
+
+        Private Function SqlServerCulture() As CultureInfo
+            Dim c As CultureInfo = CType(CultureInfo.InvariantCulture.Clone(), CultureInfo)
+            c.DateTimeFormat.Calendar.TwoDigitYearMax = 2049
+            Return c
+        End Function
+
         ''' <summary>Text to a date as Jet's CDate / SQL Server's Convert(Datetime) read it: ISO text,
         ''' month-first dates (#MM/dd/yy#), times alone ('07:00 PM') on the zero day.</summary>
         Friend Function ToDate(ByVal s As String, ByVal bSqlServer As Boolean) As Date
@@ -162,7 +172,7 @@ Namespace OleDb
             If IsoDate.IsMatch(s) Then Return ParseIso(s)
             Dim d As Date
             Dim st As DateTimeStyles = DateTimeStyles.AllowWhiteSpaces Or DateTimeStyles.NoCurrentDateDefault
-            If Not Date.TryParse(s, CultureInfo.InvariantCulture, st, d) AndAlso Not Date.TryParse(s, CultureInfo.CurrentCulture, st, d) Then
+            If Not Date.TryParse(s, If(bSqlServer, SqlCulture, CultureInfo.InvariantCulture), st, d) AndAlso Not Date.TryParse(s, CultureInfo.CurrentCulture, st, d) Then
                 d = CDate(s)
             End If
             If d.Date = Date.MinValue Then d = If(bSqlServer, SqlZero, JetZero).Add(d.TimeOfDay)
