@@ -334,8 +334,14 @@ Public Class RefSchedListsTests
             drv.Handle("formSetAssignments", Sub(f)
                                                  ' Cy takes the open slot of game 2.
                                                  CType(DialogDriver.Ctl(f, "cmbRef"), ComboBox).SelectedItem = "Dunn, Cy"
-                                                 drv.Handle("frmSelMenuS", Sub(m) PickRows(m, "None"))
+                                                 IO.File.WriteAllText("/tmp/jl/dbg.txt", "in form" & vbLf)
+                                                 drv.Handle("frmSelMenuS", Sub(m)
+                                                                               Dim lb As ListBox = DialogDriver.Ctl(m, "lbAvl")
+                                                                               IO.File.AppendAllText("/tmp/jl/dbg.txt", String.Join(vbLf, lb.Items.Cast(Of Object)) & vbLf)
+                                                                               PickRows(m, "None")
+                                                                           End Sub)
                                                  DialogDriver.Ctl(f, "btnSetAssignments").PerformClick()
+                                                 IO.File.AppendAllText("/tmp/jl/dbg.txt", "set done " & String.Join(vbLf, Boxes.Shown) & String.Join(vbLf, drv.Errors) & vbLf)
                                                  ' Ann's and Cy's game-2 slots are marked reminded.
                                                  CType(DialogDriver.Ctl(f, "ddlSetFunctionType"), ComboBox).SelectedItem = "Reminded"
                                                  drv.Handle("frmSelMenuS", Sub(m) PickRows(m, "Lee, Ann", "Dunn, Cy"))
@@ -377,6 +383,9 @@ Public Class RefSchedListsTests
             ' "Show menus?" answered No: the preset layout goes straight to Excel.
             DialogDriver.Ctl(f, "btnPaidNotPaidTotals").PerformClick()
             f.Close()
+            Dim et As ET.clsETEleTab = Nothing
+            Dim tb = clsGlobals.EtExportPaidNotPaidAsss(et, "", "x")
+            IO.File.WriteAllText("/tmp/jl/dbg2.txt", String.Join(vbLf, Boxes.Shown) & vbLf & String.Join(vbLf, IO.Directory.GetFiles(Tmp.Folder)) & tb.Rows.Count & " " & et.Desc & " env=" & Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR"))
         Finally
             Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
         End Try

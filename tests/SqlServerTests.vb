@@ -67,10 +67,14 @@ Public Class SqlServerTests
                                   End Sub)
     End Sub
 
-    ''' <summary>Program Preferences: "Enable Sql Server" ticked and OK (SetSSMenus enables the menus).</summary>
+    ''' <summary>Program Preferences: "Enable Sql Server" ticked and OK (SetSSMenus enables the menus);
+    ''' the folders are browsed to the test's folder.</summary>
     Private Sub EnableSqlServer()
         Using drv As DialogDriver = Driver()
             drv.Handle("formPreferencesProg", Sub(f)
+                                                  For Each Lbl In {"lblDBDir", "lblRSDir", "lblTSDir", "lblSSDir"}
+                                                      CType(DialogDriver.Ctl(f, Lbl), Label).Text = Tmp.Folder
+                                                  Next
                                                   CType(DialogDriver.Ctl(f, "chkEnableSqlServer"), CheckBox).Checked = True
                                                   DialogDriver.Ctl(f, "btnOK").PerformClick()
                                               End Sub)
@@ -137,30 +141,39 @@ Public Class SqlServerTests
         Assert.Equal("RefNet", clsGlobals.Dbo.DbName)
     End Sub
 
+    ''' <summary>
+    ''' Adds to the open chapter through its item lists, as the add windows and imports do: the ref,
+    ''' the org Central with teams Eagles and Hawks and site Central Field, and an Eagles-Hawks game
+    ''' with the ref first on each date. Returns the number added.
+    ''' </summary>
+    Private Shared Function AddItems(First As String, Last As String, ParamArray GameDates() As Date) As Integer
+        Dim NEx As Integer, Mess As String = "", NAdd As Integer, MessAdd As String = ""
+        clsGlobals.XRefs.AddItem(New clsRef With {.Firstname = First, .Lastname = Last}, NEx, Mess, NAdd, MessAdd, False)
+        clsGlobals.XSchClubs.AddItem(New clsSchClub With {.Name = "Central"}, NEx, Mess, NAdd, MessAdd, False)
+        Dim C As clsSchClub = clsGlobals.XSchClubs.oItems.Values.Cast(Of clsSchClub).First(Function(x) x.ItemID > 0)
+        For Each Nick In {"Eagles", "Hawks"}
+            clsGlobals.XTeams.AddItem(New clsTeam With {.SchClubID = C.ItemID, .SchClubName = "Central", .League = "Boys Var", .NickName = Nick}, NEx, Mess, NAdd, MessAdd, False)
+        Next
+        clsGlobals.XSites.AddItem(New clsSite With {.SchClubID = C.ItemID, .SchClubName = "Central", .GameSite = "Central Field", .GameSiteAddress = "1 Main St"}, NEx, Mess, NAdd, MessAdd, False)
+        Dim T = clsGlobals.XTeams.oItems.Values.Cast(Of clsTeam).Where(Function(x) x.ItemID > 0).OrderBy(Function(x) x.ItemID).ToList()
+        Dim S As clsSite = clsGlobals.XSites.oItems.Values.Cast(Of clsSite).First(Function(x) x.ItemID > 0)
+        Dim R As clsRef = Nothing
+        clsGlobals.XRefs.FindItemWithText(Last & ", " & First, R)
+        For Each d In GameDates
+            Dim Gm As New clsGame With {.Home_ID = T(0).ItemID, .Visitor_ID = T(1).ItemID, .Site_ID = S.ItemID, .GameDate = d, .NumberRefs = 2, .Status = "On", .HRFee = 30, .RefFee = 20}
+            Gm.AssRefs(1) = R.ItemID
+            clsGlobals.XGames.AddItem(Gm, NEx, Mess, NAdd, MessAdd, False)
+        Next
+        Return NAdd
+    End Function
+
     <Fact>
     Public Sub WorkInIt_AsInAnAccessDatabase()
         EnableSqlServer()
         CreateSS("RefNet")
-        Dim NEx As Integer, Mess As String = "", NAdd As Integer, MessAdd As String = ""
-        With clsGlobals.XRefs
-            .AddItem(New clsRef With {.Firstname = "Ann", .Lastname = "Lee", .Email = "ann@example.org", .FeesOwed = 12.5}, NEx, Mess, NAdd, MessAdd, False)
-        End With
-        clsGlobals.XSchClubs.AddItem(New clsSchClub With {.Name = "Central"}, NEx, Mess, NAdd, MessAdd, False)
-        Dim C As clsSchClub = clsGlobals.XSchClubs.oItems.Values.Cast(Of clsSchClub).First(Function(x) x.ItemID > 0)
-        clsGlobals.XTeams.AddItem(New clsTeam With {.SchClubID = C.ItemID, .SchClubName = "Central", .League = "Boys Var", .NickName = "Eagles"}, NEx, Mess, NAdd, MessAdd, False)
-        clsGlobals.XTeams.AddItem(New clsTeam With {.SchClubID = C.ItemID, .SchClubName = "Central", .League = "Boys Var", .NickName = "Hawks"}, NEx, Mess, NAdd, MessAdd, False)
-        clsGlobals.XSites.AddItem(New clsSite With {.SchClubID = C.ItemID, .SchClubName = "Central", .GameSite = "Central Field", .GameSiteAddress = "1 Main St"}, NEx, Mess, NAdd, MessAdd, False)
-        Dim T = clsGlobals.XTeams.oItems.Values.Cast(Of clsTeam).Where(Function(x) x.ItemID > 0).OrderBy(Function(x) x.ItemID).ToList()
-        Dim S As clsSite = clsGlobals.XSites.oItems.Values.Cast(Of clsSite).First(Function(x) x.ItemID > 0)
-        Dim Ann As clsRef = Nothing
-        clsGlobals.XRefs.FindItemWithText("Lee, Ann", Ann)
         ' Two games with Ann as the first ref: 5 March 2030 and the day after.
         Dim GameAt As New Date(2030, 3, 5, 19, 30, 0)
-        For Each d In {GameAt, GameAt.AddDays(1)}
-            Dim Gm As New clsGame With {.Home_ID = T(0).ItemID, .Visitor_ID = T(1).ItemID, .Site_ID = S.ItemID, .GameDate = d, .NumberRefs = 2, .Status = "On", .HRFee = 30, .RefFee = 20}
-            Gm.AssRefs(1) = Ann.ItemID
-            clsGlobals.XGames.AddItem(Gm, NEx, Mess, NAdd, MessAdd, False)
-        Next
+        Dim NAdd As Integer = AddItems("Ann", "Lee", GameAt, GameAt.AddDays(1))
         Assert.Equal(7, NAdd)
         Assert.True(Boxes.Shown.Count = 1, String.Join(" || ", Boxes.Shown))
         Boxes.Shown.Clear()
@@ -254,10 +267,16 @@ Public Class SqlServerTests
         Return String.Join(",", Db.GetTab("Select R.Lastname from RS_Refs R inner join RS_Chapters C on R.Chp_ID=C.Chp_ID where C.Chapter_Code='" & Chapter & "' order by R.Lastname", "Refs").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Function
 
+    ''' <summary>"Lastname GameDate" of each game's first ref.</summary>
+    Private Shared Function FirstRefs(Db As clsDbo) As String
+        Return String.Join(",", Db.GetTab("Select R.Lastname, G.GameDate from (RS_RefGame A inner join RS_Games G on A.Game_ID=G.Game_ID) inner join RS_Refs R on A.Ref_ID=R.Ref_ID where A.Pos=1", "Games").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDate(r(1))))
+    End Function
+
     <Fact>
     Public Sub ImportChapter_FromSqlServerIntoAccess_AndBack()
         ' The Sql Server database: chapter 1 with Lee, chapter North (added and selected in the
-        ' Chapters window) with Day and Fox.
+        ' Chapters window) with Day, Fox and a game on 5 March 2029 that Day refs (Jet, unlike SQL
+        ' Server, reads the two-digit year 30 of SqlDateTime as 1930).
         EnableSqlServer()
         CreateSS("RefNet")
         AddRef("Ann", "Lee")
@@ -265,7 +284,8 @@ Public Class SqlServerTests
             Chapters.AddChapter("North")
         End Using
         Assert.Equal("North", clsGlobals.Chapter_Code)
-        AddRef("Bob", "Day")
+        Dim GameAt As New Date(2029, 3, 5, 19, 30, 0)
+        AddItems("Bob", "Day", GameAt)
         AddRef("Eve", "Fox")
         clsGlobals.Dbo.CloseDB()
 
@@ -290,6 +310,7 @@ Public Class SqlServerTests
         Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Import Completed|Server: 127.0.0.1" & vbCrLf & "Database: RefNet" & vbCrLf & "Chapter_Code: 'North'"))
         Assert.Equal("Day,Fox", RefNames(clsGlobals.Dbo, "1"))
         Assert.Equal(3, clsGlobals.XRefs.oItems.Count)
+        Assert.Equal("Day " & GameAt, FirstRefs(clsGlobals.Dbo))
 
         ' Back: a new Sql Server database, Import Chapter > From an Access Database.
         CreateSS("Back")
@@ -307,6 +328,7 @@ Public Class SqlServerTests
         Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Import Completed|Database: " & File))
         Assert.True(clsGlobals.Dbo.bIsDbSqlServer)
         Assert.Equal("Day,Fox", RefNames(clsGlobals.Dbo, "1"))
+        Assert.Equal("Day " & GameAt, FirstRefs(clsGlobals.Dbo))
     End Sub
 
     <Fact>

@@ -2071,6 +2071,12 @@ Public Class clsGlobals
         ps = New System.Diagnostics.Process
         ps.StartInfo.FileName = strUrl
         ps.StartInfo.UseShellExecute = True
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Mono's shell execute opens no address; the desktop's opener (xdg-open) does.
+            ps.StartInfo.FileName = "xdg-open"
+            ps.StartInfo.Arguments = """" & strUrl & """"
+            ps.StartInfo.UseShellExecute = False
+        End If
         ps.Start()
     End Sub
 End Class

@@ -324,6 +324,17 @@ Partial Public Class formAllList
         RmvExt(PrintFilename)
         ' PrintFilename must be set before this call, because PrintPage uses it as the page
         ' heading.
+        If FilenameI.ToLower.EndsWith(".txt") Then
+            ' A .txt file goes to the printer page by page through PrintPage and endPrnt, with the
+            ' printer and page settings of Printer Setup (as the calendar prints).
+            PrintFont = New Font("Courier New", 10)
+            FiletoPrint = New IO.StreamReader(FilenameI)
+            Dim PD As New PrintDocument With {.PrinterSettings = PSDPrinterSettings, .DefaultPageSettings = PSDPageSettings}
+            AddHandler PD.PrintPage, AddressOf PrintPage
+            AddHandler PD.EndPrint, AddressOf endPrnt
+            PD.Print()
+            Return True
+        End If
         bOkay = clsGlobals.PrintFile(FilenameI)
         Return bOkay
     End Function

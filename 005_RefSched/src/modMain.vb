@@ -25,7 +25,20 @@ Public Module modMain
 
         Splash.Close()
 
+        ' Mono leaves the other windows disabled when a modal form ends by hiding itself, as the
+        ' add/edit forms do: they are enabled again once no modal form is showing.
+        AddHandler Application.Idle, AddressOf EnableWindowsAfterDialog
+
         Application.Run(frmMain)
+    End Sub
+
+    Private Sub EnableWindowsAfterDialog(ByVal sender As Object, ByVal e As EventArgs)
+        For Each F As Form In Application.OpenForms
+            If F.Visible AndAlso F.Modal Then Exit Sub
+        Next
+        For Each F As Form In Application.OpenForms
+            If Not F.Enabled Then F.Enabled = True
+        Next
     End Sub
 
     ''' <summary>

@@ -5,7 +5,7 @@
 ' a number or a date is taken as one, as Excel does on entry); SaveAs/Save write a real workbook, .xlsx
 ' or .xls by the file name, and Workbooks.Open reads one, both through NPOI. Formatting is kept but
 ' only bold rows, row heights, wrapping, right alignment, hyperlinks and the page setup reach the file;
-' AutoFit, Visible, DisplayAlerts and PrintOut do nothing.
+' AutoFit, DisplayAlerts and PrintOut do nothing; Visible = True shows the open workbooks as files (see Visible).
 Option Strict Off
 Option Explicit On
 
@@ -19,7 +19,25 @@ Imports NPOI.SS.UserModel
 Public Class Application
     Public ReadOnly Property Workbooks As Workbooks
     Public Property SheetsInNewWorkbook As Integer = 1
+    Private mVisible As Boolean
+
+    ''' <summary>Showing Excel shows its open workbooks: with the environment variable
+    ''' EXCEL_STANDIN_DIR set, each is written there as "first sheet name.xlsx", where a user (or a
+    ''' test) can look at it.</summary>
     Public Property Visible As Boolean
+        Get
+            Return mVisible
+        End Get
+        Set(ByVal Value As Boolean)
+            mVisible = Value
+            Dim Dir As String = Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR")
+            If Value AndAlso Not String.IsNullOrEmpty(Dir) Then
+                For Each B As Workbook In Workbooks.List
+                    B.Show(Dir)
+                Next
+            End If
+        End Set
+    End Property
     Public Property DisplayAlerts As Boolean = True
 
     Public Sub New()
@@ -167,6 +185,10 @@ Public Class Workbook
     Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
         If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Save()
         Books.List.Remove(Me)
+    End Sub
+
+    Friend Sub Show(ByVal Dir As String)
+        WriteFile(Path.Combine(Dir, SheetList(0).Name & ".xlsx"))
     End Sub
 
     Private Sub WriteFile(ByVal F As String)
