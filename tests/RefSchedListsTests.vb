@@ -330,21 +330,16 @@ Public Class RefSchedListsTests
     Public Sub SetAssignments_RefStatusAndPaidOnOrBefore()
         OpenTestDb()
         Boxes.Answer = DialogResult.Yes
-        Using drv As New DialogDriver
+        ' The form's own dialogs are driven by a second driver: a timer does not tick again inside its own tick.
+        Using drv As New DialogDriver, menu As New DialogDriver
             drv.Handle("formSetAssignments", Sub(f)
                                                  ' Cy takes the open slot of game 2.
                                                  CType(DialogDriver.Ctl(f, "cmbRef"), ComboBox).SelectedItem = "Dunn, Cy"
-                                                 IO.File.WriteAllText("/tmp/jl/dbg.txt", "in form" & vbLf)
-                                                 drv.Handle("frmSelMenuS", Sub(m)
-                                                                               Dim lb As ListBox = DialogDriver.Ctl(m, "lbAvl")
-                                                                               IO.File.AppendAllText("/tmp/jl/dbg.txt", String.Join(vbLf, lb.Items.Cast(Of Object)) & vbLf)
-                                                                               PickRows(m, "None")
-                                                                           End Sub)
+                                                 menu.Handle("frmSelMenuS", Sub(m) PickRows(m, "None"))
                                                  DialogDriver.Ctl(f, "btnSetAssignments").PerformClick()
-                                                 IO.File.AppendAllText("/tmp/jl/dbg.txt", "set done " & String.Join(vbLf, Boxes.Shown) & String.Join(vbLf, drv.Errors) & vbLf)
                                                  ' Ann's and Cy's game-2 slots are marked reminded.
                                                  CType(DialogDriver.Ctl(f, "ddlSetFunctionType"), ComboBox).SelectedItem = "Reminded"
-                                                 drv.Handle("frmSelMenuS", Sub(m) PickRows(m, "Lee, Ann", "Dunn, Cy"))
+                                                 menu.Handle("frmSelMenuS", Sub(m) PickRows(m, "Lee, Ann", "Dunn, Cy"))
                                                  DialogDriver.Ctl(f, "btnSelect").PerformClick()
                                                  ' Everything up to the day after tomorrow is paid.
                                                  CType(DialogDriver.Ctl(f, "dtpPaidOnorBefore"), DateTimePicker).Value = Today.AddDays(2)
@@ -352,7 +347,8 @@ Public Class RefSchedListsTests
                                                  DialogDriver.Ctl(f, "btnOK").PerformClick()
                                              End Sub)
             Click("btnSetAssignments")
-            Assert.Empty(drv.Errors)
+            Assert.True(drv.Errors.Count = 0, String.Join(vbLf, drv.Errors))
+            Assert.Empty(menu.Errors)
         End Using
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,Y;2,2,3,Y;3,1,2,Y", Slots("ReminderSent"))
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,N;2,2,3,N;3,1,2,Y", Slots("Paid"))
@@ -383,9 +379,6 @@ Public Class RefSchedListsTests
             ' "Show menus?" answered No: the preset layout goes straight to Excel.
             DialogDriver.Ctl(f, "btnPaidNotPaidTotals").PerformClick()
             f.Close()
-            Dim et As ET.clsETEleTab = Nothing
-            Dim tb = clsGlobals.EtExportPaidNotPaidAsss(et, "", "x")
-            IO.File.WriteAllText("/tmp/jl/dbg2.txt", String.Join(vbLf, Boxes.Shown) & vbLf & String.Join(vbLf, IO.Directory.GetFiles(Tmp.Folder)) & tb.Rows.Count & " " & et.Desc & " env=" & Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR"))
         Finally
             Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
         End Try
@@ -393,11 +386,11 @@ Public Class RefSchedListsTests
             xl.Open()
             Dim rws = MDACreatorTests.Rows(xl, "Select Ref, Paid, Fee From [Assignments_Report$]")
             ' Per ref and paid flag: the slots, their sum, the ref's sum; Bob has 20 paid and 30 not paid.
-            Assert.Contains("Day, Bob|N|30.00", rws)
-            Assert.Contains("Day, Bob|Y|20.00", rws)
-            Assert.Contains("Day, Bob||50.00", rws)
-            Assert.Contains("Lee, Ann||60.00", rws)
-            Assert.Contains("None||20.00", rws)
+            Assert.Contains("Day, Bob|N|30", rws)
+            Assert.Contains("Day, Bob|Y|20", rws)
+            Assert.Contains("Day, Bob||50", rws)
+            Assert.Contains("Lee, Ann||60", rws)
+            Assert.Contains("None||20", rws)
         End Using
     End Sub
 

@@ -88,7 +88,7 @@ Friend Class frmTitOrderF
             Next l
         Next i
         ' The user is asked only once per Selat; bNameAsked is set whatever the answer.
-        If iShowName = 0 And Selat.bNameAsked = False Then
+        If iShowName = 0 And Selat.bNameAsked = False And Not Selat.bAskNameOff Then
         i = MsgBox("Add the " & Selat.AtFldTit(Selat.NAtFlds + 1) & " to the Display List?", MsgBoxStyle.YesNo, "Add the " & Selat.AtFldTit(Selat.NAtFlds + 1) & "?")
         Selat.bNameAsked = True
             If i = MsgBoxResult.Yes Then

@@ -91,6 +91,7 @@ Public Class clsMDAEleTab
     Dim tmp As String
 
     Public bNameAsked As Boolean = False   ' whether the Name has been asked for
+    Public bAskNameOff As Boolean = False  ' set by a caller that never wants the Name question (ET's element tables share this menu)
     Private UName As String
     Public DefaultUName As String   ' default user name
     Public TableNameOnly As String           ' Table Name Without the User Name
