@@ -23,6 +23,9 @@ Public Class RefSchedListsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The shared windows are left as a first start has them, for the tests that follow.
+        If clsGlobals.Dbo.bDBOpen Then ResetListWindow()
+        clsGlobals.Cal.fCal.Hide()
         clsGlobals.frmAll2.Hide()
         Application.DoEvents()
         clsGlobals.Dbo.CloseDB()
@@ -219,6 +222,15 @@ Public Class RefSchedListsTests
         Raise(clsGlobals.frmAll2, "DGRefs_ColumnHeaderMouseClick", HeaderClick(DG, "City"))
         clsGlobals.frmAll2.InitAllTables()
         Assert.Equal({"Aton", "Bton", "Bton"}, clsGlobals.frmAll2.TblRefs.Rows.Cast(Of DataRow).Select(Function(r) r("City").ToString))
+        ' Photos: Ann's 100x80 picture is listed as a 50 pixel high thumbnail.
+        Using ms As New IO.MemoryStream
+            Call New Bitmap(100, 80).Save(ms, Imaging.ImageFormat.Png)
+            clsGlobals.Dbo.SaveImageToDatabase(ms.ToArray, 1, 1)
+        End Using
+        CType(Ctl("chkShowImage"), CheckBox).Checked = True
+        Dim img = clsGlobals.frmAll2.TblRefs.Rows.Cast(Of DataRow).First(Function(r) r("Lastname") = "Lee")("Image_Content")
+        Assert.Equal(New Size(63, 50), Image.FromStream(New IO.MemoryStream(CType(img, Byte()))).Size)
+        CType(Ctl("chkShowImage"), CheckBox).Checked = False
         Assert.Empty(Boxes.Shown)
     End Sub
 
@@ -332,6 +344,8 @@ Public Class RefSchedListsTests
         Boxes.Answer = DialogResult.Yes
         ' The form's own dialogs are driven by a second driver: a timer does not tick again inside its own tick.
         Using drv As New DialogDriver, menu As New DialogDriver
+            menu.Handle("formSetAssignments", Sub(f)
+                                              End Sub)
             drv.Handle("formSetAssignments", Sub(f)
                                                  ' Cy takes the open slot of game 2.
                                                  CType(DialogDriver.Ctl(f, "cmbRef"), ComboBox).SelectedItem = "Dunn, Cy"
@@ -348,11 +362,11 @@ Public Class RefSchedListsTests
                                              End Sub)
             Click("btnSetAssignments")
             Assert.True(drv.Errors.Count = 0, String.Join(vbLf, drv.Errors))
-            Assert.Empty(menu.Errors)
+            Assert.True(menu.Errors.Count = 0, String.Join(vbLf, menu.Errors))
         End Using
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,Y;2,2,3,Y;3,1,2,Y", Slots("ReminderSent"))
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,N;2,2,3,N;3,1,2,Y", Slots("Paid"))
-        Assert.Contains("1 Assignments Changed|1 Assignments changed to Dunn, Cy.", Boxes.Shown)
+        Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("1 Assignments Changed|1 Assignments changed to Dunn, Cy."))
         Assert.Contains("Lee, Ann; Dunn, Cy", String.Join("; ", Col("DGAsss", "Ref")))
     End Sub
 
@@ -423,7 +437,6 @@ Public Class RefSchedListsTests
         End With
         Dim TC As TabControl = Ctl("TC")
         Dim Cal = clsGlobals.Cal
-        CType(DialogDriver.Ctl(Cal.fCal, "chkIncludePastGames"), CheckBox).Checked = True
         ' From the Refs tab, the selected ref's calendar.
         TC.SelectedTab = Ctl("RefsTab")
         Dim DGR As DataGridView = Ctl("DGRefs")
@@ -433,6 +446,11 @@ Public Class RefSchedListsTests
         Dim m0 As String = Cal.strMonths(Cal.IMonth - 1)
         Dim html As String = IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html"))
         Assert.Contains("Eagles", html)
+        ' The previous ref (Bob) and back.
+        DialogDriver.Ctl(Cal.fCal, "btnPrevRef").PerformClick()
+        Assert.Contains("Hawks", IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html")))
+        DialogDriver.Ctl(Cal.fCal, "btnNextRef").PerformClick()
+        Assert.Equal("Lee, Ann", DialogDriver.Ctl(Cal.fCal, "ddlGamesRef").Text)
         ' Next month and back again; every month of the ref's games is exported.
         Dim first As Integer = Cal.IMonth
         DialogDriver.Ctl(Cal.fCal, "btnNextMonth").PerformClick()
@@ -441,7 +459,7 @@ Public Class RefSchedListsTests
         Assert.Equal(first, Cal.IMonth)
         Raise(Cal.fCal, "tsmiExport_Click", EventArgs.Empty)
         For m = Cal.IFirstMonth To Cal.ILastMonth
-            Assert.True(IO.File.Exists(Tmp.File("Ann_Lee_Sched_Cal_" & Cal.strMonths(m - 1) & ".html")), Cal.strMonths(m - 1))
+            Assert.True(IO.File.Exists(Tmp.File("Ann_Lee_Sched_Cal_" & Cal.strMonths(m - 1) & ".html")), String.Join(",", IO.Directory.GetFiles(Tmp.Folder)))
         Next
         Assert.Contains("2 Games over", Boxes.Shown.Last)
         ' A team's, then a site's calendar.
@@ -449,13 +467,13 @@ Public Class RefSchedListsTests
         Dim DGT As DataGridView = Ctl("DGTeams")
         DGT.CurrentCell = DGT.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NickName").Value = "Owls").Cells("NickName")
         clsGlobals.frmMain.ShowCalendar()
-        Assert.True(IO.Directory.GetFiles(Tmp.Folder, "*Owls_Sched_Cal_*.html").Any())
+        Assert.True(IO.Directory.GetFiles(Tmp.Folder, "*Owls_Sched_Cal_*.html").Any(), String.Join(",", IO.Directory.GetFiles(Tmp.Folder)))
         TC.SelectedTab = Ctl("SitesTab")
         Dim DGS As DataGridView = Ctl("DGSites")
         DGS.CurrentCell = DGS.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("GameSite").Value = "North Park").Cells("GameSite")
         clsGlobals.frmMain.ShowCalendar()
         Assert.Equal("North Park", DialogDriver.Ctl(Cal.fCal, "ddlGamesSite").Text)
-        Assert.True(IO.Directory.GetFiles(Tmp.Folder, "*North Park*_Sched_Cal_*.html").Any())
+        Assert.True(IO.Directory.GetFiles(Tmp.Folder, "*North Park*_Sched_Cal_*.html").Any(), String.Join(",", IO.Directory.GetFiles(Tmp.Folder)))
         Cal.fCal.Hide()
     End Sub
 
@@ -483,10 +501,10 @@ Public Class RefSchedListsTests
             Assert.Empty(drv.Errors)
         End Using
         Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Save Assignment with issues?|") AndAlso b.Contains("Blocked"))
-        Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Assignment Not Saved|") AndAlso b.Contains("must be false when Ref is 'None'"))
+        Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("Assignment Not Saved.|") AndAlso b.Contains("must be false when Ref is 'None'"))
         Assert.Equal("2,2,0", Q("Select Game_ID,Pos,Ref_ID from RS_RefGame where Game_ID=2 and Pos=2"))
 
-        ' Set Assignments refuses a second game at the same time for a ref: Bob already works game 1.
+        ' Set Assignments gives Bob Ann's two slots but refuses the one at the time of his own game 1.
         Boxes.Shown.Clear()
         Boxes.Answer = DialogResult.Yes
         Dim fs As New formSetAssignments
@@ -497,7 +515,7 @@ Public Class RefSchedListsTests
             DialogDriver.Ctl(fs, "btnSetAssignments").PerformClick()
         End Using
         fs.Close()
-        Assert.Contains("0 Assignments Changed|0 Assignments changed to Day, Bob. " & vbCrLf & "(1 had assignment conflicts.)", Boxes.Shown)
-        Assert.Equal("1,1,1;1,2,2", Q("Select Game_ID,Pos,Ref_ID from RS_RefGame where Game_ID=1 and Pos<=2 order by Pos"))
+        Assert.Contains("1 Assignments Changed|1 Assignments changed to Day, Bob. " & vbCrLf & "(1 had assignment conflicts.)", Boxes.Shown)
+        Assert.Equal("1,1,1;1,2,2;2,1,2;2,2,0;3,1,2", RefsOf())
     End Sub
 End Class

@@ -19,6 +19,16 @@ Public Class RefSchedMenusViewsTests
     Public Sub New()
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
         clsGlobals.Pref.InitKeyWords()
+        ' The shared state these jobs rest on, as a program start with default preferences has it: a
+        ' new list window (an earlier test's filters stay in the old one), .xls files, text files as
+        ' HTML, schedules written before they are printed.
+        clsGlobals.Dbo.CloseDB()
+        clsGlobals.frmAll2.Hide()
+        clsGlobals.frmAll2 = New formAllList
+        clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
+        clsGlobals.Pref.ExcelExt = "xls"
+        clsGlobals.bTextFilesAsHtml = True
+        clsGlobals.bAlwaysWriteSchedules = True
         Boxes.Shown.Clear()
         clsGlobals.Pref.DBDir = Tmp.Folder
         clsGlobals.Pref.RefExDir = Tmp.Folder
@@ -67,7 +77,7 @@ Public Class RefSchedMenusViewsTests
         clsGlobals.frmMain.RefreshFrmAll2(False)
         clsGlobals.frmAll2.Show()
         clsGlobals.frmAll2.InitAllTables()
-        Assert.Empty(Boxes.Shown)
+        Assert.True(Boxes.Shown.Count = 0, String.Join(" || ", Boxes.Shown))
     End Sub
 
     ''' <summary>A game saved as the game form saves it, with its refs (clsGame.PutRefs).</summary>
@@ -108,12 +118,7 @@ Public Class RefSchedMenusViewsTests
         CType(fd.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(SF1), Button).PerformClick()
     End Sub
 
-    ''' <summary>The cells of the sheet the list export left open in Excel, row by row.</summary>
-    Private Shared Function SheetRows() As List(Of String)
-        Dim Sh = GetType(formAllList).GetField("OSheetList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(clsGlobals.frmAll2)
-        Return ReadSheet(Sh)
-    End Function
-
+    ''' <summary>A sheet's cells, row by row, each row's cells joined by |.</summary>
     Private Shared Function ReadSheet(Sh As Object) As List(Of String)
         Dim L As New List(Of String)
         Dim r As Integer = 1
@@ -200,14 +205,19 @@ Public Class RefSchedMenusViewsTests
         OpenTestDb()
         ShowTab("SitesTab")
         clsGlobals.blnEEAsk = True
-        Using drv As New DialogDriver
-            drv.Handle("ExcelExport2", AddressOf AllFields)
-            MenuItem(item).PerformClick()
-            Assert.Empty(drv.Errors)
-        End Using
-        Dim Sh = GetType(formAllList).GetField("OSheetList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(clsGlobals.frmAll2)
-        Assert.Equal(sheet, Sh.Name)
-        Dim Rows = ReadSheet(Sh)
+        ' The workbook Excel is left showing is written to this folder by the stand-in.
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Tmp.Folder)
+        Try
+            Using drv As New DialogDriver
+                drv.Handle("ExcelExport2", AddressOf AllFields)
+                MenuItem(item).PerformClick()
+                Assert.Empty(drv.Errors)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
+        End Try
+        Dim xl As Object = CreateObject("Excel.Application")
+        Dim Rows = ReadSheet(xl.Workbooks.Open(Tmp.File(sheet & ".xlsx")).Worksheets(1))
         Dim Col As Integer = Array.IndexOf(Rows(0).Split("|"c), column)
         Assert.True(Col >= 0, Rows(0))
         Assert.Equal(expect, String.Join("|", Rows.Skip(1).Select(Function(r) r.Split("|"c)(Col)).OrderBy(Function(x) x)))
@@ -252,12 +262,12 @@ Public Class RefSchedMenusViewsTests
         DialogDriver.Ctl(f, "btnOK").PerformClick()
     End Sub
 
-    ''' <summary>An options dialog with "select the items" ticked, then the item picked in ET's menu.</summary>
+    ''' <summary>An options dialog filled in, then the item picked in ET's menu.</summary>
     Private Shared Sub SelectOne(drv As DialogDriver, optionsForm As String, pick As String)
         drv.Handle(optionsForm, Sub(f)
-                                    For Each chk In {"chkSelectRefs", "chkSelectTeams"}
-                                        Dim c = f.Controls.Find(chk, True)
-                                        If c.Length > 0 Then CType(c(0), CheckBox).Checked = True
+                                    ' Items picked, default folder, files replaced, no field choice, no notices.
+                                    For Each c As CheckBox In GetAll(f).OfType(Of CheckBox)
+                                        If c.Name <> "chkLandscape" Then c.Checked = {"chkSelectRefs", "chkSelectTeams", "chkDefaultDirectory", "chkAutoReplaceExistingFiles"}.Contains(c.Name)
                                     Next
                                     DialogDriver.Ctl(f, "btnOK").PerformClick()
                                 End Sub)

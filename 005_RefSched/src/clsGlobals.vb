@@ -830,7 +830,8 @@ Public Class clsGlobals
         Fld(1) = "League"
         Fld(2) = "Email"
         Fld(3) = "Class"
-        Fld(4) = "SchClubName"
+        ' TblPlayers names the org column after the org type (LoadTablePlayers).
+        Fld(4) = DBPrefs.strOrgType
         Fld(5) = "NickName"
         Fld(6) = "Position"
 

@@ -91,12 +91,15 @@ Public MustInherit Class clsItems
 
     Function FindItemWithText(ByVal textIn As String, ByRef Item As clsItem) As Boolean
         ' The match ignores case and surrounding spaces. The keys stored by oAdd are TextAFull
-        ' lowercased, so callers must pass text in that form.
+        ' lowercased; the shown Text (a team's short "Club;Nickname" form) is matched as well.
         Dim tmpText As String = textIn.ToLower.Trim
         If oItemsText.ContainsKey(tmpText) Then
             Item = DirectCast(oItemsText(tmpText), clsItem)
             Return True
         Else
+            For Each de As DictionaryEntry In oItems
+                If DirectCast(de.Value, clsItem).ItemID <> 0 AndAlso DirectCast(de.Value, clsItem).Text.ToLower.Trim = tmpText Then Item = DirectCast(de.Value, clsItem) : Return True
+            Next
             If oItems.Count > 0 Then
                 Item = DirectCast(oItems.Item(0), clsItem)
             Else

@@ -262,6 +262,8 @@ Public Class clsPrefClass
                         bAlwaysWriteSchedules = CBool(Valu)
                     Case KeyWordsI(17)
                         bTextFilesAsHtml = CBool(Valu)
+                        ' The exports read the shared copy (formPreferencesProg sets both).
+                        clsGlobals.bTextFilesAsHtml = bTextFilesAsHtml
                     Case KeyWordsI(18)
                         bFlagGameLocDateTimeConflicts = CBool(Valu)
                     Case KeyWordsI(19)

@@ -140,6 +140,9 @@ Public Class formBlocks
         Me.Close()
 
     End Sub
+    Private Sub btnHelp_Click(sender As Object, e As EventArgs) Handles btnHelp.Click
+        Help.ShowHelp(Me, HelpFile, HelpNavigator.KeywordIndex, "Blocks")
+    End Sub
 
     Private Sub Label12_Click(sender As Object, e As EventArgs) Handles lblRP.Click
 

@@ -367,6 +367,11 @@ Public Class formCalendar
         Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.Index)
     End Sub
 
+    Private Sub SearchToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SearchToolStripMenuItem.Click
+        HP.HelpNamespace = HelpFile
+        Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.Find, "")
+    End Sub
+
     Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
         Dim f As New formAbout
         f.ShowDialog()

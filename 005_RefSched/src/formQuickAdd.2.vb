@@ -256,7 +256,7 @@ Partial Public Class formQuickAdd
         Me.Close()
     End Sub
 
-    Private Sub btnRefsClear_Click(sender As Object, e As EventArgs)
+    Private Sub btnRefsClear_Click(sender As Object, e As EventArgs) Handles btnRefsClear.Click
         Dim response As DialogResult
         response = MessageBox.Show("Clear all displayed Refs?", "", MessageBoxButtons.YesNo)
         If response = DialogResult.Yes Then
@@ -644,7 +644,7 @@ Partial Public Class formQuickAdd
 
 #End Region
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim I As Integer = 0
         Me.txtFirstName1.Text = (I + 1).ToString()
         Me.txtFirstName2.Text = (I + 2).ToString()

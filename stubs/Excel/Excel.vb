@@ -5,7 +5,7 @@
 ' a number or a date is taken as one, as Excel does on entry); SaveAs/Save write a real workbook, .xlsx
 ' or .xls by the file name, and Workbooks.Open reads one, both through NPOI. Formatting is kept but
 ' only bold rows, row heights, wrapping, right alignment, hyperlinks and the page setup reach the file;
-' AutoFit, DisplayAlerts and PrintOut do nothing; Visible = True shows the open workbooks as files (see Visible).
+' PrintOut prints the cells as plain text on the default printer; AutoFit and DisplayAlerts do nothing; Visible = True shows the open workbooks as files (see Visible).
 Option Strict Off
 Option Explicit On
 
@@ -319,9 +319,56 @@ Public Class Worksheet
         End Get
     End Property
 
-    ''' <summary>Printing is not carried out by the stand-in.</summary>
+    ''' <summary>Prints the sheet on the default printer as plain text: the page setup's centre header on
+    ''' every page, then one line per row with each column padded to its widest value; landscape when
+    ''' PageSetup.Orientation is 2.</summary>
     Public Sub PrintOut()
+        Dim Lines As New List(Of String)
+        If CellData.Count > 0 Then
+            Dim NR As Integer = CellData.Keys.Max(Function(K) K.Item1), NC As Integer = CellData.Keys.Max(Function(K) K.Item2)
+            Dim Wid(NC) As Integer
+            For Each KV As KeyValuePair(Of (Integer, Integer), Object) In CellData
+                Wid(KV.Key.Item2) = Math.Max(Wid(KV.Key.Item2), PrintText(KV.Value).Length)
+            Next
+            For R As Integer = 1 To NR
+                Dim S As New System.Text.StringBuilder
+                For C As Integer = 1 To NC
+                    Dim V As Object = Nothing
+                    CellData.TryGetValue((R, C), V)
+                    S.Append(PrintText(V).PadRight(Wid(C) + 2))
+                Next
+                Lines.Add(S.ToString.TrimEnd())
+            Next
+        End If
+        Dim Fnt As New System.Drawing.Font("Courier New", 9)
+        Dim Line As Integer = 0
+        Using PD As New System.Drawing.Printing.PrintDocument
+            PD.DocumentName = If(PageSetup.CenterHeader <> "", PageSetup.CenterHeader, mName)
+            PD.DefaultPageSettings.Landscape = (PageSetup.Orientation = 2)
+            AddHandler PD.PrintPage,
+                Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                    Dim H As Single = Fnt.GetHeight(e.Graphics), Y As Single = e.MarginBounds.Top
+                    If PageSetup.CenterHeader <> "" Then
+                        Dim W As Single = e.Graphics.MeasureString(PageSetup.CenterHeader, Fnt).Width
+                        e.Graphics.DrawString(PageSetup.CenterHeader, Fnt, System.Drawing.Brushes.Black, e.MarginBounds.Left + (e.MarginBounds.Width - W) / 2, Y)
+                        Y += 2 * H
+                    End If
+                    Do While Line < Lines.Count AndAlso Y + H <= e.MarginBounds.Bottom
+                        e.Graphics.DrawString(Lines(Line), Fnt, System.Drawing.Brushes.Black, e.MarginBounds.Left, Y)
+                        Y += H
+                        Line += 1
+                    Loop
+                    e.HasMorePages = Line < Lines.Count
+                End Sub
+            PD.Print()
+        End Using
     End Sub
+
+    Private Shared Function PrintText(ByVal V As Object) As String
+        If V Is Nothing Then Return ""
+        If TypeOf V Is CellError Then Return "#N/A"
+        Return Convert.ToString(V, CultureInfo.CurrentCulture)
+    End Function
 
     Private Function ToRange(ByVal Cell As Object) As Range
         If TypeOf Cell Is Range Then Return CType(Cell, Range)
