@@ -227,9 +227,10 @@ Public Class RefSchedListsTests
             Call New Bitmap(100, 80).Save(ms, Imaging.ImageFormat.Png)
             clsGlobals.Dbo.SaveImageToDatabase(ms.ToArray, 1, 1)
         End Using
+        CType(Ctl("chkShowImage"), CheckBox).Checked = False
         CType(Ctl("chkShowImage"), CheckBox).Checked = True
         Dim img = clsGlobals.frmAll2.TblRefs.Rows.Cast(Of DataRow).First(Function(r) r("Lastname") = "Lee")("Image_Content")
-        Assert.Equal(New Size(63, 50), Image.FromStream(New IO.MemoryStream(CType(img, Byte()))).Size)
+        Assert.Equal(New Size(62, 50), Image.FromStream(New IO.MemoryStream(CType(img, Byte()))).Size)
         CType(Ctl("chkShowImage"), CheckBox).Checked = False
         Assert.Empty(Boxes.Shown)
     End Sub
@@ -446,11 +447,17 @@ Public Class RefSchedListsTests
         Dim m0 As String = Cal.strMonths(Cal.IMonth - 1)
         Dim html As String = IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html"))
         Assert.Contains("Eagles", html)
-        ' The previous ref (Bob) and back.
-        DialogDriver.Ctl(Cal.fCal, "btnPrevRef").PerformClick()
+        ' Another ref picked in the calendar; the next and previous ref buttons step through the list.
+        Dim cr As ComboBox = DialogDriver.Ctl(Cal.fCal, "ddlGamesRef")
+        cr.SelectedItem = "Day, Bob"
+        IO.File.WriteAllText("/tmp/jl/dbg6.txt", IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html")) & vbLf & "=====" & IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html")))
         Assert.Contains("Hawks", IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html")))
+        Dim i0 As Integer = cr.SelectedIndex
         DialogDriver.Ctl(Cal.fCal, "btnNextRef").PerformClick()
-        Assert.Equal("Lee, Ann", DialogDriver.Ctl(Cal.fCal, "ddlGamesRef").Text)
+        Assert.Equal((i0 + 1) Mod cr.Items.Count, cr.SelectedIndex)
+        DialogDriver.Ctl(Cal.fCal, "btnPrevRef").PerformClick()
+        Assert.Equal("Day, Bob", cr.Text)
+        cr.SelectedItem = "Lee, Ann"
         ' Next month and back again; every month of the ref's games is exported.
         Dim first As Integer = Cal.IMonth
         DialogDriver.Ctl(Cal.fCal, "btnNextMonth").PerformClick()

@@ -26,6 +26,7 @@ Public Class RefSchedMenusViewsTests
         clsGlobals.frmAll2.Hide()
         clsGlobals.frmAll2 = New formAllList
         clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
+        clsGlobals.Dbo.Display_mmddyy = "MM/dd/yy"
         clsGlobals.Pref.ExcelExt = "xls"
         clsGlobals.bTextFilesAsHtml = True
         clsGlobals.bAlwaysWriteSchedules = True

@@ -26,6 +26,16 @@ Public Class SqlServerTests
         clsGlobals.Pref.bAlwaysExportFullSchedules = False
         clsGlobals.Pref.InitKeyWords()
         clsGlobals.Pref.DBDir = Tmp.Folder
+        ' The shared state these jobs rest on, as a program start has it: no database open, a new
+        ' list window (an earlier test's filters stay in the old one), default chapter preferences
+        ' and date format.
+        clsGlobals.Dbo.CloseDB()
+        clsGlobals.frmAll2.Hide()
+        clsGlobals.frmAll2 = New formAllList
+        clsGlobals.DBPrefs = New clsDBPrefs
+        clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
+        clsGlobals.Dbo.Display_mmddyy = "MM/dd/yy"
+        Boxes.Shown.Clear()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -181,10 +191,6 @@ Public Class SqlServerTests
         ' Reopened as the program opens it, every list and grid comes from the server's SQL.
         clsGlobals.frmMain.RefreshFrmAll2(False)
         clsGlobals.frmAll2.Show()
-        ' Each tab shows its full list (an earlier test may have left a report chosen).
-        For Each cmb In {"cmbFunctionsRefs", "cmbFunctionsTeams", "cmbFunctionsGames", "cmbFunctionsAsss"}
-            CType(DialogDriver.Ctl(clsGlobals.frmAll2, cmb), ComboBox).SelectedIndex = 0
-        Next
         clsGlobals.frmAll2.InitAllTables()
         Assert.True(Boxes.Shown.Count = 0, String.Join(" || ", Boxes.Shown))
         Assert.Single(Rows("DGRefs"))

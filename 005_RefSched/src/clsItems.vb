@@ -149,7 +149,7 @@ Public MustInherit Class clsItems
                 If Item.RemoveFromDB Then
                     If oItems.Contains(Item.ID) Then
                         oItems.Remove(Item.ID)
-                        oItemsText.Remove(Item.Text)
+                        oItemsText.Remove(Item.TextAFull.ToLower)
                     End If
                 End If
             Catch ex As Exception

@@ -153,6 +153,14 @@ Public Class clsVideos
         End If
     End Sub
 
+    Public Overrides Function DeleteAllItems() As Boolean
+        If NoWrite() Then Return False
+
+        Dbo.GenNonQuerySql("Delete from RS_Videos Where Chp_ID=" + Chp_ID.ToString)
+        GetItemsFromDB()
+        Return True
+    End Function
+
     Public Overrides Sub SetCols()
         ImpColNames(0) = "Vid_ID"
         ImpColNames(1) = "Title"

@@ -32,12 +32,17 @@ Public Module modMain
         Application.Run(frmMain)
     End Sub
 
+    Private bModalShown As Boolean
+
     Private Sub EnableWindowsAfterDialog(ByVal sender As Object, ByVal e As EventArgs)
         For Each F As Form In Application.OpenForms
-            If F.Visible AndAlso F.Modal Then Exit Sub
+            If F.Visible AndAlso F.Modal Then bModalShown = True : Exit Sub
         Next
+        If Not bModalShown Then Exit Sub
+        ' Enabled still reads True while Mono keeps the window disabled, so it is set anew.
+        bModalShown = False
         For Each F As Form In Application.OpenForms
-            If Not F.Enabled Then F.Enabled = True
+            If F.Visible Then F.Enabled = False : F.Enabled = True
         Next
     End Sub
 
