@@ -446,12 +446,14 @@ Public Class RefSchedListsTests
         Assert.Equal("Lee, Ann", DialogDriver.Ctl(Cal.fCal, "ddlGamesRef").Text)
         Dim m0 As String = Cal.strMonths(Cal.IMonth - 1)
         Dim html As String = IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html"))
-        Assert.Contains("Eagles", html)
+        Assert.Contains("Game GID: 1,", html)
+        Assert.Contains("Game GID: 2,", html)
         ' Another ref picked in the calendar; the next and previous ref buttons step through the list.
         Dim cr As ComboBox = DialogDriver.Ctl(Cal.fCal, "ddlGamesRef")
         cr.SelectedItem = "Day, Bob"
-        IO.File.WriteAllText("/tmp/jl/dbg6.txt", IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html")) & vbLf & "=====" & IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html")))
-        Assert.Contains("Hawks", IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html")))
+        Dim bob As String = IO.File.ReadAllText(Tmp.File("Bob_Day_Sched_Cal_" & m0 & ".html"))
+        Assert.Contains("Game GID: 1,", bob)
+        Assert.DoesNotContain("Game GID: 2,", bob)
         Dim i0 As Integer = cr.SelectedIndex
         DialogDriver.Ctl(Cal.fCal, "btnNextRef").PerformClick()
         Assert.Equal((i0 + 1) Mod cr.Items.Count, cr.SelectedIndex)
