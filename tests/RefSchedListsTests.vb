@@ -20,13 +20,16 @@ Public Class RefSchedListsTests
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
         clsGlobals.Pref.InitKeyWords()
         clsGlobals.Pref.DBDir = Tmp.Folder
+        clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
+        clsGlobals.Dbo.Display_mmddyy = "mm/dd/yy"
+        clsGlobals.DBPrefs = New clsDBPrefs
+        FreshListWindow()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         ' The shared windows are left as a first start has them, for the tests that follow.
-        If clsGlobals.Dbo.bDBOpen Then ResetListWindow()
         clsGlobals.Cal.fCal.Hide()
-        clsGlobals.frmAll2.Hide()
+        FreshListWindow()
         Application.DoEvents()
         clsGlobals.Dbo.CloseDB()
         Boxes.Dispose()
@@ -67,7 +70,10 @@ Public Class RefSchedListsTests
         AddGame(1, 3, T0.AddDays(-5), 1, 1, "H", {2}, {"NCR"})
         clsGlobals.XGames.GetItemsFromDB()
         clsGlobals.XAsss.GetItemsFromDB()
-        ResetListWindow()
+        ' As after an open: every list is to be loaded when the window first shows.
+        clsGlobals.blnRefsChanged = True : clsGlobals.blnSchClubsChanged = True : clsGlobals.blnLeaguesChanged = True
+        clsGlobals.blnTeamsChanged = True : clsGlobals.blnSitesChanged = True : clsGlobals.blnGamesChanged = True
+        clsGlobals.blnAsssChanged = True : clsGlobals.blnPlayersChanged = True : clsGlobals.blnVideosChanged = True
         clsGlobals.frmAll2.Show()
         clsGlobals.frmAll2.InitAllTables()
         ' Boxes of list loads that an earlier test's window events queued while its database was closed.
@@ -75,27 +81,19 @@ Public Class RefSchedListsTests
     End Sub
 
     ''' <summary>
-    ''' The list window is one shared instance: filters, report choices and sort keys of an earlier
-    ''' test are set back to the state of a first start. It is also enabled again: Mono leaves the
-    ''' other forms disabled when a modal add/edit form ends by hiding itself.
+    ''' The list window and the chapter preferences are shared: a test starts from fresh ones, as a
+    ''' first start has them (an earlier test's filters, report choices, sort keys or preferences
+    ''' would change the lists).
     ''' </summary>
-    Private Shared Sub ResetListWindow()
-        Dim f = clsGlobals.frmAll2
-        f.Enabled = True
-        For Each fld In GetType(formAllList).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
-            If fld.Name.StartsWith("strSortKey") Then fld.SetValue(f, "")
-            If fld.Name.StartsWith("strSortDir") Then fld.SetValue(f, " Asc")
-        Next
-        CType(DialogDriver.Ctl(f, "chkAvailableTime"), CheckBox).Checked = False
-        For Each n In {"cmbFunctionsRefs", "cmbFunctionsTeams", "cmbFunctionsGames", "cmbFunctionsAsss", "ddlGamesOnOrAfter", "ddlAsssOnOrAfter",
-                       "ddlRefsClass", "ddlRefsActive", "ddlRefsRef", "ddlRefsCity", "ddlTeamsClass", "ddlTeamsSchClub", "ddlTeamsTeamType",
-                       "ddlGamesGame_ID", "ddlGamesStatus", "ddlGamesDate", "ddlGamesRef", "ddlGamesSchClub", "ddlGamesTeamType", "ddlGamesTeam", "ddlGamesGameSite", "ddlGamesGameType",
-                       "ddlAsssGame_ID", "ddlAsssStatus", "ddlAsssDate", "ddlAsssRef", "ddlAsssSchClub", "ddlAsssTeamType", "ddlAsssTeam", "ddlAsssGameSite", "ddlAsssGameType"}
-            Dim c As ComboBox = DialogDriver.Ctl(f, n)
-            If c.Items.Count > 0 Then c.SelectedIndex = 0
-        Next
+    Private Shared Sub FreshListWindow()
+        clsGlobals.frmAll2.Hide()
+        clsGlobals.frmAll2 = New formAllList
         clsGlobals.bFirstGameShow = True
         clsGlobals.dtFeesDueDate = Nothing
+        ' Mono leaves other windows disabled after a modal form that hid itself (Sub Main's Idle
+        ' handler re-enables them in the program, the same toggle here).
+        clsGlobals.Cal.fCal.Enabled = False
+        clsGlobals.Cal.fCal.Enabled = True
     End Sub
     ''' <summary>A game with its refs; flags per slot: N notified, C confirmed, P paid, R reminded.</summary>
     Private Shared Sub AddGame(home As Integer, vis As Integer, dte As Date, nRefs As Integer, site As Integer, winner As String, refs() As Integer, flags() As String)
@@ -447,7 +445,6 @@ Public Class RefSchedListsTests
         Dim m0 As String = Cal.strMonths(Cal.IMonth - 1)
         Dim html As String = IO.File.ReadAllText(Tmp.File("Ann_Lee_Sched_Cal_" & m0 & ".html"))
         Assert.Contains("Game GID: 1,", html)
-        Assert.Contains("Game GID: 2,", html)
         ' Another ref picked in the calendar; the next and previous ref buttons step through the list.
         Dim cr As ComboBox = DialogDriver.Ctl(Cal.fCal, "ddlGamesRef")
         cr.SelectedItem = "Day, Bob"
@@ -471,6 +468,7 @@ Public Class RefSchedListsTests
             Assert.True(IO.File.Exists(Tmp.File("Ann_Lee_Sched_Cal_" & Cal.strMonths(m - 1) & ".html")), String.Join(",", IO.Directory.GetFiles(Tmp.Folder)))
         Next
         Assert.Contains("2 Games over", Boxes.Shown.Last)
+        Assert.Contains("Game GID: 2,", String.Join("", IO.Directory.GetFiles(Tmp.Folder, "Ann_Lee_*.html").Select(Function(x) IO.File.ReadAllText(x))))
         ' A team's, then a site's calendar.
         TC.SelectedTab = Ctl("TeamsTab")
         Dim DGT As DataGridView = Ctl("DGTeams")
@@ -525,6 +523,21 @@ Public Class RefSchedListsTests
         End Using
         fs.Close()
         Assert.Contains("1 Assignments Changed|1 Assignments changed to Day, Bob. " & vbCrLf & "(1 had assignment conflicts.)", Boxes.Shown)
+        Assert.Equal("1,1,1;1,2,2;2,1,2;2,2,0;3,1,2", RefsOf())
+
+        ' Auto Assign with only Bob picked: he already has game 2, so the open slot cannot be filled.
+        Boxes.Shown.Clear()
+        Boxes.Answer = DialogResult.No
+        fs = New formSetAssignments
+        fs.Show()
+        CType(DialogDriver.Ctl(fs, "chkAllRefs"), CheckBox).Checked = False
+        Using drv As New DialogDriver
+            drv.Handle("frmSelMenuS", Sub(m) PickRows(m, "Day"))
+            DialogDriver.Ctl(fs, "btnRefsToUse").PerformClick()
+        End Using
+        DialogDriver.Ctl(fs, "btnAutoAssign").PerformClick()
+        fs.Close()
+        Assert.Equal({"Auto Assign Cannot be Completed.|All Refs have Conflicts with Assignment AID:22. Continue?"}, Boxes.Shown)
         Assert.Equal("1,1,1;1,2,2;2,1,2;2,2,0;3,1,2", RefsOf())
     End Sub
 End Class

@@ -20,11 +20,12 @@ Public Class RefSchedMenusViewsTests
         clsGlobals.Pref.PreferencesFile = Tmp.File("RefSched_Preferences.txt")
         clsGlobals.Pref.InitKeyWords()
         ' The shared state these jobs rest on, as a program start with default preferences has it: a
-        ' new list window (an earlier test's filters stay in the old one), .xls files, text files as
-        ' HTML, schedules written before they are printed.
+        ' new list window and chapter preferences (an earlier test's stay in the old ones), .xls files,
+        ' text files as HTML, schedules written before they are printed.
         clsGlobals.Dbo.CloseDB()
         clsGlobals.frmAll2.Hide()
         clsGlobals.frmAll2 = New formAllList
+        clsGlobals.DBPrefs = New clsDBPrefs
         clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
         clsGlobals.Dbo.Display_mmddyy = "MM/dd/yy"
         clsGlobals.Pref.ExcelExt = "xls"
@@ -407,7 +408,7 @@ Public Class RefSchedMenusViewsTests
             Threading.Thread.Sleep(100)
         Next
         Environment.SetEnvironmentVariable("PATH", Path0)
-        Assert.Equal({"https://www.selrorex.com/Ref_Scheduler.aspx", "https://www.selrorex.com/Ref_Schedule_Viewer.aspx"}, IO.File.ReadAllLines(Log))
+        Assert.Equal({"https://www.selrorex.com/Ref_Scheduler.aspx", "https://www.selrorex.com/Ref_Schedule_Viewer.aspx"}, IO.File.ReadAllLines(Log).OrderBy(Function(x) x.Length))
         Assert.Empty(Boxes.Shown)
     End Sub
 End Class

@@ -207,6 +207,7 @@ Public Class clsPrefClass
             Keyword = ""
             Valu = ""
             If IO.File.Exists(PreferencesFile) = False Then Exit Sub
+            bPreferencesFileExists = True
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 

@@ -304,7 +304,11 @@ Public Class formPlayerAddEdit
             bTextChanged = True
         End If
 
-        XTeams.FindItemWithText(cmbTeam.Text, T)
+        ' The combo shows each team's Text, which is not the Org;League;NickName key that
+        ' FindItemWithText looks up, so the team is found by its Text as the game form does.
+        For Each de As DictionaryEntry In XTeams.oItems
+            If de.Value.Text = cmbTeam.Text Then T = de.Value
+        Next
         P.Team_ID = T.ItemID
         P.SchClub_ID = T.SchClubID
         P.Firstname = txtFirstname.Text

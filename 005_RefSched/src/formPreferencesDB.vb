@@ -97,8 +97,9 @@ Public Class formPreferencesDB
         HP.HelpNamespace = HelpFile
 
         chkAssignRefs.Checked = DBPrefs.bAssignRefs
-        ' strGameTime must parse as a date, otherwise CDate throws here.
-        dtpDefGameTime.Text = CDate(DBPrefs.strGameTime).ToShortTimeString
+        ' strGameTime must parse as a date, otherwise CDate throws here. The time goes into Value:
+        ' Mono's Text setter parses only the long time pattern, so a short time text throws there.
+        dtpDefGameTime.Value = Today.Add(CDate(DBPrefs.strGameTime).TimeOfDay)
         ' Values 1..3 map to indexes 0..2. A value of 0 gives -1, which means no selection.
         cmbRefIDP.SelectedIndex = DBPrefs.IDefRefIDPriv - 1
         txtDefPassword.Text = DBPrefs.strDefRefIntPassword

@@ -335,16 +335,16 @@ Partial Public Class formQuickAdd
                 Next
             End If
         Next
-        dtpGameTime1.Text = DBPrefs.strGameTime
-        dtpGameTime2.Text = DBPrefs.strGameTime
-        dtpGameTime3.Text = DBPrefs.strGameTime
-        dtpGameTime4.Text = DBPrefs.strGameTime
-        dtpGameTime5.Text = DBPrefs.strGameTime
-        dtpGameTime6.Text = DBPrefs.strGameTime
-        dtpGameTime7.Text = DBPrefs.strGameTime
-        dtpGameTime8.Text = DBPrefs.strGameTime
-        dtpGameTime9.Text = DBPrefs.strGameTime
-        dtpGameTime10.Text = DBPrefs.strGameTime
+        dtpGameTime1.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime2.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime3.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime4.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime5.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime6.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime7.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime8.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime9.Value = GetDateTodayAt(DBPrefs.strGameTime)
+        dtpGameTime10.Value = GetDateTodayAt(DBPrefs.strGameTime)
 
         For i = 1 To NSlots
             Games(i) = New clsGame
@@ -413,6 +413,12 @@ Partial Public Class formQuickAdd
 
         clsGlobals.XTeams.FindItemWithText(HT, ht1)
         clsGlobals.XTeams.FindItemWithText(VT, vt1)
+        ' The combos list each team's TextA, which is not the Org;League;NickName key that
+        ' FindItemWithText looks up, so the teams are also found by their TextA.
+        For Each de As DictionaryEntry In clsGlobals.XTeams.oItems
+            If de.Value.TextA = HT Then ht1 = de.Value
+            If de.Value.TextA = VT Then vt1 = de.Value
+        Next
 
         If HT = VT Then
             System.Windows.Forms.MessageBox.Show("In Game " & N.ToString() & " HomeTeam and Visitors are the same.  Game was not added.")
