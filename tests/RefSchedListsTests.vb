@@ -40,6 +40,8 @@ Public Class RefSchedListsTests
     ''' Refs Ann (class 1, all paid up), Bob (class 2, dues not paid, fees owed, no email) and Cy
     ''' (inactive, no games); orgs Central and North; teams Eagles (Central), Hawks and Owls (North);
     ''' two sites; game 1 Eagles-Hawks tomorrow (Ann, Bob), game 2 Hawks-Owls in 10 days (Ann, one
+    ''' slot open), game 3 Eagles-Owls 5 days ago, won by the home side (Bob, not paid).
+    ''' </summary>
     Private Sub OpenTestDb()
         Dim file As String = Tmp.File("RefSched.mdb")
         Dim db As New clsDbo With {.DbName = file, .Chp_ID = 1}
@@ -95,6 +97,7 @@ Public Class RefSchedListsTests
         clsGlobals.Cal.fCal.Enabled = False
         clsGlobals.Cal.fCal.Enabled = True
     End Sub
+
     ''' <summary>A game with its refs; flags per slot: N notified, C confirmed, P paid, R reminded.</summary>
     Private Shared Sub AddGame(home As Integer, vis As Integer, dte As Date, nRefs As Integer, site As Integer, winner As String, refs() As Integer, flags() As String)
         Dim G As New clsGame With {.Home_ID = home, .Visitor_ID = vis, .GameDate = dte, .NumberRefs = nRefs, .Site_ID = site,
@@ -171,10 +174,6 @@ Public Class RefSchedListsTests
         DialogDriver.Ctl(f, "cmdSel").PerformClick()
         DialogDriver.Ctl(f, "btnOK").PerformClick()
     End Sub
-
-    Private Shared Function GameText(DID As Integer) As String
-        Return clsGlobals.XGames.oItems.Values.Cast(Of clsGame).First(Function(g) g.DID = DID).Text
-    End Function
 
     <Fact>
     Public Sub RefsTab_CannedReports()
@@ -281,7 +280,10 @@ Public Class RefSchedListsTests
         Assert.Equal("1,1,1,Y;1,2,2,Y;2,1,1,Y;2,2,0,N;3,1,2,N", Slots())
         f.SelectedIndex = 8
         Assert.Equal("1,1,1,N;1,2,2,N;2,1,1,N;2,2,0,N;3,1,2,N", Slots())
-        Assert.Equal(2, Boxes.Shown.Count)
+        ' Clear All, the undisplayed past game included.
+        Click("btnClearAsssAll")
+        Assert.Equal("1,1,0;1,2,0;2,1,0;2,2,0;3,1,0", RefsOf())
+        Assert.Equal({"Delete Confirm.|Clear all Assignments (Including Undisplayed Assignments)?", "Assignments Cleared.|All Assignments Cleared."}, Boxes.Shown.Skip(2))
     End Sub
 
     <Fact>
@@ -350,7 +352,7 @@ Public Class RefSchedListsTests
                                                  CType(DialogDriver.Ctl(f, "cmbRef"), ComboBox).SelectedItem = "Dunn, Cy"
                                                  menu.Handle("frmSelMenuS", Sub(m) PickRows(m, "None"))
                                                  DialogDriver.Ctl(f, "btnSetAssignments").PerformClick()
-                                                 ' Ann's and Cy's game-2 slots are marked reminded.
+                                                 ' All of Ann's and Cy's slots are marked reminded.
                                                  CType(DialogDriver.Ctl(f, "ddlSetFunctionType"), ComboBox).SelectedItem = "Reminded"
                                                  menu.Handle("frmSelMenuS", Sub(m) PickRows(m, "Lee, Ann", "Dunn, Cy"))
                                                  DialogDriver.Ctl(f, "btnSelect").PerformClick()
@@ -491,7 +493,7 @@ Public Class RefSchedListsTests
         ' Cy is blocked from the Hawks; putting him on game 2 (Hawks at home) is flagged, and No keeps the slot open.
         clsGlobals.DBPrefs.bAllowBlocks = True
         clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Blocks (Ref_DID,Chp_ID,UserType,Block_DID,Block_Subject,Block_Type,Block_Order) values (3,1,'R',2,3,1,1)")
-        Dim DG As DataGridView = Pick("DGAsss", 3)
+        Pick("DGAsss", 3)
         Boxes.Answer = DialogResult.No
         Using drv As New DialogDriver
             drv.Handle("formAssAddEdit", Sub(f)

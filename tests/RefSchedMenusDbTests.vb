@@ -42,6 +42,14 @@ Public Class RefSchedMenusDbTests
         Tmp.Dispose()
     End Sub
 
+    ''' <summary>A dialog driver that leaves the program's own windows (main and list window) alone.</summary>
+    Private Shared Function Driver() As DialogDriver
+        Dim drv As New DialogDriver
+        drv.Handle("formAllList", Sub(f) Return)
+        drv.Handle("formMain", Sub(f) Return)
+        Return drv
+    End Function
+
     Private Shared Function Member(name As String) As Object
         Return GetType(formMain).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(clsGlobals.frmMain)
     End Function
@@ -51,7 +59,7 @@ Public Class RefSchedMenusDbTests
     ''' (OF1 or SF1), the file is typed into the dialog and the dialog confirmed.
     ''' </summary>
     Private Sub Click(item As String, Optional dialog As String = Nothing, Optional file As String = Nothing)
-        Using drv As New DialogDriver
+        Using drv As DialogDriver = Driver()
             If dialog IsNot Nothing Then
                 Dim fdlg As FileDialog = Member(dialog)
                 drv.Handle("DialogForm", Sub(f)
@@ -154,7 +162,8 @@ Public Class RefSchedMenusDbTests
     <Fact>
     Public Sub ProgramPreferences_OK_WritesThePreferencesFile()
         NewDb("Chapter.mdb")
-        Using drv As New DialogDriver
+        Dim fmt As String = clsGlobals.Pref.Display_mmddyy_Date
+        Using drv As DialogDriver = Driver()
             drv.Handle("formPreferencesProg", Sub(f)
                                                   DialogDriver.Ctl(f, "cmbDateFormat").Text = "yyyy/MM/dd"
                                                   DialogDriver.Ctl(f, "chkSaveInDBPrefsAlso").Checked = True
@@ -171,14 +180,19 @@ Public Class RefSchedMenusDbTests
         Assert.Equal(Tmp.Folder, Q.DBDir)
         ' The date format goes to the open database too.
         Assert.Equal("yyyy/MM/dd", clsGlobals.Dbo.ReadDb("DateFormat", ""))
-        clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
+        ' The other tests keep the date format they started with.
+        clsGlobals.Pref.Display_mmddyy_Date = fmt
+        clsGlobals.Dbo.Display_mmddyy = fmt
     End Sub
 
     <Fact>
     Public Sub DatabasePreferences_OK_KeepsThemInTheDatabase()
         NewDb("Chapter.mdb")
-        Using drv As New DialogDriver
+        Dim gameTime As TimeSpan
+        Using drv As DialogDriver = Driver()
             drv.Handle("formPreferencesDB", Sub(f)
+                                                ' The dialog comes up filled in (its Load ran to the end).
+                                                gameTime = CType(DialogDriver.Ctl(f, "dtpDefGameTime"), DateTimePicker).Value.TimeOfDay
                                                 DialogDriver.Ctl(f, "txtChapterTitle").Text = "North Chapter"
                                                 DialogDriver.Ctl(f, "txtHRFee").Text = "42"
                                                 CType(DialogDriver.Ctl(f, "btnOK"), Button).PerformClick()
@@ -187,10 +201,12 @@ Public Class RefSchedMenusDbTests
             Assert.Empty(drv.Errors)
         End Using
         Assert.DoesNotContain(Boxes.Shown, Function(b) b.Contains("not accepted"))
+        Assert.Equal(New TimeSpan(19, 0, 0), gameTime)
         clsGlobals.DBPrefs.ChapterTitle = ""
         clsGlobals.DBPrefs.GetPrefFromDB(clsGlobals.Dbo, clsGlobals.Chp_ID, False)
         Assert.Equal("North Chapter", clsGlobals.DBPrefs.ChapterTitle)
         Assert.Equal(42.0, clsGlobals.DBPrefs.DefHRFee)
+        Assert.Equal(New TimeSpan(19, 0, 0), CDate(clsGlobals.DBPrefs.strGameTime).TimeOfDay)
     End Sub
 
     <Fact>
@@ -243,6 +259,29 @@ Public Class RefSchedMenusDbTests
         Assert.Equal(1, Count("Select Count(*) from RS_Teams where NickName='Eagles' and CoachEmail='coach@example.org'"))
         ' Each team's organisation is added with it.
         Assert.Equal(2, Count("Select Count(*) from RS_SchClubs"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportTeamsAccessAndSites_FromAccessExcelAndText()
+        Dim src As String = NewDb("Source.mdb")
+        For Each s As String In {
+            "Insert into RS_SchClubs (Chp_ID,DID,SchClubName) values (1,1,'Central')",
+            "Insert into RS_Teams (Chp_ID,DID,SchClub_ID,TeamType,NickName) values (1,1,1,'Boys Var','Eagles')",
+            "Insert into RS_Sites (Chp_ID,DID,SchClub_ID,GameSite,GameSiteAddress) values (1,1,1,'Central Field','1 Main St')"}
+            clsGlobals.Dbo.GenNonQuerySql(s)
+        Next
+        NewDb("Chapter.mdb")
+
+        Click("tsmiImportTeamsAccess", "OF1", src)
+        Click("tsmiImportSitesAccess", "OF1", src)
+        Click("tsmiImportSitesExcel", "OF1", Workbook("Sites.xlsx", {"School", "GameSite", "GameSiteAddress"}, {"East", "East Park", "2 Oak Ave"}))
+        Click("tsmiImportSitesText", "OF1", TextFile("Sites.txt", "School,GameSite", "Central,Back Field"))
+
+        Assert.Equal(1, GridRows("DGTeams").Count)
+        Assert.Equal(3, GridRows("DGSites").Count)
+        Assert.Equal(1, Count("Select Count(*) from RS_Sites where GameSite='Central Field' and GameSiteAddress='1 Main St'"))
+        Assert.Equal(1, Count("Select Count(*) from RS_Sites Si, RS_SchClubs S where Si.SchClub_ID=S.SchClub_ID and S.SchClubName='East' and GameSite='East Park'"))
+        Assert.Equal(2, Count("Select Count(*) from RS_Sites Si, RS_SchClubs S where Si.SchClub_ID=S.SchClub_ID and S.SchClubName='Central'"))
     End Sub
 
     <Fact>
