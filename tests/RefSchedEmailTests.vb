@@ -175,7 +175,7 @@ Public Class RefSchedEmailTests
     ''' <summary>The messages the server received since the test began, in order.</summary>
     Private Function Mails() As List(Of String)
         Return Directory.GetFiles(MailDir).Where(Function(f) Not Before.Contains(f)).
-            OrderBy(Function(f) CInt(Path.GetFileNameWithoutExtension(f))).Select(Function(f) File.ReadAllText(f)).ToList()
+            OrderBy(Function(f) CLng(Path.GetFileNameWithoutExtension(f))).Select(Function(f) File.ReadAllText(f)).ToList()
     End Function
 
     ''' <summary>Each message's envelope recipients, sorted (the program's order is its lists' order).</summary>
