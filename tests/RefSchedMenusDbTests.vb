@@ -6,7 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' formMain's Database and Program menus (issue 10): Create New and Open an Access database, the
-''' program and database preferences, the imports of refs, organisations, teams, games and
+''' program and database preferences, the imports of refs, organisations, teams, sites, games and
 ''' assignments from Access, Excel and text files, and Exit. Each job is started by clicking its
 ''' menu item or toolbar button; the file dialogs are filled in and confirmed as their user does,
 ''' the program's message boxes are closed and kept (MsgBoxCatcher).
