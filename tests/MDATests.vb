@@ -227,4 +227,43 @@ Public Class MDATests
             Assert.Empty(Closer.Shown)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SelectionMenu_CalculationsDialog_AddsASum()
+        Using Tmp As New TempFolder, Closer As New MsgBoxCatcher, Drv As New DialogDriver
+            Dim File As String = MakeCube(Tmp, Closer)
+            Dim M As MDA.clsMDA = OpenCube(File)
+            M.Present(0, 1)
+            Dim F As MDA.frmSelMenuS = Application.OpenForms.OfType(Of MDA.frmSelMenuS)().Single(Function(x) x.SelAts Is M.EleTabs)
+            ' Calculations -> Add Calculation (an aggregation) -> Select Elements: all -> OK -> Ok.
+            Dim Listed As String = ""
+            Drv.Handle("frmCalc", Sub(c) c.BeginInvoke(Sub()
+                                                          DialogDriver.Ctl(c, "btnAdd").PerformClick()
+                                                          Listed = String.Join(",", CType(DialogDriver.Ctl(c, "lbCalcs"), ListBox).Items.Cast(Of Object))
+                                                          DialogDriver.Ctl(c, "btnOk").PerformClick()
+                                                      End Sub))
+            Drv.Handle("frmCalcDef", Sub(d) d.BeginInvoke(Sub()
+                                                             DialogDriver.Ctl(d, "bAddSelect").PerformClick()
+                                                             DialogDriver.Ctl(d, "btnOk").PerformClick()
+                                                         End Sub))
+            Drv.Handle("frmSelMenuS", Sub(s)
+                                          If s Is F Then Exit Sub
+                                          CType(s, MDA.frmSelMenuS).cmdSelAll.PerformClick()
+                                          CType(s, MDA.frmSelMenuS).btnOK.PerformClick()
+                                      End Sub)
+            Try
+                F.btnCalc.PerformClick()
+                Assert.Empty(Drv.Errors)
+                Assert.Equal("Aggregation 1", Listed)
+                Assert.Contains("Aggregation 1", F.lbAvl.Items.Cast(Of Object)().Select(Function(o) o.ToString))
+            Finally
+                F.Close()
+            End Try
+            M.DbClose()
+            M = OpenCube(File)
+            Assert.Equal(Cell(1, 2) + Cell(2, 2) + Cell(3, 2), Read(M, 4, 2))
+            M.DbClose()
+            Assert.Empty(Closer.Shown)
+        End Using
+    End Sub
 End Class

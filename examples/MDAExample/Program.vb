@@ -49,6 +49,10 @@ Module Program
         Dim IRtn As Integer
         Cube.DbOpen(MDADBI.IDatabaseType, IRtn)
         If IRtn = 0 Then
+            ' The host turns on the menu's Excel export for each dimension.
+            For Each et As MDA.clsMDAEleTab In Cube.EleTabs.colEleTabs
+                et.ExcelOn = True
+            Next
             Cube.Present(1, 1)
             Cube.DbClose()
         End If

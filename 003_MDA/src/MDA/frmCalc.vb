@@ -25,6 +25,9 @@ Public Class frmCalc
         End If
         ' for each dimension add a tab page and a chart control to the Tab control
         NDim = 0
+        ' Adding the first tab page selects it and raises SelectedIndexChanged on Mono (not on
+        ' Windows) before ICalcDimFlg exists; the handler is attached once the pages are in.
+        RemoveHandler TabControl1.SelectedIndexChanged, AddressOf TabControl1_SelectedIndexChanged
         For Each et In SelAts.colEleTabs
             NDim = NDim + 1
             ' add tab page and chart parameters
@@ -44,6 +47,7 @@ Public Class frmCalc
         ' must fall in this range.
         ReDim Me.ICalcDimFlg(NDim)
         ReDim Me.NseCan(NDim)
+        AddHandler TabControl1.SelectedIndexChanged, AddressOf TabControl1_SelectedIndexChanged
         Resize_Redraw()
         ' IDim counts from 1, while SelectTab takes a 0-based index.
         TabControl1.SelectTab(IDim - 1)
