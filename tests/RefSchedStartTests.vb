@@ -44,6 +44,8 @@ Public Class RefSchedStartTests
         P.Display_mmddyy_Date = "yy/MM/dd"
         P.bExportSelectItems = True
         P.bAutoEmailAllOff = True
+        P.bAlwaysWriteSchedules = False
+        P.bTextFilesAsHtml = False
         P.Write()
 
         Dim Q As New clsPrefClass
@@ -64,6 +66,11 @@ Public Class RefSchedStartTests
         Assert.Equal("yy/MM/dd", Q.Display_mmddyy_Date)
         Assert.True(Q.bExportSelectItems)
         Assert.True(Q.bAutoEmailAllOff)
+        Assert.True(Q.bPreferencesFileExists)
+        ' The exports read the program-wide copies of these two.
+        Assert.False(clsGlobals.bAlwaysWriteSchedules)
+        Assert.False(clsGlobals.bTextFilesAsHtml)
+        clsGlobals.bAlwaysWriteSchedules = True : clsGlobals.bTextFilesAsHtml = True
         Assert.DoesNotContain(Boxes.Shown, Function(b) b.Contains("Preferences File"))
     End Sub
 

@@ -260,10 +260,11 @@ Public Class clsPrefClass
                     Case KeyWordsI(15)
                         bEmailTextEmbed = CBool(Valu)
                     Case KeyWordsI(16)
+                        ' The exports read the shared copies (formPreferencesProg sets both).
                         bAlwaysWriteSchedules = CBool(Valu)
+                        clsGlobals.bAlwaysWriteSchedules = bAlwaysWriteSchedules
                     Case KeyWordsI(17)
                         bTextFilesAsHtml = CBool(Valu)
-                        ' The exports read the shared copy (formPreferencesProg sets both).
                         clsGlobals.bTextFilesAsHtml = bTextFilesAsHtml
                     Case KeyWordsI(18)
                         bFlagGameLocDateTimeConflicts = CBool(Valu)
