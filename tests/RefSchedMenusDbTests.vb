@@ -25,10 +25,7 @@ Public Class RefSchedMenusDbTests
         clsGlobals.Pref.bAlwaysExportFullSchedules = False
         clsGlobals.Pref.DBDir = Tmp.Folder
         ' A program start's list window and chapter preferences: earlier tests leave theirs.
-        clsGlobals.Dbo.CloseDB()
-        clsGlobals.frmAll2.Hide()
-        clsGlobals.frmAll2 = New formAllList
-        clsGlobals.DBPrefs = New clsDBPrefs
+        ProgramState.AsAtStart()
         Boxes.Shown.Clear()
     End Sub
 

@@ -22,10 +22,7 @@ Public Class RefSchedMenusViewsTests
         ' The shared state these jobs rest on, as a program start with default preferences has it: a
         ' new list window and chapter preferences (an earlier test's stay in the old ones), .xls files,
         ' text files as HTML, schedules written before they are printed.
-        clsGlobals.Dbo.CloseDB()
-        clsGlobals.frmAll2.Hide()
-        clsGlobals.frmAll2 = New formAllList
-        clsGlobals.DBPrefs = New clsDBPrefs
+        ProgramState.AsAtStart()
         clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
         clsGlobals.Dbo.Display_mmddyy = "MM/dd/yy"
         clsGlobals.Pref.ExcelExt = "xls"

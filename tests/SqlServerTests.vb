@@ -29,10 +29,7 @@ Public Class SqlServerTests
         ' The shared state these jobs rest on, as a program start has it: no database open, a new
         ' list window (an earlier test's filters stay in the old one), default chapter preferences
         ' and date format.
-        clsGlobals.Dbo.CloseDB()
-        clsGlobals.frmAll2.Hide()
-        clsGlobals.frmAll2 = New formAllList
-        clsGlobals.DBPrefs = New clsDBPrefs
+        ProgramState.AsAtStart()
         clsGlobals.Pref.Display_mmddyy_Date = "MM/dd/yy"
         clsGlobals.Dbo.Display_mmddyy = "MM/dd/yy"
         Boxes.Shown.Clear()

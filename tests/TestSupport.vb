@@ -64,3 +64,15 @@ Public Class MsgBoxCatcher
         Tmr.Dispose()
     End Sub
 End Class
+
+''' <summary>The shared state the program's jobs rest on, as a program start has it: no database
+''' open, a new list window (an earlier test's filters stay in the old one) and default chapter
+''' preferences.</summary>
+Public Module ProgramState
+    Public Sub AsAtStart()
+        RefSched.clsGlobals.Dbo.CloseDB()
+        RefSched.clsGlobals.frmAll2.Hide()
+        RefSched.clsGlobals.frmAll2 = New RefSched.formAllList
+        RefSched.clsGlobals.DBPrefs = New RefSched.clsDBPrefs
+    End Sub
+End Module
