@@ -73,21 +73,29 @@ Partial Public Class formMain
             Dbo.CloseDB()
             If DBRes Then DBRes = OpenDatabase(True)
 
-            If DBRes Then
-                frmAll2.InitAllTables()
-                frmAll2.Show()
-            Else
-                Dbo.CloseDB()
-                If DboHold.bDBOpen Then
-                    ReOpenPreviousDB()
-                Else
-                    LabelDatabase()
-                End If
-            End If
+            ShowOpenedDatabase(DBRes)
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Problem creating the new Database." & vbCrLf & vbCrLf & ex.Message, "Create New Database", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' After a database is opened or created: its lists are shown, or, when it did not open,
+    ''' the held previous database is opened again (with none held, none is open).
+    ''' </summary>
+    Private Sub ShowOpenedDatabase(ByVal DBRes As Boolean)
+        If DBRes Then
+            frmAll2.InitAllTables()
+            frmAll2.Show()
+        Else
+            Dbo.CloseDB()
+            If DboHold.bDBOpen Then
+                ReOpenPreviousDB()
+            Else
+                LabelDatabase()
+            End If
+        End If
     End Sub
 
     ''' <summary>

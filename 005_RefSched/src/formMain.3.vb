@@ -454,17 +454,7 @@ Partial Public Class formMain
 
         DBRes = OpenDatabase(True)
 
-        If DBRes Then
-            frmAll2.InitAllTables()
-            frmAll2.Show()
-        Else
-            Dbo.CloseDB()
-            If DboHold.bDBOpen Then
-                ReOpenPreviousDB()
-            Else
-                LabelDatabase()
-            End If
-        End If
+        ShowOpenedDatabase(DBRes)
     End Sub
 
     Private Sub tsmiCreateNewDB_Click(sender As Object, e As EventArgs) Handles tsmiCreateNewDB.Click, tsbNew.Click
@@ -485,273 +475,115 @@ Partial Public Class formMain
         Me.Close()
     End Sub
 
-    Private Sub tsmiImportRefsAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsAccess.Click
+    ''' <summary>
+    ''' The import menus of the lists: asks for the Access database, Excel file or text file (Src)
+    ''' to import What from, hands its name on in ImportFileName (Import is given none), imports
+    ''' Items from it, flags the lists that change (SetChanged) and reloads the tables.
+    ''' </summary>
+    Private Sub ImportItems(ByVal Items As clsItems, ByVal What As String, ByVal Src As DSrc, ByVal SetChanged As Action)
         Try
             OF1.InitialDirectory = Pref.DBDir
             OF1.FileName = ""
-            OF1.Title = "Enter the Access Database to Import the Refs from."
             OF1.CheckFileExists = True
-            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
-            OF1.FilterIndex = 1
+            Select Case Src
+                Case DSrc.AccessSS
+                    OF1.Title = "Enter the Access Database to Import the " & What & " from."
+                    OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
+                    OF1.FilterIndex = 1
+                Case DSrc.Excel
+                    OF1.Title = "Enter the Excel file to Import the " & What & " from."
+                    OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
+                    OF1.FilterIndex = 2
+                Case Else
+                    OF1.Title = "Enter the Text File to Import the " & What & " from."
+                    OF1.Filter = "*.txt|*.txt|*.*|*.*"
+                    OF1.FilterIndex = 1
+            End Select
 
             If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ImportFileName = OF1.FileName
-                XRefs.Import(True, DSrc.AccessSS)
-                blnRefsChanged = True
+                Items.Import(Src = DSrc.AccessSS, Src)
+                SetChanged()
                 frmAll2.InitTables()
             End If
         Catch Ex As Exception
             MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
+    End Sub
+
+    Private Sub tsmiImportRefsAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsAccess.Click
+        ImportItems(XRefs, "Refs", DSrc.AccessSS, Sub() blnRefsChanged = True)
     End Sub
 
     Private Sub tsmiImportRefsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsExcel.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Excel file to Import the Refs from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
-            OF1.FilterIndex = 2
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XRefs.Import(False, DSrc.Excel)
-                blnRefsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XRefs, "Refs", DSrc.Excel, Sub() blnRefsChanged = True)
     End Sub
 
     Private Sub tsmiImportRefsText_Click(sender As Object, e As EventArgs) Handles tsmiImportRefsText.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Text File to Import the Refs from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.txt|*.txt|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XRefs.Import(False, DSrc.Text)
-                blnRefsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XRefs, "Refs", DSrc.Text, Sub() blnRefsChanged = True)
     End Sub
 
     Private Sub tsmiImportSchoolsAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsAccess.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Access Database to Import the " & DBPrefs.strOrgTypes & " from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XSchClubs.Import(True, DSrc.AccessSS)
-                blnSchClubsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XSchClubs, DBPrefs.strOrgTypes, DSrc.AccessSS, Sub() blnSchClubsChanged = True)
     End Sub
 
     Private Sub tsmiImportSchoolsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsExcel.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Excel file to Import the " & DBPrefs.strOrgTypes & " from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
-            OF1.FilterIndex = 2
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XSchClubs.Import(False, DSrc.Excel)
-                blnSchClubsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XSchClubs, DBPrefs.strOrgTypes, DSrc.Excel, Sub() blnSchClubsChanged = True)
     End Sub
 
     Private Sub tsmiImportSchoolsText_Click(sender As Object, e As EventArgs) Handles tsmiImportSchoolsText.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Text File to Import the " & DBPrefs.strOrgTypes & " from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.txt|*.txt|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XSchClubs.Import(False, DSrc.Text)
-                blnSchClubsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XSchClubs, DBPrefs.strOrgTypes, DSrc.Text, Sub() blnSchClubsChanged = True)
     End Sub
 
     Private Sub tsmiImportTeamsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportTeamsExcel.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Excel file to Import the Teams from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
-            OF1.FilterIndex = 2
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XTeams.Import(False, DSrc.Excel)
-                blnSchClubsChanged = True
-                blnTeamsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XTeams, "Teams", DSrc.Excel, Sub()
+                                                     blnSchClubsChanged = True
+                                                     blnTeamsChanged = True
+                                                 End Sub)
     End Sub
 
     Private Sub tsmiImportTeamsText_Click(sender As Object, e As EventArgs) Handles tsmiImportTeamsText.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Text File to Import the Teams from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.txt|*.txt|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XTeams.Import(False, DSrc.Text)
-                blnSchClubsChanged = True
-                blnTeamsChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XTeams, "Teams", DSrc.Text, Sub()
+                                                    blnSchClubsChanged = True
+                                                    blnTeamsChanged = True
+                                                End Sub)
     End Sub
 
     Private Sub tsmiImportGamesAccess_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesAccess.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Access Database to Import the Games from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.mdb|*.mdb|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XGames.Import(True, DSrc.AccessSS)
-                ' Assignments are the games' ref slots, so they change with the games.
-                blnGamesChanged = True
-                blnAsssChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ' Assignments are the games' ref slots, so they change with the games.
+        ImportItems(XGames, "Games", DSrc.AccessSS, Sub()
+                                                        blnGamesChanged = True
+                                                        blnAsssChanged = True
+                                                    End Sub)
     End Sub
 
     Private Sub tsmiImportGamesExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesExcel.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Excel file to Import the Games from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
-            OF1.FilterIndex = 2
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XGames.Import(False, DSrc.Excel)
-                blnGamesChanged = True
-                blnAsssChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XGames, "Games", DSrc.Excel, Sub()
+                                                     blnGamesChanged = True
+                                                     blnAsssChanged = True
+                                                 End Sub)
     End Sub
 
     Private Sub tsmiImportGamesText_Click(sender As Object, e As EventArgs) Handles tsmiImportGamesText.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Text File to Import the Games from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.txt|*.txt|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XGames.Import(False, DSrc.Text)
-                blnGamesChanged = True
-                blnAsssChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XGames, "Games", DSrc.Text, Sub()
+                                                    blnGamesChanged = True
+                                                    blnAsssChanged = True
+                                                End Sub)
     End Sub
 
     Private Sub tsmiImportAssignmentsExcel_Click(sender As Object, e As EventArgs) Handles tsmiImportAssignmentsExcel.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Excel file to Import the Assignments from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.xls|*.xls|*.xlsx|*.xlsx|*.*|*.*"
-            OF1.FilterIndex = 2
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XAsss.Import(False, DSrc.Excel)
-                ' An assignment row can add its game, as clsAsss.Import does.
-                blnGamesChanged = True
-                blnAsssChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ' An assignment row can add its game, as clsAsss.Import does.
+        ImportItems(XAsss, "Assignments", DSrc.Excel, Sub()
+                                                          blnGamesChanged = True
+                                                          blnAsssChanged = True
+                                                      End Sub)
     End Sub
 
     Private Sub tsmiImportAssignmentsText_Click(sender As Object, e As EventArgs) Handles tsmiImportAssignmentsText.Click
-        Try
-            OF1.InitialDirectory = Pref.DBDir
-            OF1.FileName = ""
-            OF1.Title = "Enter the Text File to Import the Assignments from."
-            OF1.CheckFileExists = True
-            OF1.Filter = "*.txt|*.txt|*.*|*.*"
-            OF1.FilterIndex = 1
-
-            If OF1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ImportFileName = OF1.FileName
-                XAsss.Import(False, DSrc.Text)
-                blnGamesChanged = True
-                blnAsssChanged = True
-                frmAll2.InitTables()
-            End If
-        Catch Ex As Exception
-            MessageBox.Show(Ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        End Try
+        ImportItems(XAsss, "Assignments", DSrc.Text, Sub()
+                                                         blnGamesChanged = True
+                                                         blnAsssChanged = True
+                                                     End Sub)
     End Sub
 
     Private Sub tsbShowListAllForm_Click(sender As Object, e As EventArgs) Handles tsbShowListAllForm.Click
@@ -984,12 +816,7 @@ Partial Public Class formMain
         f.ShowDialog()
     End Sub
 
-    Private Sub tsbHelp_Click(sender As Object, e As EventArgs) Handles tsbHelp.Click
-        HP.HelpNamespace = HelpFile
-        Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.TableOfContents)
-    End Sub
-
-    Private Sub tsmiHelpContents_Click(sender As Object, e As EventArgs) Handles tsmiHelpContents.Click
+    Private Sub tsmiHelpContents_Click(sender As Object, e As EventArgs) Handles tsmiHelpContents.Click, tsbHelp.Click
         HP.HelpNamespace = HelpFile
         Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.TableOfContents)
     End Sub
