@@ -413,12 +413,6 @@ Partial Public Class formQuickAdd
 
         clsGlobals.XTeams.FindItemWithText(HT, ht1)
         clsGlobals.XTeams.FindItemWithText(VT, vt1)
-        ' The combos list each team's TextA, which is not the Org;League;NickName key that
-        ' FindItemWithText looks up, so the teams are also found by their TextA.
-        For Each de As DictionaryEntry In clsGlobals.XTeams.oItems
-            If de.Value.TextA = HT Then ht1 = de.Value
-            If de.Value.TextA = VT Then vt1 = de.Value
-        Next
 
         If HT = VT Then
             System.Windows.Forms.MessageBox.Show("In Game " & N.ToString() & " HomeTeam and Visitors are the same.  Game was not added.")
