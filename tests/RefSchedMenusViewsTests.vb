@@ -204,19 +204,16 @@ Public Class RefSchedMenusViewsTests
         OpenTestDb()
         ShowTab("SitesTab")
         clsGlobals.blnEEAsk = True
-        ' The workbook Excel is left showing is written to this folder by the stand-in.
-        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Tmp.Folder)
-        Try
-            Using drv As New DialogDriver
-                drv.Handle("ExcelExport2", AddressOf AllFields)
-                MenuItem(item).PerformClick()
-                Assert.Empty(drv.Errors)
-            End Using
-        Finally
-            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
-        End Try
+        ' The workbook Excel is left showing is written by the stand-in to the folder Excel in the home.
+        Dim Shown As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Excel", sheet & ".xlsx")
+        IO.File.Delete(Shown)
+        Using drv As New DialogDriver
+            drv.Handle("ExcelExport2", AddressOf AllFields)
+            MenuItem(item).PerformClick()
+            Assert.Empty(drv.Errors)
+        End Using
         Dim xl As Object = CreateObject("Excel.Application")
-        Dim Rows = ReadSheet(xl.Workbooks.Open(Tmp.File(sheet & ".xlsx")).Worksheets(1))
+        Dim Rows = ReadSheet(xl.Workbooks.Open(Shown).Worksheets(1))
         Dim Col As Integer = Array.IndexOf(Rows(0).Split("|"c), column)
         Assert.True(Col >= 0, Rows(0))
         Assert.Equal(expect, String.Join("|", Rows.Skip(1).Select(Function(r) r.Split("|"c)(Col)).OrderBy(Function(x) x)))
@@ -319,6 +316,16 @@ Public Class RefSchedMenusViewsTests
     <InlineData("tsmiPrintTeamText", "formTeamSchedPrintOptions", "Hawks", "Hawks_Sched.txt")>
     Public Sub Print_WritesAndPrintsThePickedSchedule(item As String, optionsForm As String, pick As String, file As String)
         OpenTestDb()
+        If file.EndsWith("xls") Then
+            ' A schedule has the fields last chosen for a games export to Excel: here every one.
+            clsGlobals.blnEEAsk = True
+            Using drv As New DialogDriver
+                drv.Handle("ExcelExport2", AddressOf AllFields)
+                MenuItem("tsmiGamesExcel").PerformClick()
+            End Using
+        End If
+        Dim PDFs As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Before = If(IO.Directory.Exists(PDFs), IO.Directory.GetFiles(PDFs), {})
         clsGlobals.bTextFilesAsHtml = False
         Try
             Using drv As New DialogDriver
@@ -335,6 +342,25 @@ Public Class RefSchedMenusViewsTests
         Assert.True(Boxes.Shown.Count = 1, String.Join(" || ", Boxes.Shown))
         Assert.Contains("Completed:", Boxes.Shown(0))
         Assert.Contains("1 " & If(pick = "Hawks", "Team", "Ref") & " Schedules were Printed", Boxes.Shown(0))
+        If Not file.EndsWith("xls") Then Return
+        ' The printout (the default printer writes a PDF into ~/PDF) holds every column of the
+        ' schedule, and game 1's time as a time.
+        Dim Header = ReadSheet(CreateObject("Excel.Application").Workbooks.Open(Files(0)).Worksheets(1))(0).Split("|"c)
+        Assert.Contains("GameSiteAddress", Header)
+        Dim Text As String = ""
+        For i = 1 To 300
+            Dim Pdf = IO.Directory.GetFiles(PDFs).Except(Before).FirstOrDefault
+            If Pdf IsNot Nothing AndAlso New IO.FileInfo(Pdf).Length > 0 Then
+                Threading.Thread.Sleep(500)
+                Dim P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Text = P.StandardOutput.ReadToEnd
+                Exit For
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.All(Header, Sub(h) Assert.Contains(h, Text))
+        Assert.Contains(New Date(1899, 12, 30, 18, 0, 0).ToShortTimeString(), Text)
+        Assert.DoesNotContain("1899", Text)
     End Sub
 
     <Fact>

@@ -5,7 +5,8 @@
 ' a number or a date is taken as one, as Excel does on entry); SaveAs/Save write a real workbook, .xlsx
 ' or .xls by the file name, and Workbooks.Open reads one, both through NPOI. Formatting is kept but
 ' only bold rows, row heights, wrapping, right alignment, hyperlinks and the page setup reach the file;
-' PrintOut prints the cells as plain text on the default printer; AutoFit and DisplayAlerts do nothing; Visible = True shows the open workbooks as files (see Visible).
+' PrintOut prints the cells as plain text on the default printer, scaled to the page width; AutoFit
+' and DisplayAlerts do nothing; Visible = True shows the open workbooks as files in ~/Excel (see Visible).
 Option Strict Off
 Option Explicit On
 
@@ -21,21 +22,22 @@ Public Class Application
     Public Property SheetsInNewWorkbook As Integer = 1
     Private mVisible As Boolean
 
-    ''' <summary>Showing Excel shows its open workbooks: with the environment variable
-    ''' EXCEL_STANDIN_DIR set, each is written there as "first sheet name.xlsx", where a user (or a
-    ''' test) can look at it.</summary>
+    ''' <summary>Showing Excel shows its open workbooks: each is written as "first sheet
+    ''' name.xlsx" into the folder Excel in the user's home (or the one the environment variable
+    ''' EXCEL_STANDIN_DIR names), where a user can open it.</summary>
     Public Property Visible As Boolean
         Get
             Return mVisible
         End Get
         Set(ByVal Value As Boolean)
             mVisible = Value
+            If Not Value Then Return
             Dim Dir As String = Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR")
-            If Value AndAlso Not String.IsNullOrEmpty(Dir) Then
-                For Each B As Workbook In Workbooks.List
-                    B.Show(Dir)
-                Next
-            End If
+            If String.IsNullOrEmpty(Dir) Then Dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Excel")
+            Directory.CreateDirectory(Dir)
+            For Each B As Workbook In Workbooks.List
+                B.Show(Dir)
+            Next
         End Set
     End Property
     Public Property DisplayAlerts As Boolean = True
@@ -320,8 +322,8 @@ Public Class Worksheet
     End Property
 
     ''' <summary>Prints the sheet on the default printer as plain text: the page setup's centre header on
-    ''' every page, then one line per row with each column padded to its widest value; landscape when
-    ''' PageSetup.Orientation is 2.</summary>
+    ''' every page, then one line per row with each column padded to its widest value, in a font small
+    ''' enough for the widest line to fit the page; landscape when PageSetup.Orientation is 2.</summary>
     Public Sub PrintOut()
         Dim Lines As New List(Of String)
         If CellData.Count > 0 Then
@@ -340,13 +342,21 @@ Public Class Worksheet
                 Lines.Add(S.ToString.TrimEnd())
             Next
         End If
-        Dim Fnt As New System.Drawing.Font("Courier New", 9)
+        Dim Fnt As System.Drawing.Font = Nothing
         Dim Line As Integer = 0
         Using PD As New System.Drawing.Printing.PrintDocument
             PD.DocumentName = If(PageSetup.CenterHeader <> "", PageSetup.CenterHeader, mName)
             PD.DefaultPageSettings.Landscape = (PageSetup.Orientation = 2)
             AddHandler PD.PrintPage,
                 Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                    ' Mono's printer graphics draw in points, not in the hundredths of an inch
+                    ' that the page's bounds and the measured text are given in.
+                    If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.ScaleTransform(0.72F, 0.72F)
+                    If Fnt Is Nothing Then
+                        Fnt = New System.Drawing.Font("Courier New", 9)
+                        Dim Widest As Single = Lines.Select(Function(L) e.Graphics.MeasureString(L, Fnt).Width).DefaultIfEmpty(0).Max()
+                        If Widest > e.MarginBounds.Width Then Fnt = New System.Drawing.Font("Courier New", 9 * e.MarginBounds.Width / Widest)
+                    End If
                     Dim H As Single = Fnt.GetHeight(e.Graphics), Y As Single = e.MarginBounds.Top
                     If PageSetup.CenterHeader <> "" Then
                         Dim W As Single = e.Graphics.MeasureString(PageSetup.CenterHeader, Fnt).Width
@@ -367,6 +377,12 @@ Public Class Worksheet
     Private Shared Function PrintText(ByVal V As Object) As String
         If V Is Nothing Then Return ""
         If TypeOf V Is CellError Then Return "#N/A"
+        If TypeOf V Is Date Then
+            ' A time alone is a time of 12/30/1899 (as Excel keeps it), a date alone one at midnight.
+            Dim D As Date = CDate(V)
+            If D.Date = New Date(1899, 12, 30) Then Return D.ToShortTimeString()
+            If D.TimeOfDay = TimeSpan.Zero Then Return D.ToShortDateString()
+        End If
         Return Convert.ToString(V, CultureInfo.CurrentCulture)
     End Function
 
