@@ -122,7 +122,7 @@ Public Class EvroVanTests
     End Sub
 
     <Fact>
-    Public Sub GSubs_FileParts_SplitsAtLastBackslash()
+    Public Sub GSubs_FileParts_SplitsAtLastSeparator()
         Dim Dir As String = "x", Name As String = "x"
         GSubs.FileParts("C:\Data\Chapters\ref.mdb", Dir, Name)
         Assert.Equal("C:\Data\Chapters\", Dir)
@@ -130,10 +130,10 @@ Public Class EvroVanTests
         GSubs.FileParts("ref.mdb", Dir, Name)
         Assert.Equal("", Dir)
         Assert.Equal("ref.mdb", Name)
-        ' Only the backslash separates.
-        GSubs.FileParts("/tmp/ref.mdb", Dir, Name)
-        Assert.Equal("", Dir)
-        Assert.Equal("/tmp/ref.mdb", Name)
+        ' A Linux path splits at its last slash.
+        GSubs.FileParts("/home/x/db/ref.mdb", Dir, Name)
+        Assert.Equal("/home/x/db/", Dir)
+        Assert.Equal("ref.mdb", Name)
     End Sub
 
     <Fact>

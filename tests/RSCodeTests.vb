@@ -120,6 +120,8 @@ Insert into UnAvailableDays (Ref_ID,UnAvailableDay) values (1,#03/07/24#)"
         db.GenNonQuerySql("Drop Table RS_UnAvailableDays")
         db.CloseDB()
         Assert.True(db.Open(), Shown())
+        ' The file's name alone, split from a Linux path too.
+        Assert.Equal(IO.Path.GetFileName(db.DbName), db.FileName)
         Assert.Equal("chp_id,endtime,multiday,partialday,ref_id,starttime,uadayend,unavailableday", Columns(db, "RS_UnAvailableDays"))
         ' The failed probe shows GenGetReader's own message before the table is added.
         Assert.Equal(2, Boxes.Shown.Count)

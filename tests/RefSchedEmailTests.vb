@@ -54,6 +54,8 @@ Public Class RefSchedEmailTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer().Enabled = False
+        ' A site job leaves the games list filtered by the last site's org: its filters are reset.
+        clsGlobals.frmAll2.ShowAllGames()
         clsGlobals.frmAll2.Hide()
         Application.DoEvents()
         clsGlobals.Dbo.CloseDB()
@@ -399,18 +401,30 @@ Public Class RefSchedEmailTests
         Assert.Contains(Boxes.Shown, Function(x) x.Contains("coach has no Email Address"))
     End Sub
 
-    <Fact>
-    Public Sub SiteSchedules_Calendar_Attached()
+    <Theory>
+    <InlineData("tsmiEmailSitesCal", ".html")>
+    <InlineData("tsmiEmailSitesExcel", ".xls")>
+    Public Sub SiteSchedules_Attached(item As String, ext As String)
         OpenTestDb()
         clsGlobals.Pref.bEmailCalEmbed = False
+        clsGlobals.Pref.ExcelExt = "xls"
+        clsGlobals.bAlwaysWriteSchedules = True
         clsGlobals.DBPrefs.GenGameSiteMgrEmail = ""
-        MailScheds("tsmiEmailSitesCal", "Central Field", "North Park")
+        ' North's AD has an address here: each site's schedule goes to its own org's AD.
+        clsGlobals.XSchClubs.oItems.Values.Cast(Of clsSchClub).First(Function(o) o.Name = "North").Email = "nye@example.org"
+        MailScheds(item, "Central Field", "North Park")
         Dim M = Mails()
-        Assert.True(M.Count = 1, String.Join(" || ", Boxes.Shown))
+        Assert.True(M.Count = 2, String.Join(" || ", Boxes.Shown))
         Assert.StartsWith("X-Envelope-To: ad@example.org" & vbCrLf, M(0))
         Assert.Contains("Central Field", Header(M(0), "Subject"))
-        Assert.Single(Attached(M(0)))
-        Assert.EndsWith(".html", Attached(M(0))(0))
+        Assert.StartsWith("X-Envelope-To: nye@example.org" & vbCrLf, M(1))
+        Assert.Contains("North Park", Header(M(1), "Subject"))
+        Assert.All(M, Sub(x) Assert.Single(Attached(x)))
+        Assert.EndsWith(ext, Attached(M(1))(0))
+        If ext <> ".xls" Then Return
+        ' The second site's schedule holds its game too (game 2, Hawks-Owls at North Park).
+        Dim Sh As Object = CreateObject("Excel.Application").Workbooks.Open(Tmp.File(Attached(M(1))(0))).Worksheets(1)
+        Assert.Equal("North;Owls", Sh.Cells(2, 4).Value)
     End Sub
 
     <Fact>
@@ -426,6 +440,9 @@ Public Class RefSchedEmailTests
         Assert.Single(Attached(Sam))
         Assert.EndsWith(".xlsx", Attached(Sam)(0))
         Assert.Contains(Boxes.Shown, Function(x) x.Contains("Lou") AndAlso x.Contains("has no Email Address"))
+        ' Their calendars go to the players too, the second as much as the first.
+        MailScheds("tsmiEmailPlayersCal", "Poe, Pat", "Sims, Sam")
+        Assert.Equal({"pat@example.org", "sam@example.org"}, Tos(Mails().Skip(M.Count).ToList))
     End Sub
 
     <Fact>

@@ -264,6 +264,12 @@ Public Class RefSchedItemsTests
                 SetT(f, "txtNickName1", "Tigers")
                 Click(f, "btnCreate1")
                 Click(f, "btnCreate1")
+                ' Method 2: two teams for one org and league, numbered from 1.
+                CType(C(f, "cmbSCL"), ComboBox).SelectedIndex = 1
+                CType(C(f, "cmbLeague"), ComboBox).SelectedIndex = 1
+                SetT(f, "txtNickName", "Colts")
+                CType(C(f, "nudTeams"), NumericUpDown).Value = 2
+                Click(f, "btnCreate2")
                 Click(f, "btnOk")
             End Sub)
         Click(clsGlobals.frmAll2, "btnCreateTeams")
@@ -272,7 +278,8 @@ Public Class RefSchedItemsTests
         ' The second run finds each name taken and numbers the new teams.
         Assert.Equal(4, Count("Select count(*) from RS_Teams where NickName='Tigers'"))
         Assert.Equal(4, Count("Select count(*) from RS_Teams where NickName='Tigers 1'"))
-        Assert.Equal(9, clsGlobals.XTeams.oItems.Count)
+        Assert.Equal("Colts 1|Colts 2", String.Join("|", clsGlobals.Dbo.GetTab("Select NickName from RS_Teams where NickName Like 'Colts%' order by NickName", "T").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+        Assert.Equal(11, clsGlobals.XTeams.oItems.Count)
     End Sub
 
     <Fact>

@@ -38,7 +38,7 @@ Public Class RefSchedListsTests
 
     ''' <summary>
     ''' Refs Ann (class 1, all paid up), Bob (class 2, dues not paid, fees owed, no email) and Cy
-    ''' (inactive, no games); orgs Central and North; teams Eagles (Central), Hawks and Owls (North);
+    ''' (class A, inactive, no games); orgs Central and North; teams Eagles (Central), Hawks and Owls (North);
     ''' two sites; game 1 Eagles-Hawks tomorrow (Ann, Bob), game 2 Hawks-Owls in 10 days (Ann, one
     ''' slot open), game 3 Eagles-Owls 5 days ago, won by the home side (Bob, not paid).
     ''' </summary>
@@ -51,7 +51,7 @@ Public Class RefSchedListsTests
         For Each s As String In {
             "Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Class,City,DuesPaid,FeesOwed,FeesDue,MeetingsAttended,RulesIntAttended,Email,TimeAvailable,StreetAddr) values (1,1,'Ann','Lee','Y','1','Aton','Y',0,0,6,'Y','ann@example.org','9:00 AM','')",
             "Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Class,City,DuesPaid,FeesOwed,FeesDue,MeetingsAttended,RulesIntAttended,Email,TimeAvailable,StreetAddr) values (1,2,'Bob','Day','Y','2','Bton','N',10,5,2,'N','','6:00 PM','')",
-            "Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Class,City,DuesPaid,FeesOwed,FeesDue,MeetingsAttended,RulesIntAttended,Email,TimeAvailable,StreetAddr) values (1,3,'Cy','Dunn','N','2','Bton','Y',0,0,6,'Y','cy@example.org','','')",
+            "Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Class,City,DuesPaid,FeesOwed,FeesDue,MeetingsAttended,RulesIntAttended,Email,TimeAvailable,StreetAddr) values (1,3,'Cy','Dunn','N','A','Bton','Y',0,0,6,'Y','cy@example.org','','')",
             "Insert into RS_SchClubs (Chp_ID,DID,SchClubName) values (1,1,'Central')",
             "Insert into RS_SchClubs (Chp_ID,DID,SchClubName) values (1,2,'North')",
             "Insert into RS_Leagues (Chp_ID,DID,League,Ref1Fee,Ref2Fee) values (1,1,'Boys Var',30,20)",
@@ -206,7 +206,10 @@ Public Class RefSchedListsTests
         OpenTestDb()
         Dim cls As ComboBox = Ctl("ddlRefsClass")
         cls.SelectedItem = "2"
-        Assert.Equal({"Day", "Dunn"}, Col("DGRefs", "Lastname"))
+        Assert.Equal({"Day"}, Col("DGRefs", "Lastname"))
+        ' A value that begins like "ALL" stays the one chosen.
+        cls.SelectedItem = "A"
+        Assert.Equal({"Dunn"}, Col("DGRefs", "Lastname"))
         cls.SelectedIndex = 0
         ' Refs available at 10 AM: only Ann (from 9 AM); Bob starts at 6 PM, Cy has no time.
         CType(Ctl("dtStartTime"), DateTimePicker).Value = Today.AddHours(10)

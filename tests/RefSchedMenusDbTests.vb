@@ -60,8 +60,13 @@ Public Class RefSchedMenusDbTests
     ''' Clicks a menu item or toolbar button of the main window. When it shows its file dialog
     ''' (OF1 or SF1), the file is typed into the dialog and the dialog confirmed.
     ''' </summary>
-    Private Sub Click(item As String, Optional dialog As String = Nothing, Optional file As String = Nothing)
+    Private Sub Click(item As String, Optional dialog As String = Nothing, Optional file As String = Nothing, Optional chapter As String = Nothing)
         Using drv As DialogDriver = Driver()
+            ' A source of several chapters: the one to import is picked.
+            If chapter IsNot Nothing Then drv.Handle("formImportChapter", Sub(f)
+                                                                              CType(DialogDriver.Ctl(f, "ddlChapters"), ComboBox).SelectedItem = chapter
+                                                                              DialogDriver.Ctl(f, "btnOK").PerformClick()
+                                                                          End Sub)
             If dialog IsNot Nothing Then
                 Dim fdlg As FileDialog = Member(dialog)
                 drv.Handle("DialogForm", Sub(f)
@@ -133,7 +138,8 @@ Public Class RefSchedMenusDbTests
         Assert.Equal(file, clsGlobals.Dbo.DbName)
         Assert.Equal(clsDbo.ExpectedDBVersion, clsGlobals.Dbo.DBVersion)
         Assert.True(clsGlobals.frmAll2.Visible)
-        Assert.Contains(file, clsGlobals.frmMain.Text)
+        ' The title names the file, not its folder.
+        Assert.StartsWith("Ref Scheduler - Access - Database: Chapter.mdb;", clsGlobals.frmMain.Text)
     End Sub
 
     <Fact>
@@ -214,10 +220,13 @@ Public Class RefSchedMenusDbTests
     <Fact>
     Public Sub ImportRefs_FromAccessExcelAndText()
         Dim src As String = NewDb("Source.mdb")
-        clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Email) values (1,1,'Ann','Lee','Y','ann@example.org')")
+        ' Zed in chapter 1, Ann in chapter B, the one picked.
+        clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Email) values (1,1,'Zed','Ray','Y','zed@example.org')")
+        clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Chapters (Chapter_Code) values ('B')")
+        clsGlobals.Dbo.GenNonQuerySql("Insert into RS_Refs (Chp_ID,DID,Firstname,Lastname,ActiveFlag,Email) values (2,1,'Ann','Lee','Y','ann@example.org')")
         NewDb("Chapter.mdb")
 
-        Click("tsmiImportRefsAccess", "OF1", src)
+        Click("tsmiImportRefsAccess", "OF1", src, "B")
         Click("tsmiImportRefsExcel", "OF1", Workbook("Refs.xlsx", {"Firstname", "Lastname", "Email"}, {"Bob", "Day", "bob@example.org"}))
         Click("tsmiImportRefsText", "OF1", TextFile("Refs.txt", "Firstname,Lastname,City", "Cy,Dunn,Springfield"))
 
@@ -225,6 +234,7 @@ Public Class RefSchedMenusDbTests
         Dim R As clsRef = Nothing
         Assert.True(clsGlobals.XRefs.FindItemWithText("Lee, Ann", R))
         Assert.Equal("ann@example.org", R.Email)
+        Assert.False(clsGlobals.XRefs.FindItemWithText("Ray, Zed", R))
         Assert.True(clsGlobals.XRefs.FindItemWithText("Day, Bob", R))
         Assert.Equal("bob@example.org", R.Email)
         Assert.True(clsGlobals.XRefs.FindItemWithText("Dunn, Cy", R))

@@ -414,6 +414,9 @@ Public Class RefSchedMenusViewsTests
         ' looked for beside RefSched.exe.
         Dim Chm As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RefSchedHelp.chm")
         Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(Chm), 0, 4))
+        ' Its index holds the keywords the Blocks and School/Club forms ask for.
+        Dim Index As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../005_RefSched/help/Index.hhk"))
+        Assert.All({"Blocks", "School/Clubs"}, Sub(k) Assert.Contains("<param name=""Name"" value=""" & k & """>", Index))
         For Each mi In {"tsmiHelpContents", "tsmiHelpIndex", "tsbHelp"}
             MenuItem(mi).PerformClick()
         Next

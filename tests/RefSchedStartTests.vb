@@ -75,6 +75,28 @@ Public Class RefSchedStartTests
     End Sub
 
     <Fact>
+    Public Sub FirstStart_WithoutAPreferencesFile_MakesTheDefaultFolders()
+        With clsGlobals.Pref
+            .PreferencesFile = Tmp.File("RefSched_Preferences.txt")
+            .bPreferencesFileExists = False
+            .DBDir = "" : .RefExDir = "" : .TeamExDir = "" : .SiteExDir = ""
+        End With
+        ' The start opens Program Preferences, filled in with the default folders; its OK is clicked.
+        Using drv As New DialogDriver
+            drv.Handle("formPreferencesProg", Sub(f) DialogDriver.Ctl(f, "btnOK").PerformClick())
+            modMain.ReadPreferences()
+            Assert.Empty(drv.Errors)
+        End Using
+        Dim Root As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/RefScheduler\"
+        With clsGlobals.Pref
+            Assert.Equal({Root & "Databases", Root & "RefSchedule", Root & "TeamSchedule", Root & "SiteSchedule"}, { .DBDir, .RefExDir, .TeamExDir, .SiteExDir})
+            Assert.All({ .DBDir, .RefExDir, .TeamExDir, .SiteExDir}, Sub(d) Assert.True(IO.Directory.Exists(d), d))
+            Assert.True(IO.File.Exists(.PreferencesFile))
+        End With
+        Assert.Contains("Folders Created|Folders have been created or already exist.", Boxes.Shown)
+    End Sub
+
+    <Fact>
     Public Sub Start_ReopensLastDatabase_LoadingEveryCollection()
         Dim file As String = Tmp.File("RefSched.mdb")
         Dim db As New clsDbo With {.DbName = file, .Chp_ID = 1}

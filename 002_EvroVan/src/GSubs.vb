@@ -13,7 +13,7 @@ Public Class GSubs
     Public Shared Sub FileParts(ByRef InputFile As String, ByRef InputDir As String, ByRef InputName As String)
         Dim i As Integer
         For i = Len(InputFile) To 1 Step -1
-            If Middl(InputFile, i, 1) = "\" Then
+            If Middl(InputFile, i, 1) = "\" Or Middl(InputFile, i, 1) = "/" Then
                 InputDir = Mid(InputFile, 1, i)
                 InputName = Middl(InputFile, i + 1, Len(InputFile) - i)
                 Return
@@ -761,5 +761,26 @@ L8:
         If Wrk < ILow Or Wrk > IHi Then Wrk = ILow
         ValIntRange = Wrk
     End Function
+
+    Private Shared NModalShown As Integer
+
+    ''' <summary>
+    ''' For Application.Idle: Mono leaves the windows below a modal form disabled when the form
+    ''' ends by hiding or disposing itself. Once a modal form has gone, the topmost modal form left
+    ''' is enabled again, or every window when none is left.
+    ''' </summary>
+    Public Shared Sub EnableWindowsAfterDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Top As Form = Nothing, NModal As Integer = 0
+        For Each F As Form In Application.OpenForms
+            If F.Visible AndAlso F.Modal Then NModal += 1 : Top = F
+        Next
+        Dim bGone As Boolean = NModal < NModalShown
+        NModalShown = NModal
+        If Not bGone Then Exit Sub
+        ' Enabled still reads True while Mono keeps the window disabled, so it is set anew.
+        For Each F As Form In Application.OpenForms
+            If F.Visible AndAlso (Top Is Nothing OrElse F Is Top) Then F.Enabled = False : F.Enabled = True
+        Next
+    End Sub
 
 End Class

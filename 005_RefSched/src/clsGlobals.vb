@@ -409,6 +409,7 @@ Public Class clsGlobals
                 SelChapter.tbl = tblChapterToImport
                 SelChapter.Setup()
                 If SelChapter.ShowDialog <> DialogResult.Cancel Then
+                    tblChapterToImport = SelChapter.tbl
                 Else
                     Return False
                 End If
@@ -421,7 +422,7 @@ Public Class clsGlobals
                 Return False
             End If
 
-            ' The chapter is read from the first table row.
+            ' The chapter is read from the first row: the picked chapter's, or the only one.
             Chp_ID2 = tblChapterToImport.Rows(0).Item("Chp_ID")
             Chapter_Code2 = tblChapterToImport.Rows(0).Item("Chapter_Code")
         Catch ex As Exception
@@ -1616,9 +1617,9 @@ Public Class clsGlobals
             Dr.Close()
             Dr.Dispose()
             cmb.EndUpdate()
-            ' FindString matches the first item that starts with the text, ignoring case.
+            ' FindStringExact matches the item that equals the text, ignoring case.
             If cmb.Items.Contains(sAllD) Then
-                cmb.SelectedIndex = cmb.FindString(sAllD)
+                cmb.SelectedIndex = cmb.FindStringExact(sAllD)
             ElseIf cmb.Items.Count > 0 Then
                 cmb.SelectedIndex = 0
             End If
@@ -1888,7 +1889,7 @@ Public Class clsGlobals
                 Print.FileName = Filename
                 Print.Verb = "Open"
             End If
-            Process.Start(Print)
+            StartProcess(Print.FileName)
         Catch ex As Exception
             MessageBox.Show("Problem Opening file in OpenFile")
 
@@ -1900,7 +1901,7 @@ Public Class clsGlobals
             If Filename.Length = 0 Then Exit Sub
             Print.FileName = Filename
             Print.Verb = "Open"
-            Process.Start(Print)
+            StartProcess(Print.FileName)
         Catch ex As Exception
             MessageBox.Show("Problem Opening in ViewCal")
         End Try
@@ -2073,9 +2074,10 @@ Public Class clsGlobals
         ps.StartInfo.FileName = strUrl
         ps.StartInfo.UseShellExecute = True
         If Environment.OSVersion.Platform = PlatformID.Unix Then
-            ' Mono's shell execute opens no address; the desktop's opener (xdg-open) does.
+            ' Mono's shell execute opens no address or file; the desktop's opener (xdg-open) does.
+            ' A file's backslashes, which Mono's own file calls take (MONO_IOMAP), become slashes.
             ps.StartInfo.FileName = "xdg-open"
-            ps.StartInfo.Arguments = """" & strUrl & """"
+            ps.StartInfo.Arguments = """" & strUrl.Replace("\"c, "/"c) & """"
             ps.StartInfo.UseShellExecute = False
         End If
         ps.Start()

@@ -510,6 +510,10 @@ Partial Public Class formAllList
         Dim IRow As Integer
         Try
             clsGlobals.blnEEAsk = False
+            ' The previous site's club filter is cleared first, so the site list holds every site.
+            ' The guard keeps SelectedIndex = 0 from failing on an empty list.
+            If clsGlobals.frmAll2.ddlGamesSchClub.Items.Count > 0 Then clsGlobals.frmAll2.ddlGamesSchClub.SelectedIndex = 0
+            chkGamesHomeOnly.Checked = False
             If clsGlobals.frmAll2.ddlGamesGameSite.FindStringExact(Si.GameSite) > 0 Then
                 clsGlobals.frmAll2.ddlGamesGameSite.Text = Si.GameSite
                 ' A site tied to a school/club filters to that club's home games. SchClubID is
@@ -518,10 +522,6 @@ Partial Public Class formAllList
                     clsGlobals.S = clsGlobals.XSchClubs.oItems(Si.SchClubID)
                     clsGlobals.frmAll2.ddlGamesSchClub.Text = clsGlobals.S.Text
                     chkGamesHomeOnly.Checked = True
-                Else
-                    ' The guard keeps SelectedIndex = 0 from failing on an empty list.
-                    If clsGlobals.frmAll2.ddlGamesSchClub.Items.Count > 0 Then clsGlobals.frmAll2.ddlGamesSchClub.SelectedIndex = 0
-                    chkGamesHomeOnly.Checked = False
                 End If
             Else
                 If ILoadedGames = 1 Then LoadTableGames(True)

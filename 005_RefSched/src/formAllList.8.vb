@@ -225,6 +225,7 @@ Partial Public Class formAllList
 					mail.From = New MailAddress(Pref.AssignersEmailAddr)
 					mail.Subject = DBPrefs.Sport & " Player Schedule for: " & T.Text
 					If FileType = "Calendar" Then
+						SchedType = "Player"	' the previous calendar drawn set it to "Team"
 						CalFunction(2, nMsgSent, Pref.bExportInform)
 					Else
 						If bAlwaysWriteSchedules Then AutoExportTeamSched(T, FileType)

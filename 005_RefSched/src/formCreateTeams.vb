@@ -154,7 +154,7 @@ Public Class formCreateTeams
             T.NickName = NickName 'include in case only one team is added
             If Me.nudTeams.Value > 1 Then T.NickName = NickName & " " & i.ToString
 
-            AddTeam(T, S, L, NickName)
+            AddTeam(T, S, L, T.NickName)
         Next
     End Sub
 

@@ -821,6 +821,16 @@ Partial Public Class formMain
         Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.TableOfContents)
     End Sub
 
+    Private Sub formMain_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        ' KeyPreview is on: "?" anywhere in the window shows the help the form's HelpProvider gives.
+        If e.KeyChar = "?"c Then tsmiHelpContents_Click(sender, e)
+    End Sub
+
+    Private Sub tsmiTeamSchedules_Click(sender As Object, e As EventArgs) Handles tsmiTeamSchedules.Click
+        ' The parent item opens its Excel, Text and Calendar items.
+        tsmiTeamSchedules.ShowDropDown()
+    End Sub
+
     Private Sub tsmiHelpIndex_Click(sender As Object, e As EventArgs) Handles tsmiHelpIndex.Click
         HP.HelpNamespace = HelpFile
         Help.ShowHelp(Me, HP.HelpNamespace, HelpNavigator.Index)

@@ -15,9 +15,7 @@ Public Module modMain
         Splash.Show()
         Application.DoEvents()
 
-        ' The keyword tables must be set up before the preferences file can be read or written.
-        Pref.InitKeyWords()
-        Pref.Read()
+        ReadPreferences()
 
         CheckTrialVersion()
 
@@ -27,23 +25,21 @@ Public Module modMain
 
         ' Mono leaves the other windows disabled when a modal form ends by hiding itself, as the
         ' add/edit forms do: they are enabled again once no modal form is showing.
-        AddHandler Application.Idle, AddressOf EnableWindowsAfterDialog
+        AddHandler Application.Idle, AddressOf EvroVan.GSubs.EnableWindowsAfterDialog
 
         Application.Run(frmMain)
     End Sub
 
-    Private bModalShown As Boolean
-
-    Private Sub EnableWindowsAfterDialog(ByVal sender As Object, ByVal e As EventArgs)
-        For Each F As Form In Application.OpenForms
-            If F.Visible AndAlso F.Modal Then bModalShown = True : Exit Sub
-        Next
-        If Not bModalShown Then Exit Sub
-        ' Enabled still reads True while Mono keeps the window disabled, so it is set anew.
-        bModalShown = False
-        For Each F As Form In Application.OpenForms
-            If F.Visible Then F.Enabled = False : F.Enabled = True
-        Next
+    ''' <summary>
+    ''' Reads the program preferences. With no preferences file (a first start, or a user reset)
+    ''' the Program Preferences dialog sets them up as Setup does: it fills in the default
+    ''' folders, and its OK creates them and writes the file (it refuses Cancel until then).
+    ''' </summary>
+    Sub ReadPreferences()
+        ' The keyword tables must be set up before the preferences file can be read or written.
+        Pref.InitKeyWords()
+        Pref.Read()
+        If Not Pref.bPreferencesFileExists Then Pref.Edit()
     End Sub
 
     ''' <summary>

@@ -82,9 +82,9 @@ Public Class clsDbo
             ' AddUnAvailableDaysTable has been tried once.
             If Not OpenDB() Then Return False
 
-            ' FileName keeps only the part of DbName after the last backslash. A name with no
-            ' backslash is kept whole, because InStrRev returns 0.
-            FileName = Mid(DbName, InStrRev(DbName, "\") + 1)
+            ' FileName keeps only the part of DbName after the last backslash or slash. A name with
+            ' neither is kept whole, because InStrRev returns 0.
+            FileName = Mid(DbName, Math.Max(InStrRev(DbName, "\"), InStrRev(DbName, "/")) + 1)
 
             ' ChkUpdateDBVersion leaves DBVersion set to the stored number. UpdateDBVersion starts
             ' from that value.

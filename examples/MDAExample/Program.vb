@@ -11,6 +11,8 @@ Imports EvroVan
 Module Program
     Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
+        ' As in RefSched's start: the windows Mono leaves disabled after a modal dialog are enabled again.
+        AddHandler Application.Idle, AddressOf GSubs.EnableWindowsAfterDialog
 
         Dim Builder As New MDA_Creator.clsMDABuilder
         Dim Pref As New MDA_Creator.PrefClass
