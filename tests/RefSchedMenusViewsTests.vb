@@ -349,7 +349,7 @@ Public Class RefSchedMenusViewsTests
         Assert.Contains("GameSiteAddress", Header)
         Dim Text As String = ""
         For i = 1 To 300
-            Dim Pdf = IO.Directory.GetFiles(PDFs).Except(Before).FirstOrDefault
+            Dim Pdf = If(IO.Directory.Exists(PDFs), IO.Directory.GetFiles(PDFs), {}).Except(Before).FirstOrDefault
             If Pdf IsNot Nothing AndAlso New IO.FileInfo(Pdf).Length > 0 Then
                 Threading.Thread.Sleep(500)
                 Dim P = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & Pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
