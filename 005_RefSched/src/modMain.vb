@@ -24,7 +24,7 @@ Public Module modMain
         Splash.Close()
 
         ' Mono leaves the other windows disabled when a modal form ends by hiding itself, as the
-        ' add/edit forms do: they are enabled again once no modal form is showing.
+        ' add/edit forms do: they are enabled again once the modal form has gone.
         AddHandler Application.Idle, AddressOf EvroVan.GSubs.EnableWindowsAfterDialog
 
         Application.Run(frmMain)
