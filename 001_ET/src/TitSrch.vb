@@ -7,6 +7,7 @@ Friend Class TitSrch
 	Const NWordDlm As Short = 4
 	Dim ICaseSense, ISrchType, IWildCard As Integer
 	Dim strCurSrch As String
+	Dim NLenMatch As Integer
 	Dim strWordDlm(NWordDlm) As String
 	Public Desc As String
 	Dim strSrchA() As String
@@ -83,7 +84,7 @@ Friend Class TitSrch
 		Dim NLenSpec, NSpecSf, NLookFor As Integer
 		Dim strNLookFors() As String
 		Dim i, NLenM1, NLenStr, StrLenM1, IFnd, ISrchF, NW, NMatch As Integer
-		Dim strSrchStr, strSrchUCase As String
+		Dim strSrchStr, strSrchUCase, strPrev As String
 
 		'=========== 1 if OK ; 0 if Search
 		Dim IOKerr As Integer
@@ -110,13 +111,13 @@ Friend Class TitSrch
             Text1.Focus()
         Else
             NLookFor = 1
-            ReDim strNLookFors(10)
+            ReDim strNLookFors(NLenSpec)
             strNLookFors(NLookFor) = strUsrSpec
             If IWildCard = 1 Then
                 NLookFor = 0
                 strSpecCpy = strUsrSpec
                 ' Splits the spec into tokens, each "*" or "?" standing alone: "AB*C?" gives AB,
-                ' *, C, ?. Index 0 is unused and there is room for 10 tokens.
+                ' *, C, ?. Index 0 is unused and there is room for one token per character.
                 Do 
                     StrLenM1 = InStr(strSpecCpy, "*")
                     NSpecSf = InStr(strSpecCpy, "?")
@@ -153,27 +154,28 @@ Friend Class TitSrch
                     ' or by a strWordDlm character, on both sides. Otherwise it drops the text
                     ' through one character past the match and searches again. "CAT" in "CATS CAT"
                     ' fails at 1, then matches in " CAT".
+                    strPrev = ""
                     Do 
                         IFnd = ICkMatch(strSrchStr, NLookFor, strNLookFors)
                         NW = 0
                         NLenM1 = 0
                         If IFnd <= 0 Then Exit Do
                         NLenStr = Len(strSrchStr)
-                        If IFnd = 1 Then NW = 1
-                        ' NLenSpec is the length of the whole typed spec, so this tests whether
-                        ' the match ends on the last character.
-                        If IFnd = NLenStr - NLenSpec + 1 Then NLenM1 = 1
-                        If IFnd > 1 Then
+                        If IFnd = 1 And Len(strPrev) = 0 Then NW = 1
+                        ' NLenMatch is the length of the text ICkMatch matched, so this tests
+                        ' whether the match ends on the last character.
+                        If IFnd = NLenStr - NLenMatch + 1 Then NLenM1 = 1
+                        If IFnd > 1 Or Len(strPrev) > 0 Then
                             For i = 1 To NWordDlm
-                                If Mid(strSrchStr, IFnd - 1, 1) = strWordDlm(i) Then
+                                If Mid(strPrev & strSrchStr, IFnd - 1 + Len(strPrev), 1) = strWordDlm(i) Then
                                     NW = 1
                                     Exit For
                                 End If
                             Next i
                         End If
-                        If IFnd < NLenStr - NLenSpec + 1 Then
+                        If IFnd < NLenStr - NLenMatch + 1 Then
                             For i = 1 To NWordDlm
-                                If Mid(strSrchStr, IFnd + NLenSpec, 1) = strWordDlm(i) Then
+                                If Mid(strSrchStr, IFnd + NLenMatch, 1) = strWordDlm(i) Then
                                     NLenM1 = 1
                                     Exit For
                                 End If
@@ -184,8 +186,9 @@ Friend Class TitSrch
                             Exit Do
 
                         End If
-                        If IFnd + NLenSpec >= NLenStr Then Exit Do
-                        strSrchStr = Mid(strSrchStr, IFnd + NLenSpec + 1)
+                        If IFnd + NLenMatch >= NLenStr Then Exit Do
+                        strPrev = Mid(strSrchStr, IFnd + NLenMatch, 1)
+                        strSrchStr = Mid(strSrchStr, IFnd + NLenMatch + 1)
                     Loop 
                 End If
                 If errorcond = 1 Then
@@ -283,6 +286,8 @@ StartOver:
                         Exit For
                     End If
                     strCheckF = Mid(strCheckF, IFnd)
+                Else ' A trailing "*" takes the rest
+                    strCheckF = ""
                 End If
             ElseIf strNLookFors(i) = "?" Then 
                 If Len(strCheckF) > 1 Then
@@ -301,7 +306,7 @@ StartOver:
                         ICkMatch = 0
                         Exit For
                     Else
-                        ICkMatch = IFnd
+                        ICkMatch = IFnd + Len(strCheck) - Len(strCheckF)
                     End If
                     strCheckF = Mid(strCheckF, IFnd + ILen)
                 Else
@@ -317,7 +322,10 @@ StartOver:
             ' strCheckS keeps the text after the first token's match. A later literal that fails
             ' rewinds to it and searches for the first token again further on.
             If i = 1 Then strCheckS = strCheckF
+            ' After a leading "*", the rewind starts one character past the literal it jumped to.
+            If i = 1 And strNLookFors(1) = "*" Then strCheckS = Mid(strCheckF, 2)
         Next i
+        NLenMatch = Len(strCheck) - Len(strCheckF) - ICkMatch + 1
     End Function
 
     Private Sub optContainsString_CheckedChanged(sender As Object, e As EventArgs) Handles optContainsString.CheckedChanged
