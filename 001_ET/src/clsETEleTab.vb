@@ -49,6 +49,7 @@ Public Class clsETEleTab
     Public ExcelOn As Boolean
     'Backup Selected variables
     Private NseCan As Integer, IseCan() As Integer
+    Private NAtrSrtCan As Integer, IAtrSrtCan() As Integer
     Private strSourceCan As String
 
     'Temporary variables used to prepare Excel extract data
@@ -585,6 +586,11 @@ Srch1Exit:
         Dim I As Integer
 
         strSourceCan = Source
+        NAtrSrtCan = NAtrSrt
+        ReDim IAtrSrtCan(NAtrSrt)
+        For I = 1 To NAtrSrt
+            IAtrSrtCan(I) = IAtrSrt(I)
+        Next I
         NseCan = Nse
         ReDim IseCan(NseCan)
         For I = 1 To Nse
@@ -599,13 +605,19 @@ Srch1Exit:
         ' once the saved order is back.
         If Source <> strSourceCan Then
             Source = strSourceCan
-            ISorted = 0
+            NAtrSrt = NAtrSrtCan
+            For I = 1 To NAtrSrtCan
+                IAtrSrt(I) = IAtrSrtCan(I)
+            Next I
             Sort()
+            ISorted = 1
         End If
 
         Nse = NseCan
+        ReDim IseFA(NElmt)
         For I = 1 To NseCan
             Ise(I) = IseCan(I)
+            IseF(IseCan(I)) = True
         Next I
     End Sub
 
@@ -1316,7 +1328,7 @@ Srch1Exit:
             Case 2  'T_DATE
                 ObjVal = Convert.ToDateTime(V)
             Case 3  'T_INT
-                ObjVal = Convert.ToInt32(V)
+                ObjVal = Integer.Parse(V, Globalization.NumberStyles.Integer Or Globalization.NumberStyles.AllowThousands Or Globalization.NumberStyles.AllowParentheses)
             Case Else
                 ObjVal = Convert.ToDouble(V)
         End Select
