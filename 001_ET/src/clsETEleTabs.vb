@@ -90,6 +90,7 @@ Public Class clsETEleTabs
             SelMenuF.Show()
         Else
             SelMenuF.ShowDialog()
+            SelMenuF.Dispose()
         End If
     End Sub
     '##ModelId=3A9D1FF8015D
