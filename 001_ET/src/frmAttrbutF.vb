@@ -23,7 +23,7 @@ Friend Class frmAttrbutF
     ''' </summary>
     Sub Setup(ByRef SelAtI As clsETEleTab)
 
-        ICancel = 0
+        ICancel = 1
         Selat = SelAtI
         NSrch = Selat.NAvl
         ReDim ISrchSel(NSrch)
@@ -119,6 +119,7 @@ Friend Class frmAttrbutF
             ' Drops the per-field arrays once the result is fixed.
             strAtrTit2 = Nothing : IAtrINX = Nothing : strXDesc = Nothing : strXVals = Nothing : IDesc = Nothing : IDescf = Nothing
             NSrch = NFndO
+            ICancel = 0
             Me.Close()
         End If
 
@@ -211,9 +212,11 @@ Nxt1:
 
         ' IAtFld arrives as a field number and is turned into a list position. It falls back to
         ' the first entry when that field is not listed.
+        Dim IPos As Integer = 1
         For I = 1 To Na
-            If IAtFld = IAtrINX(I) Then IAtFld = I
+            If IAtFld = IAtrINX(I) Then IPos = I
         Next
+        IAtFld = IPos
         If IAtFld < 1 Or IAtFld > Na Then IAtFld = 1
         lbAtrb.SelectedIndex = IAtFld - 1
         lbAtrb.SetSelected(lbAtrb.SelectedIndex, True)
