@@ -237,7 +237,7 @@ Public Class frmExcelExport
                 'only do it if it is checked in Selected
                 b1 = False
                 For k = 1 To lbSelected.Items.Count
-                    If Selat.IAgg(k) = i Then b = True
+                    If Selat.IAgg(k) = i Then b1 = True
                 Next
 
                 n = 0
