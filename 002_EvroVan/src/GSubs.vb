@@ -54,6 +54,7 @@ Public Class GSubs
         Dot = Ext
         If InStrRev(Dot, ".") = 0 Then Dot = "." & Dot
         i = InStrRev(File, ".")
+        If i < InStrRev(File, "\") Or i < InStrRev(File, "/") Then i = 0
         If i = 0 Then
             File = File & Dot
         Else
@@ -488,6 +489,7 @@ L8:
         End If
         On Error Resume Next
         Answer = Dir$(DirectoryD, FileAttribute.Directory)
+        If Not System.IO.Directory.Exists(DirectoryD) Then Answer = ""
         If Answer = "" Then
             lngAnswer = 0
         End If
@@ -580,7 +582,7 @@ L8:
         iTime = DateDiff(DateInterval.Second, #1/1/1998#, Now)
         Randomize()
         dblRand = Rnd()
-        iRand = dblRand
+        iRand = dblRand * GenVals.MaxLng
         GenID = Hex(iTime Or hBit) & Hex(iRand Or hBit)
     End Function
 
@@ -675,6 +677,7 @@ L8:
         NSel = SelWin.NSel
         IRtn = SelWin.ICancel
         SelWin.Close()
+        SelWin.Dispose()
     End Sub
 
 
