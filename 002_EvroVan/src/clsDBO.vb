@@ -87,7 +87,7 @@ Public Class clsDbo
     End Function
 
     Public Sub GetWorkBookName(ByRef ExcelFile As String)
-        Dim xlApp As Excel.Application
+        Dim xlApp As Excel.Application = Nothing
         Dim xlWkBk As Excel.Workbook
         Dim xlWkSs As Excel.Worksheet
         Dim Path As String
@@ -111,6 +111,7 @@ Public Class clsDbo
             System.GC.Collect()
             Exit Sub
         Catch ex As Exception
+            If xlApp IsNot Nothing Then xlApp.Quit()
             MessageBox.Show("Unable to find Excel WorkSheet Name." & vbCrLf & ex.Message, "WorkSheet Name.", MessageBoxButtons.OK)
             Exit Sub
         End Try
@@ -292,7 +293,7 @@ Public Class clsDbo
             End If
 
             Try
-                dt = GetTab(strQry, "UserTables")
+                dt = GetDS(strQry, "UserTables").Tables(0)
             Catch
                 If ITablesViews = 1 Then
                     strQry = "select Name as TABLE_NAME from dbo.sysobjects where xtype='u' order by TABLE_NAME"
