@@ -20,7 +20,7 @@ Friend Class frmAttrbutF
     Public Selat As Object
 
     Public Sub Setup(ByRef SelAtI As Object)
-        ICancel = 0
+        ICancel = 1
         Selat = SelAtI
         NSrch = Selat.NAvl
 
@@ -118,6 +118,7 @@ Friend Class frmAttrbutF
         IDesc = Nothing
         IDescf = Nothing
         NSrch = Nex
+        ICancel = 0
         Me.Close()
     End Sub
     ''' <summary>
