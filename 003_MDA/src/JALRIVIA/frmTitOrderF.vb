@@ -94,6 +94,7 @@ Friend Class frmTitOrderF
             If i = MsgBoxResult.Yes Then
                 NAtDsp = NAtDsp + 1
                 IAtDsp(NAtDsp) = Selat.NAtFlds + 1
+                lbAvlDsp.SetItemChecked(Selat.NAtFlds, True)
             End If
         End If
         ' The display list never stays empty; it falls back to the element name.
