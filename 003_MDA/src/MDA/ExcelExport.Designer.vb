@@ -187,7 +187,7 @@ Partial Class ExcelExport
         '
         'btnHelp
         '
-        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnHelp.Location = New System.Drawing.Point(189, 15)
         Me.btnHelp.Name = "btnHelp"
         Me.btnHelp.Size = New System.Drawing.Size(63, 20)
