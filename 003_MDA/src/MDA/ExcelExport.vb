@@ -237,16 +237,13 @@ Public Class ExcelExport
         Dim ICol, OKCtr, ClbAggCnt As Integer
         Dim bOK As Boolean
         'Reload Aggregate list box.
+        Dim prevAgg As New System.Collections.ArrayList(clbAgg.CheckedItems)
         clbAgg.Items.Clear()
         ClbAggCnt = clbColumns.Items.Count
         For ICol = 1 To ClbAggCnt
-            If (Not chkJustNum.Checked) Or (ISetFldTyp(Selat.DT.Columns(ICol - 1).DataType.Name) = 1) Or ISetFldTyp(Selat.DT.Columns(ICol - 1).DataType.Name) = 3 Then
-                bOK = False
-                For OKCtr = 1 To Selat.NAgg
-                    ' ICol equals a TabTits index because clbColumns is filled from TabTits in
-                    ' order.
-                    If Selat.IAgg(OKCtr) = ICol Then bOK = True
-                Next
+            If clbColumns.GetItemChecked(ICol - 1) AndAlso ((Not chkJustNum.Checked) Or (ISetFldTyp(Selat.DT.Columns(ICol - 1).DataType.Name) = 1) Or ISetFldTyp(Selat.DT.Columns(ICol - 1).DataType.Name) = 3) Then
+                ' Keep the ticks the user currently has in the aggregate list.
+                bOK = prevAgg.Contains(clbColumns.Items(ICol - 1))
                 clbAgg.Items.Add(clbColumns.Items(ICol - 1), bOK)
             End If
         Next
