@@ -44,9 +44,18 @@ Public Class ExcelExport2
             MsgBox("** An error occurred loading Excel **." & vbCrLf & ex.Message)
         Finally
             Try
-                OSheetRefs = Nothing
-                OBookRefs = Nothing
-                OExcelRefs.Dispose()
+                Dim blnQuit As Boolean = OExcelRefs IsNot Nothing AndAlso Not CBool(OExcelRefs.Visible)
+                If blnQuit Then
+                    OExcelRefs.DisplayAlerts = False
+                    OExcelRefs.Quit()
+                End If
+                ReleaseRef(OSheetRefs)
+                ReleaseRef(OBookRefs)
+                ReleaseRef(OExcelRefs)
+                If blnQuit Then
+                    GC.Collect()
+                    GC.WaitForPendingFinalizers()
+                End If
             Catch
             End Try
         End Try
@@ -116,12 +125,28 @@ Public Class ExcelExport2
             MsgBox("** An error occurred loading Excel **." & vbCrLf & ex.Message)
         Finally
             Try
-                OSheetRefs = Nothing
-                OBookRefs = Nothing
-                OExcelRefs.Dispose()
+                Dim blnQuit As Boolean = OExcelRefs IsNot Nothing AndAlso Not CBool(OExcelRefs.Visible)
+                If blnQuit Then
+                    OExcelRefs.DisplayAlerts = False
+                    OExcelRefs.Quit()
+                End If
+                ReleaseRef(OSheetRefs)
+                ReleaseRef(OBookRefs)
+                ReleaseRef(OExcelRefs)
+                If blnQuit Then
+                    GC.Collect()
+                    GC.WaitForPendingFinalizers()
+                End If
             Catch
             End Try
         End Try
+    End Sub
+
+    Private Sub ReleaseRef(ByRef o As Object)
+        If o IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(o) Then
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(o)
+        End If
+        o = Nothing
     End Sub
 End Class
 End Namespace
