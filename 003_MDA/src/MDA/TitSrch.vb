@@ -35,6 +35,7 @@ Friend Class TitSrch
     Dim ISrchType As Integer 'Set on check of the one of the three options
     Dim IWildCard As Integer 'Set on check of IWildCard check box
     Dim strCurSrch As String 'Current search string
+    Dim NLenMatch As Integer 'Length of the text that ICkMatch matched last
     ''' <summary>
     ''' Slots 1 to NWordDlm are filled in TitSrch_Load and slot 0 is unused, so Contains Word
     ''' depends on the form having loaded.
@@ -174,6 +175,7 @@ Friend Class TitSrch
         Dim ILast As Integer
         Dim strIns As String
         Dim strNext As String
+        Dim strPrev As String 'The character before strIns once Contains Word has cut it
 
         Dim I As Integer
         Dim J As Integer
@@ -181,8 +183,8 @@ Friend Class TitSrch
         Dim ILook As Integer
         Dim ILen As Integer
         Dim NLenI As Integer
-        ' Slots 1 to 10 hold the pattern pieces; a pattern that splits into more than 10 pieces
-        ' raises an index error.
+        ' Slots from 1 hold the pattern pieces; the array is resized to the pattern length before
+        ' splitting.
         Dim strLookFor(10) As String
 
         If eventSender Is Me.btnOK Then
@@ -198,14 +200,15 @@ Friend Class TitSrch
         Else
             strIn = UCase(Text1.Text)
         End If
-        ' Counts wildcard characters too; Contains Word takes the match to span NLen characters
-        ' from its start.
+        ' Counts wildcard characters too; Contains Word takes the match to span NLenMatch
+        ' characters from its start.
         NLen = Len(strIn)
         If NLen <= 0 Then
             MsgBox("First enter string to search for.", MsgBoxStyle.Information, "Enter the Search String")
             Text1.Focus()
             Exit Sub
         End If
+        ReDim strLookFor(NLen)
         NStrings = 1
         strLookFor(1) = strIn
         ' Splits the pattern into literal runs and single "*" or "?" pieces, e.g. "AB*C?" becomes
@@ -253,32 +256,33 @@ L200:
                 ' Contains String accepts a match at any position.
                 If ICkMatch(strNext, NStrings, strLookFor) Then ILen = 1
             Else ' Contains Word - substring with wildcards or not and leading or following dlm needed
+                strPrev = ""
 L2000:
                 ILook = ICkMatch(strNext, NStrings, strLookFor)
                 IFirst = 0 'set later for match at the start of string and last at end of string
                 ILast = 0
                 If ILook > 0 Then 'Found a potential match
                     NLenI = Len(strIns)
-                    If ILook = 1 Then IFirst = 1
+                    If ILook = 1 And Len(strPrev) = 0 Then IFirst = 1
                     ' The match reaches the last character, e.g. "BIG CAT" (7) and "CAT" (3) give
                     ' ILook 5 = 7 - 3 + 1.
-                    If ILook = NLenI - NLen + 1 Then ILast = 1
+                    If ILook = NLenI - NLenMatch + 1 Then ILast = 1
                     'Check for delimiter preceding or after the match
 
-                    If ILook > 1 Then 'Check for space, "_", "," or "." before ILook
+                    If ILook > 1 Or Len(strPrev) > 0 Then 'Check for space, "_", "," or "." before ILook
                         ' For "THE CAT_SAT" and "CAT", character 4 is a space and character 8 is
                         ' "_", so both ends count as word boundaries.
                         For J = 1 To NWordDlm
-                            If Mid(strIns, ILook - 1, 1) = strWordDlm(J) Then
+                            If Mid(strPrev & strIns, ILook - 1 + Len(strPrev), 1) = strWordDlm(J) Then
                                 IFirst = 1
                                 Exit For
                             End If
                         Next J
                     End If
 
-                    If ILook < NLenI - NLen + 1 Then 'Check for space, "_", "," or "." after match
+                    If ILook < NLenI - NLenMatch + 1 Then 'Check for space, "_", "," or "." after match
                         For J = 1 To NWordDlm
-                            If Mid(strIns, ILook + NLen, 1) = strWordDlm(J) Then
+                            If Mid(strIns, ILook + NLenMatch, 1) = strWordDlm(J) Then
                                 ILast = 1
                                 Exit For
                             End If
@@ -289,8 +293,10 @@ L2000:
                         GoTo L2010
                     End If
                     'False match wrt word delim, try again
-                    If ILook + NLen < NLenI Then
-                        strIns = Mid(strIns, ILook + NLen + 1)
+                    If ILook + NLenMatch < NLenI Then
+                        strPrev = Mid(strIns, ILook + NLenMatch, 1)
+                        strIns = Mid(strIns, ILook + NLenMatch + 1)
+                        strNext = strIns
                         GoTo L2000
                     End If
                 End If
@@ -404,6 +410,8 @@ L100:
                     IPos = InStr(strCurIn, strNLookFors(I + 1)) 'Take the first occurence as a match
                     If IPos = 0 Then ICkMatch = 0 : Exit Function
                     strCurIn = Mid(strCurIn, IPos)
+                Else 'A trailing "*" takes the rest
+                    strCurIn = ""
                 End If
             ElseIf strNLookFors(I) = "?" Then 'Doesn't matter the Char, but there must be one here
                 ' "?" consumes exactly one character and fails when none is left.
@@ -420,7 +428,7 @@ L100:
                 If I = 1 Then
                     IPos = InStr(strCurIn, strNLookFors(1))
                     If IPos = 0 Then ICkMatch = 0 : Exit Function
-                    ICkMatch = IPos
+                    ICkMatch = Len(strCheck) - Len(strCurIn) + IPos
                     strCurIn = Mid(strCurIn, IPos + NLook)
                 Else
                     If strNLookFors(I) = GSubs.Middl(strCurIn, 1, NLook) Then
@@ -437,9 +445,10 @@ L100:
             End If
 
             If I = 1 Then strStartNxt = strCurIn 'Reset the start after a successful match
+            If I = 1 And strNLookFors(1) = "*" Then strStartNxt = Mid(strCurIn, 2)
 
         Next I
-
+        NLenMatch = Len(strCheck) - Len(strCurIn) - ICkMatch + 1
 
     End Function
 
