@@ -102,8 +102,8 @@ Public Class clsDatabase
                   & ";pwd=" & DBI.strPassword & ";database=master"
       End If
 
-      ' Cnn is left open on master here, so Connect must be called again before the target
-      ' database is used.
+      ' Cnn is opened on master here and closed afterwards, so Connect must be called again before
+      ' the target database is used.
       Try
         Cnn = New OleDb.OleDbConnection(CnnStr)
         Cnn.Open()
@@ -111,8 +111,11 @@ Public Class clsDatabase
         CmdStr = "select * from sys.databases where name = '" & Replace(DBI.strDatabase, "'", "''") & "' "
         Dr = GenGetReader(CmdStr)
         DbExists = Dr.HasRows
+        Dr.Close()
       Catch
         Return False
+      Finally
+        If Cnn IsNot Nothing Then Cnn.Close()
       End Try
     End If
 
@@ -132,6 +135,7 @@ Public Class clsDatabase
     m_ConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseName & ";"
     Try
       Cat.Create(m_ConnStr)
+      Cat.ActiveConnection.Close()
 
     Catch ex As Exception
       MessageBox.Show("Problem Creating Database: " & DatabaseName & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & "Try another database name.")
@@ -180,11 +184,13 @@ Public Class clsDatabase
       ElseIf CmdMsg = MsgBoxResult.No Then
         OldDBExists = 0
       Else
+        If SSCnn IsNot Nothing Then SSCnn.Dispose()
         Return False
       End If
     End Try
     ' Ask if OK to overwrite
     If OldDBExists > 0 Then
+      If SSCnn IsNot Nothing Then SSCnn.Dispose()
       CmdMsg = MsgBox(DatabaseName & " already exists." & vbCrLf & vbCrLf & "Replace all Tables?", _
                       MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Replace all Tables in Sql Server Database?")
       If CmdMsg = MsgBoxResult.No Or CmdMsg = MsgBoxResult.Cancel Then
@@ -212,6 +218,8 @@ Public Class clsDatabase
       Catch ex As Exception
         MessageBox.Show(ex.ToString)
         Return False
+      Finally
+        If SSCnn IsNot Nothing Then SSCnn.Dispose()
       End Try
     End If
   End Function
@@ -423,6 +431,7 @@ Public Class clsDatabase
     fShwStat.HScroll1.Value = 100
     fShwStat.Close()
     fShwStat.Dispose()  'This effectively destroys the instance of the form so that memory can be released.
+    fShwStat = Nothing
   End Sub
 
   ''' <summary>
@@ -444,6 +453,7 @@ Public Class clsDatabase
         If DimTit(NDim) = "MDA_Calculations" Or DimTit(NDim) = "MDA_Calculations_Agg" Then
           MsgBox(DimTit(NDim) & " is a reserved word and cannot be used as a Dimension title." & vbCrLf & DimTit(NDim) & " Dimension Title Found.", MsgBoxStyle.Information, "Problem with Database.")
           Open = False
+          Dr.Close()
           Exit Function
         End If
       Loop
