@@ -57,9 +57,12 @@ Public Class clsDimTable
     & " Where " & AddBraket(DimTit & "_ID") & "=" & ID.ToString
     Dim tmp As String
     Dr = DB.GenGetReader(Sql)
-    Dr.Read()
-    tmp = CStr(Dr(AddBraket(DimTit)))
-    Dr.Close()
+    Try
+      Dr.Read()
+      tmp = CStr(Dr(AddBraket(DimTit)))
+    Finally
+      Dr.Close()
+    End Try
     Return tmp
   End Function
 
@@ -68,9 +71,13 @@ Public Class clsDimTable
     Dim Sql As String = "Select " & AddBraket(Attribute) & " from " & AddBraket(DimTit) _
     & " Where " & AddBraket(DimTit & "_ID") & "=" & IRec.ToString
     Dr = DB.GenGetReader(Sql)
-    Dr.Read()
-    Dim ATxt As String = CStr(Dr(AddBraket(Attribute)))
-    Dr.Close()
+    Dim ATxt As String
+    Try
+      Dr.Read()
+      ATxt = CStr(Dr(AddBraket(Attribute)))
+    Finally
+      Dr.Close()
+    End Try
     Return ATxt
   End Function
 
@@ -102,7 +109,7 @@ Public Class clsDimTable
   End Sub
   Public Sub InsertAttribute(ByVal IRec As Integer, ByVal Attribute As String, ByVal AtrValue As String)    'not used yet
     AtrValue = AtrValue.Replace("'", "")
-    DB.GenNonQuerySql("Insert into " & AddBraket(DimTit) & " (" & AddBraket(Attribute) & ") Values ('" & AtrValue & "') ")
+    DB.GenNonQuerySql("Update " & AddBraket(DimTit) & " Set " & AddBraket(Attribute) & "='" & AtrValue & "' where " & AddBraket(DimTit & "_ID") & "=" & IRec.ToString)
   End Sub
 
 
