@@ -320,7 +320,7 @@ Public Class clsMDA
                 Next I
                 DB2.UpdateStatusText("Building Numbers Table...", Temp)
 
-                Dim Prod(MaxDim) As Integer                                   'product of final dimension sizes
+                Dim Prod(MaxDim + 1) As Integer                               'product of final dimension sizes
                 Prod(Me.NDim) = 1
                 For I = Me.NDim - 1 To 1 Step -1
                     ' These are strides in the new database, counting the new elements. Nse of 3
@@ -358,7 +358,7 @@ Public Class clsMDA
                             bCancel = True
                         End Try
                     End If
-                    bCancel = DB2.UpdateStatusForm(Pos, Temp)
+                    bCancel = DB2.UpdateStatusForm(Pos, Temp) Or bCancel
                     If bCancel Then Exit Do
                 Loop
             End If
@@ -376,12 +376,14 @@ Public Class clsMDA
         DB2.Close()
         'set ste.nsecan with current values of nse as they were wiped out during the build.
         'This allows calcs to be recreated properly.
-        For I = 1 To Me.NDim
-            Me.NseSet(I, Me.EleTabs(I).NseCan)
-            For J = 1 To Me.Nse(I)
-                Me.IseSet(J, I, Me.EleTabs(I).IseCan(J))
-            Next J
-        Next I
+        If bPlus Then
+            For I = 1 To Me.NDim
+                Me.NseSet(I, Me.EleTabs(I).NseCan)
+                For J = 1 To Me.Nse(I)
+                    Me.IseSet(J, I, Me.EleTabs(I).IseCan(J))
+                Next J
+            Next I
+        End If
 
         CopyDimNumTables2NewDB = bCancel
     End Function
