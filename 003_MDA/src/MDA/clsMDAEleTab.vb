@@ -238,6 +238,7 @@ Public Class clsMDAEleTab
     ''' </summary>
     Public Sub FixSelections(ByVal IDeletedID As Integer, ByVal IDs() As Integer, ByRef NseOld As Integer)
         For I = 1 To NseOld
+            If IDs(I) = IDeletedID Then IDs(I) = 0
             If IDs(I) > IDeletedID Then IDs(I) -= 1
         Next
     End Sub
@@ -487,12 +488,12 @@ Public Class clsMDAEleTab
 
         ' add a record to the element table for this calculation
         If Calc.IType = CalcType.SumAtribute And Calc.Value1.ToLower <> "mda_element_type" Then
-            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & TableNameOnly & "_ID, " & AddBraket(TableNameOnly) & ", " & _
+            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & AddBraket(TableNameOnly & "_ID") & ", " & AddBraket(TableNameOnly) & ", " & _
                 AddBraket(Calc.Value1) & ", MDA_Element_Type) values (" & IRec.ToString & ",'" _
                      & Replace(Calc.Title, "'", "''") & "','" & Replace(Calc.Value2, "'", "''") & "','Calculation')"
         ElseIf Calc.IType = CalcType.SumAtributeCombos Then
 
-            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & TableNameOnly & "_ID, " & AddBraket(TableNameOnly) & ", "
+            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & AddBraket(TableNameOnly & "_ID") & ", " & AddBraket(TableNameOnly) & ", "
 
             ' List holds column names and List2 the values at the same index, so the two must be
             ' the same length. The same MDA_Element_Type test in both loops keeps columns and
@@ -511,7 +512,7 @@ Public Class clsMDAEleTab
             Next
             strCmd = strCmd & "'Calculation')"
         Else
-            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & TableNameOnly & "_ID, " & AddBraket(TableNameOnly) & ", MDA_Element_Type) values (" & IRec.ToString & ",'" & Replace(Calc.Title, "'", "''") & "','Calculation')"
+            strCmd = "Insert into " & AddBraket(TableNameOnly) & " (" & AddBraket(TableNameOnly & "_ID") & ", " & AddBraket(TableNameOnly) & ", MDA_Element_Type) values (" & IRec.ToString & ",'" & Replace(Calc.Title, "'", "''") & "','Calculation')"
         End If
         cmd = New OleDbCommand(strCmd, cnn)
         cmd.CommandText = strCmd
@@ -575,8 +576,12 @@ Public Class clsMDAEleTab
         'rename an element
         'IPos is based on the order the table currently displays, not based on ID
         If NTitFlds = 1 Then
+            Dim IDs(Nse) As Integer
+            Dim NseOld As Integer
+            Call SetSelections(IDs, NseOld)
             DT.Rows(ID(IPos) - 1).Item(TitFlds(1)) = strTitle
             Call Sort()
+            Call GetSelections(IDs, NseOld)
             Return True
         Else
             Return False
@@ -834,9 +839,10 @@ Public Class clsMDAEleTab
             ISorted = 0
             Call Sort()
         End If
+        ReDim IseFA(NElmt)
         Nse = NseCan
         For I = 1 To NseCan
-            If I <= NElmt And IseCan(I) <= NElmt Then Ise(I) = IseCan(I)
+            If I <= NElmt And IseCan(I) <= NElmt Then Ise(I) = IseCan(I) : IseF(IseCan(I)) = True
         Next
     End Sub
     ''' <summary>
