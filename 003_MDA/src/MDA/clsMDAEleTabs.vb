@@ -67,8 +67,8 @@ Public Class clsMDAEleTabs
             Else
                 fSelMenu.ShowDialog()
             End If
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
