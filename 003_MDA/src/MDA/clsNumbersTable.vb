@@ -60,14 +60,14 @@ Public Class clsNumbersTable
     For I = 1 To NDim
       Sql = Sql & IEP(I).ToString & ","
     Next
-    Sql = Sql & dblValue.ToString
+    Sql = Sql & dblValue.ToString(System.Globalization.CultureInfo.InvariantCulture)
     Sql = Sql & ",0"
     DB.GenNonQuerySql("Insert into Numbers Values (" & Sql & ") ")
   End Sub
 
   Public Sub Update(ByVal ID As Integer, ByVal dblValue As Double)
     'Updates an element already in the table.
-    DB.GenNonQuerySql("Update Numbers Set Numbers=" & dblValue.ToString & " where Numbers_ID=" & ID.ToString)
+    DB.GenNonQuerySql("Update Numbers Set Numbers=" & dblValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where Numbers_ID=" & ID.ToString)
   End Sub
 
   Public Sub Delete(ByVal ID As Integer)
