@@ -19,8 +19,8 @@ Public Class frmCalc
         Dim Calc As clsCalculation
         ' remove any Tab pages remaining in control
         If TabControl1.Controls.Count > 0 Then
-            For Each tp In TabControl1.Controls
-                TabControl1.Controls.Remove(tp)
+            For iCalc = TabControl1.Controls.Count - 1 To 0 Step -1
+                TabControl1.Controls.RemoveAt(iCalc)
             Next
         End If
         ' for each dimension add a tab page and a chart control to the Tab control
@@ -96,6 +96,7 @@ Public Class frmCalc
         ' set calculation as first, last, next - will be for dimension linked chart
         frmcd.ICalcDim = TabControl1.SelectedIndex + 1
         frmcd.ShowDialog()
+        frmcd.Dispose()
         Selat.PutCalcs(True)
     End Sub
 
@@ -109,6 +110,7 @@ Public Class frmCalc
             ' The listbox index counts from 0, while Calcs counts from 1.
             frmcd.EditCalc(Selat.Calcs(ICalc + 1), ICalc + 1)
             frmcd.ShowDialog()
+            frmcd.Dispose()
             Selat.PutCalcs(False)
         End If
     End Sub
@@ -159,8 +161,8 @@ Public Class frmCalc
             ' to reflect change in position of the elements, lower the reference index by one for any element that's higher than the deleted calculations element index, and set IseF flags to false
             For J = 1 To Selat.Nse
                 If Selat.Ise(J) > NElmtIDO Then
-                    Selat.Ise(J) = Selat.Ise(J) - 1
                     Selat.IseF(Selat.Ise(J)) = False
+                    Selat.Ise(J) = Selat.Ise(J) - 1
                 End If
             Next
             ' now set IsF flags to true for all selected elements
