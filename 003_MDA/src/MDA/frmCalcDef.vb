@@ -44,6 +44,8 @@ Public Class frmCalcDef
             Text = "Add New " & GSubs.Sing(Selat.Desc) & " Calculation "
         End If
 
+        ' An edited calculation keeps its stored title while the menus and tabs are filled.
+        If bEditCalc Then bTitleEntered = True
         SetupCalcTypeMenus()
 
         If bEditCalc Then
@@ -469,6 +471,7 @@ Public Class frmCalcDef
             CreateCalcTitle()
         Else
             SelectAttribute(Attribute)
+            If Array.IndexOf(SumAtributeCombos, Attribute, 1) = -1 Then e.NewValue = CheckState.Unchecked
         End If
     End Sub
 
@@ -751,7 +754,7 @@ Public Class frmCalcDef
 
                 ' With no stored dimension, the share dimension defaults to Selats.IBrnDim.
                 If Calc.Value2.Trim.Length = 0 Then
-                    i = Selats.IBrnDim - 1
+                    i = Math.Max(Selats.IBrnDim - 1, 0)
                 Else
                     i = GSubs.ValIntRange(Calc.Value2, 1, cmbDim.Items.Count) - 1
                 End If
