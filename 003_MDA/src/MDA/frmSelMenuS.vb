@@ -608,9 +608,10 @@ Inherits System.Windows.Forms.Form
                 SelButton()
                 IDragAvl = 0
             Else
-                ' Drop row, 1-based, from e.Y and the 14-pixel row height. For example an offset
-                ' of 35 gives 35\14+1 = 3; a row past the end becomes Count+1, which appends.
-                IChgItm = (e.Y - lbSel.Top) \ IItemHeight + 1
+                ' Drop row, 1-based, from the list's own Y of the drop point, the 14-pixel row height
+                ' and the first row shown. For example an offset of 35 unscrolled gives 35\14+1 = 3;
+                ' a row past the end becomes Count+1, which appends.
+                IChgItm = lbSel.PointToClient(New Point(e.X, e.Y)).Y \ IItemHeight + lbSel.TopIndex + 1
                 If IChgItm > lbSel.Items.Count Then IChgItm = lbSel.Items.Count + 1
                 'count selected rows--unselect those items that follow the first selected items:
                 NSel = 0
@@ -712,20 +713,20 @@ Inherits System.Windows.Forms.Form
                 IDragAvl = 0
             Else
                 'retrieve Item height from lvSel listitem
-                IItemHeight = lvSel.Items(1).GetBounds(ItemBoundsPortion.Entire).Height
-                IChgItm = e.Y \ IItemHeight
+                IItemHeight = lvSel.Items(0).GetBounds(ItemBoundsPortion.Entire).Height
+                IChgItm = (lvSel.PointToClient(New Point(e.X, e.Y)).Y - lvSel.Items(0).Bounds.Top) \ IItemHeight + 1
                 If IChgItm > lvSel.Items.Count Then IChgItm = lvSel.Items.Count + 1
                 'count selected rows--unselect those items that follow the first selected items:
                 NSel = 0
                 For II = 1 To lvSel.Items.Count
-                    If lvSel.Items(II).Selected Then
+                    If lvSel.Items(II - 1).Selected Then
                         NSel = NSel + 1
                     End If
                 Next II
                 ReDim I2Move(NSel + Nse)
                 NSel = 0
                 For IInsertPos = 1 To Nse
-                    If lvSel.Items(IInsertPos).Selected Then
+                    If lvSel.Items(IInsertPos - 1).Selected Then
                         'This IInsertPos is slightly differnt in meaning but uses same variable to save space.
                         NSel = NSel + 1
                         I2Move(NSel) = Ise(IInsertPos)
@@ -744,12 +745,12 @@ Inherits System.Windows.Forms.Form
                 'remove negative numbers and the selected items
                 For N = Nse To 1 Step -1
                     If Ise(N) = 0 Then
-                        lvSel.Items(N).Remove()
+                        lvSel.Items(N - 1).Remove()
                     End If
                 Next
                 'insert selected items in proper position
                 For IInsertPos = NSel To 1 Step -1
-                    lItem = lvSel.Items.Add(Selat.Display(I2Move(IInsertPos)))
+                    lItem = lvSel.Items.Insert(Math.Max(IChgItm - 1, 0), Selat.Display(I2Move(IInsertPos)))
                     lItem.Text = Selat.GetAtDesc(I2Move(IInsertPos), Selat.IAtrDspP(1))
                     lItem.ImageIndex = 3
                     ' Same "ID<element>" tag form as CreateLVItemforIEle, so ItemCheck lookups
@@ -1165,6 +1166,7 @@ Inherits System.Windows.Forms.Form
                         If TmpWdth > MaxTitWid Then MaxTitWid = TmpWdth
                         ProgressBar1.Value = ISelAvl
                     Next ISelAvl
+                    tempGraphics.Dispose()
                 End If
             End If
         End If 'nelmt
@@ -1606,7 +1608,7 @@ Inherits System.Windows.Forms.Form
                 ' of lvAvlwTv.
                 If (Selat.ISepNodesLeaves And tvAvl.SelectedNode Is Nothing) Then
                     Call SelectLVwTV(AddCount, 0)
-                ElseIf Not PNodes.Item(tvAvl.SelectedNode.Tag.ToString).Leaf And tvAvl.SelectedNode.Tag.ToString.Substring(2) = "1" Then
+                ElseIf Not PNodes.Item(tvAvl.SelectedNode.Tag.ToString).Leaf And tvAvl.SelectedNode.Tag.ToString.Substring(2) = (Selat.NElmt + 1).ToString Then
                     Call SelAllButton()
                 Else
                     TV = tvAvl
@@ -2025,7 +2027,7 @@ ExitPoint:
         End If
         If Selat.IHierOn Then
             If tvAvl.Nodes.Count > 0 Then
-                Dim Tnode As TreeNode = tvAvl.Nodes.Item(1)
+                Dim Tnode As TreeNode = tvAvl.Nodes.Item(0)
 
             End If
         ElseIf Selat.ILVAvail Then
@@ -2089,7 +2091,7 @@ ExitPoint:
 
         ' Set after the dialog closes however it was closed. The views are rebuilt because
         ' calculated elements may change the table.
-        SelAts.bFlagCalcsEntered = True
+        If Not SelAts Is Nothing Then SelAts.bFlagCalcsEntered = True
         Me.InitTab()
         LoadSel()
         LoadAvl()
