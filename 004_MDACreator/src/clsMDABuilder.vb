@@ -357,14 +357,16 @@ Partial Public Class clsMDABuilder
         If bAddMeasureDim Then NDm = NDim - 1
 
         For I = 1 To NDm
-            ' Under option 3 an element may have several attribute values, so the dimension field
-            ' goes ahead of its attributes. This keeps each element's rows together.
+            ' Under option 3 an element may have several attribute values, so every dimension
+            ' field goes ahead of all attributes. This keeps each combination's rows together.
             If IDimensionalAttributesOption = 3 Then
-                If bRemoveField(IDimFld(I)) Then
-                    NNS = NNS + 1
-                    ISrtF(NNS) = IDimFld(I)
-                    bRemoveField(IDimFld(I)) = False
-                End If
+                For IDm As Integer = 1 To NDm
+                    If bRemoveField(IDimFld(IDm)) Then
+                        NNS = NNS + 1
+                        ISrtF(NNS) = IDimFld(IDm)
+                        bRemoveField(IDimFld(IDm)) = False
+                    End If
+                Next
             End If
 
             For J = 1 To NAttrSel(I)
@@ -881,7 +883,7 @@ Partial Public Class clsMDABuilder
                                 SelectStr = SelectStr & IElp(I).ToString & ", "
                             Next
 
-                            SelectStr = SelectStr & MeasVal(J).ToString & ", "
+                            SelectStr = SelectStr & MeasVal(J).ToString(System.Globalization.CultureInfo.InvariantCulture) & ", "
                             ' A VB True converts to -1, so Abs writes the NA/ND flag as 1 and
                             ' False as 0.
                             SelectStr = SelectStr & Math.Abs(CInt(MeasNAND(J))).ToString & ") "
@@ -1116,14 +1118,17 @@ Partial Public Class clsMDABuilder
         Dim dt As DataTable = Nothing
 
         Dim DBO As New clsDbo
-        DBO.CheckOpen(MDAOutDBI)
-        DBO.GetSSDatabaseTablesViews(dt, 1)
+        Try
+            DBO.CheckOpen(MDAOutDBI)
+            DBO.GetSSDatabaseTablesViews(dt, 1)
 
-        For Each dr As DataRow In dt.Rows
-            SelectStr = "Drop Table " & dr(0).ToString
-            DBO.GenNonQuerySql(SelectStr)
-        Next
-        DBO.CloseDB()
+            For Each dr As DataRow In dt.Rows
+                SelectStr = "Drop Table " & GSubs.AddBraket(dr(0).ToString)
+                DBO.GenNonQuerySql(SelectStr)
+            Next
+        Finally
+            DBO.CloseDB()
+        End Try
 
     End Sub
 
@@ -1139,9 +1144,13 @@ Partial Public Class clsMDABuilder
         Dim bDimNFnd As Boolean = False
 
         Try
-            ' On cancel, returns without reading any rows.
+            ' On cancel, returns without reading any rows, with no values to write and bEnd set.
             If UpdateStatusForm(IRow, NSrc) Then
                 fShwStat.Close()
+                For I = 1 To NElmt(NDim)
+                    MeasVal(I) = 0
+                Next
+                bEnd = True
                 Exit Sub
             End If
             For I = 1 To NDim - 1
@@ -1342,6 +1351,7 @@ Partial Public Class clsMDABuilder
         Dim J As Integer
 
         MaxNElmt = 0
+        DV.Table.CaseSensitive = True
 
         For I = 1 To NDim
             DV.Sort = GSubs.AddBraket(DimTit(I))
@@ -1435,6 +1445,7 @@ Partial Public Class clsMDABuilder
                 SortStr = SortStr & ", "
             End If
         Next
+        DataTbl.CaseSensitive = True
         DV = New DataView(DataTbl, Nothing, SortStr, System.Data.DataViewRowState.CurrentRows)
 
         DV.Sort = SortStr
