@@ -33,7 +33,7 @@ Public Class frmCreateTableFromSql
         If MDABuilder.ds.dsInfo.IDatabaseType = DBType.DBTYP_ACCESSXL Then
             txtSql.Text = "Select * From [" & MDABuilder.ds.WorkSheetName & "$]"
         Else
-            txtSql.Text = "Select * From " & Me.cmbTable.Text
+            txtSql.Text = "Select * From " & AB(Me.cmbTable.Text)
         End If
     End Sub
     Sub LoadTabls2combo()
