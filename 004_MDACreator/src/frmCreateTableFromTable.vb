@@ -21,7 +21,7 @@ Public Class frmCreateTableFromTable
     Public TblName As String
 
     Private Sub CreateEletab_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        NAtFlds = 0
+        NAtFlds = If(Me.IEdit = 0, 0, Me.lbSelAtr.Items.Count)
         ' Only a fresh dialog (IEdit = 0) reloads the tables. Otherwise the current selections are
         ' kept.
         If Me.IEdit = 0 Then SetupForm()
@@ -110,7 +110,7 @@ Public Class frmCreateTableFromTable
                 StrFrm = StrFrm & AB(Me.AtFldTab(I)) & ", "
                 ' AtFldTit(I) was already qualified by the loop above, so each join condition
                 ' compares qualified names.
-                StrSect = StrSect & Me.AtFldTit(I) & "=" & Me.AtFldTab(I) & "." & Me.AtFldTabIdx(I) & " and "
+                StrSect = StrSect & Me.AtFldTit(I) & "=" & AB(Me.AtFldTab(I)) & "." & AB(Me.AtFldTabIdx(I)) & " and "
             End If
         Next
         StrFrm = Microsoft.VisualBasic.Left(StrFrm, StrFrm.Length - 2) & " "
@@ -136,7 +136,7 @@ Public Class frmCreateTableFromTable
             If Me.MDABuilder.ds.dsInfo.IDatabaseType = 3 Then
                 Me.RSSql = "Select * From [" & Me.MDABuilder.ds.WorkSheetName & "$]"
             Else
-                Me.RSSql = "Select * From " & Me.cmbTable.Text
+                Me.RSSql = "Select * From " & AB(Me.cmbTable.Text)
             End If
         End If
         Me.NAtFldsExt = 0
