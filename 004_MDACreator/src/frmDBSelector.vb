@@ -37,6 +37,7 @@ Public Class frmDBSelector
                     ' A cancelled connection leaves the server name empty.
                     ds.dsInfo.strServer = ""
                 End If
+                D.Dispose()
 
             ElseIf rbSqlServer.Checked Then
 
@@ -52,13 +53,20 @@ Public Class frmDBSelector
                 Else
                     ds.dsInfo.strServer = ""
                 End If
+                D.Dispose()
 
             ElseIf rbMySql.Checked Then
 
                 ds.dsInfo.IDatabaseType = 5
                 Dim D = New frmSqlConnection
                 D.ds = ds
-                ds.OpenDataSource()
+
+                If D.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
+                    ds.OpenDataSource()
+                Else
+                    ds.dsInfo.strServer = ""
+                End If
+                D.Dispose()
 
             ElseIf rbExcelFile.Checked Then
 
