@@ -17,15 +17,13 @@ Public Class frmSqlConnection
         txtUsername.Text = ds.dsInfo.strUsername
         txtPassword.Text = ds.dsInfo.strPassword
         LoadSSDatabases(True)
+        Dim strDatabase As String = ds.dsInfo.strDatabase
         If Len(ds.dsInfo.strServer) = 0 Then
-            ds.dsInfo.strServer = "Server"
-            ds.dsInfo.strDatabase = "Northwind"
-            ds.dsInfo.strUsername = "sa"
-            ds.dsInfo.strPassword = ""
+            strDatabase = "Northwind"
         End If
         ' A saved name missing from the list leaves the first loaded database selected.
-        If cmbSSDatabase.Items.Contains(ds.dsInfo.strDatabase) = True Then
-            cmbSSDatabase.Text = ds.dsInfo.strDatabase
+        If cmbSSDatabase.Items.Contains(strDatabase) = True Then
+            cmbSSDatabase.Text = strDatabase
         End If
     End Sub
 
@@ -83,7 +81,7 @@ Public Class frmSqlConnection
                 cmbSSDatabase.Items.Add(strTemp)
                 ' Case-insensitive match, so "northwind" selects "Northwind".
                 If strTemp.ToLower = DBI.strDatabase.ToLower Then
-                    cmbSSDatabase.SelectedText = strTemp
+                    cmbSSDatabase.SelectedIndex = cmbSSDatabase.Items.Count - 1
                 End If
             Next
             cmbSSDatabase.Enabled = True
