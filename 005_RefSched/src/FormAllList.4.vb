@@ -110,7 +110,7 @@ Partial Public Class formAllList
     End Sub
     Public Function OutputText(TextOutFileName As String, elist As Subject, bInform As Boolean) As Boolean
         Dim strListName As String = elist.ToString()
-        Dim F1 As IO.StreamWriter
+        Dim F1 As IO.StreamWriter = Nothing
         Dim NCol As Integer
         Dim strGoogleLoc As String
         Dim SrcAddr As String = ""
@@ -172,9 +172,9 @@ Partial Public Class formAllList
                                     ' failure leaves that cell as plain text.
                                     GetSrcDest(bHomeSrc, SrcAddr, R, T)
                                     If bHomeSrc Then
-                                        strGoogleLoc = "<a href='https://maps.google.com/maps?saddr=" & SrcAddr & "&daddr=" & CVals(i, NCol) & "' target='_Blank'>" & CVals(i, NCol) & "</a>"
+                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(SrcAddr) & "&daddr=" & Uri.EscapeDataString(CVals(i, NCol))) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
                                     Else
-                                        strGoogleLoc = "<a href='https://maps.google.com?q=" & CVals(i, NCol) & "' target='_Blank'>" & CVals(i, NCol) & "</a>"
+                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com?q=" & Uri.EscapeDataString(CVals(i, NCol))) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
                                     End If
                                     ' The anchor replaces the stored value in CVals, so the array
                                     ' holds HTML from here on.
@@ -204,6 +204,7 @@ Partial Public Class formAllList
                 Return True
             Catch Excep As Exception
                 Cursor.Current = Cursors.Default
+                If F1 IsNot Nothing Then F1.Dispose()
                 MsgBox("** An error occurred writing to the text file **." & vbCrLf & Excep.Message)
             End Try
 
@@ -403,6 +404,9 @@ Partial Public Class formAllList
                 Me.Cursor = Cursors.Default
                 ShowEmailErrorMessage(2, ex)
                 Return False
+            Finally
+                Attachment.Dispose()
+                Message.Dispose()
             End Try
 
         Catch ex As Exception
