@@ -158,6 +158,9 @@ Partial Public Class formAllList
                     Catch ex As Exception
                         MessageBox.Show(strLastFile & " was not found.", "Schedule File not found.",
                                         MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Finally
+                        ' Disposing the message also releases its attachments and their files.
+                        If MM IsNot Nothing Then MM.Dispose()
                     End Try
                 Next
             End If
@@ -416,7 +419,7 @@ Partial Public Class formAllList
     Private Sub btnDeletePlayers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeletePlayers.Click
         Dim F As New clsPlayer
         GetIDNo(DGPlayers, IDNoPlayers)
-        If Not GetTeam(IDNoPlayers, T) Then
+        If Not GetPlayer(IDNoPlayers, F) Then
             MessageBox.Show("No Player is currently selected.", "No Player selected.", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
