@@ -107,6 +107,7 @@ Public Class formSetAssignments
     Sub SetAssignments(fld As String, strValue As String, strStatus As String)
         lblResults.Text = ""
         tblAssignments = EtSelectAsss(et, "", "Select Assignments to Set as " & strStatus)
+        If tblAssignments Is Nothing Then Exit Sub
         NAssignments = tblAssignments.Rows.Count
         If NAssignments > 0 Then
             If MessageBox.Show("Set the Selected " & NAssignments.ToString &
@@ -175,6 +176,7 @@ Public Class formSetAssignments
                 If r.ItemID > 0 Then Alst.Add(r)
             Next
         Else
+            If RefsSel Is Nothing Then Exit Sub
             For Each rr As DataRow In RefsSel.Rows
                 nr = rr("Ref_ID") : r = New clsRef : r.GetFromDB(nr)
                 If r.ItemID > 0 Then Alst.Add(r)
@@ -188,6 +190,7 @@ Public Class formSetAssignments
                 If A.ItemID > 0 Then SelAsss.Add(A)
             Next
         Else
+            If AsssSel Is Nothing Then Exit Sub
             For Each rr As DataRow In AsssSel.Rows
                 A = New clsAss : A.Game_ID = rr("Game_ID") : A.Pos = rr("Pos")
                 A.GetFromDB(nr)
@@ -289,11 +292,13 @@ Public Class formSetAssignments
         End If
         ' Used by auto assign only while Select All Refs is unchecked.
         RefsSel = EtSelectRefs(etRs, "Select Refs")
+        If RefsSel Is Nothing Then Exit Sub
         lblNoRefs.Text = RefsSel.Rows.Count.ToString & " Selected"
     End Sub
     ' ************
     Private Sub btnAsssToAutoAssign_Click(sender As Object, e As EventArgs) Handles btnAsssToAutoAssign.Click
         AsssSel = EtSelectAsss(etAs, "", "Select Assignments")
+        If AsssSel Is Nothing Then Exit Sub
         lblNoAsss.Text = AsssSel.Rows.Count.ToString & " Selected"
     End Sub
     ' ************
