@@ -238,6 +238,7 @@ Public Class formTeamAddEdit
             MessageBox.Show(T.Text & " added.", "Team Added", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         LoadItems()
+        Return True
     End Function
     Public Function ChgItem() As Boolean Implements BaseItemAddEditForm.ChgItem
         ' returns false if an item is "new" or not changed or just loaded.
