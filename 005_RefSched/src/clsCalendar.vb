@@ -80,6 +80,7 @@ Public Class clsCalendar
     Public CalGames As New ArrayList
     Public strCalFile As String = ""
     Public bShowCal As Boolean = True
+    Private bCalDrawn As Boolean    'True once DrawCalendar has completed a full drawing
 
 
     Sub New()   'Constructor
@@ -90,6 +91,8 @@ Public Class clsCalendar
 
 
     Sub DrawCalendar()
+
+        bCalDrawn = False
 
         ' A referee selection wins over a team selection. Site is the fallback even when no site
         ' is chosen.
@@ -114,6 +117,7 @@ Public Class clsCalendar
 
         DrawHeading()
         DrawFrame()
+        bCalDrawn = True
 
         Showform()
 
@@ -138,13 +142,18 @@ Public Class clsCalendar
 
     Public Sub WriteCalendarHtml(ByVal CalHtmlFile As String)
 
+        Dim Sw As StreamWriter = Nothing
         Try
             ' The file is opened before drawing, and DrawCalendar refreshes DayBox, strHTit and
             ' the month values that the HTML writers read.
-            Dim Sw As New StreamWriter(CalHtmlFile)
+            Sw = New StreamWriter(CalHtmlFile)
 
             'Initialize the Arraylist with just the games we need to draw
             DrawCalendar()
+            If Not bCalDrawn Then
+                Sw.Dispose()
+                Exit Sub
+            End If
 
             WriteHeadingHtml(Sw)
             WriteFrameHtml(Sw)
@@ -153,6 +162,7 @@ Public Class clsCalendar
             Application.DoEvents()
 
         Catch ex As Exception
+            If Sw IsNot Nothing Then Sw.Dispose()
             MessageBox.Show("Problem writing Calendar file: " & CalHtmlFile & vbCrLf & vbCrLf &
                             ex.Message, "Problem writing Calendar file",
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -264,7 +274,7 @@ Public Class clsCalendar
 
         ' A schedule that crosses the year end keeps counting past 12. Example: September to March
         ' gives ILastMonth = 3 + 12 = 15 and NMonths = 15 - 9 + 1 = 7.
-        If ILastMonth < IFirstMonth Then ILastMonth += 12
+        If dtLastSched.Year > dtFirstSched.Year Then ILastMonth += 12
         NMonths = ILastMonth - IFirstMonth + 1
 
         'Set the current month to the first if it is not valid.
@@ -672,7 +682,7 @@ Public Class clsCalendar
                  ByVal mcolor As Color, ByVal IFill As Integer, ByVal IShade As Integer,
                  ByVal cShadeto As Color, ByVal IShadeDirection As Integer)
 
-        Dim ILoc(N) As Point
+        Dim ILoc(N - 1) As Point
         Dim ILowX, ILowY, IHighX, IHighY As Integer
         Dim LocBrush As Brush
 
