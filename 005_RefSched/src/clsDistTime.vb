@@ -62,9 +62,8 @@ Public Class clsDistTime
                 Exit Function
             End If
             strRefAddress = R.Address.Trim
-            ' Only spaces are escaped before the address goes into the query string. Other
-            ' reserved characters pass through as they are.
-            strRefAddress = strRefAddress.Replace(" ", "%20")
+            ' The address is escaped before it goes into the query string.
+            strRefAddress = Uri.EscapeDataString(strRefAddress)
             If G.Site_ID = 0 Then
                 T.GetFromDB(G.Home_ID)
                 S.GetFromDB(T.SchClubID)
@@ -81,7 +80,7 @@ Public Class clsDistTime
                 End If
                 strSiteAddress = Si.GameSiteAddress.Trim
             End If
-            strSiteAddress = strSiteAddress.Replace(" ", "%20")
+            strSiteAddress = Uri.EscapeDataString(strSiteAddress)
             ' The stored values are reused only while the addresses are unchanged. Otherwise the
             ' service is always called again.
             If (Not G.bDistTimeAddrssChgd) Then
@@ -110,7 +109,7 @@ Public Class clsDistTime
                 End If
                 ' An empty Dist after this lookup means no stored row, or a row with empty text.
                 ' Either way the service is called.
-                GetFromDistTimeTbl(Chp_ID, Ref_ID, Si.ID, S.ID, Dist, strTime, IMeters, ISeconds)
+                GetFromDistTimeTbl(Chp_ID, Ref_ID, G.Site_ID, S.ID, Dist, strTime, IMeters, ISeconds)
                 If Dist.Trim.Length > 0 Then
                     GetDistanceTime = False
                     Exit Function
@@ -147,7 +146,7 @@ Public Class clsDistTime
             End Try
             ' The result is stored even when empty. The next call then misses in the table and
             ' calls the service again.
-            PutToDistTimeTbl(Chp_ID, Ref_ID, Si.ID, S.ID, Dist, strTime, IMeters, ISeconds)
+            PutToDistTimeTbl(Chp_ID, Ref_ID, G.Site_ID, S.ID, Dist, strTime, IMeters, ISeconds)
             GetDistanceTime = True
         Catch ex As Exception
             GetDistanceTime = False
@@ -187,6 +186,7 @@ Public Class clsDistTime
                         ISeconds = DR("Time_Seconds")
                     End If
                 End If
+                DR.Close()
             End If
         Catch
 
@@ -218,6 +218,7 @@ Public Class clsDistTime
                     If Not IsDBNull(DR("DT_ID")) Then
                         DT_ID = DR("DT_ID")
                     End If
+                    DR.Close()
                     strSQL3 = "Where DT_ID=" & DT_ID.ToString
                     ' Single quotes are doubled so that text such as an apostrophe stays inside
                     ' the SQL literal.
@@ -229,6 +230,7 @@ Public Class clsDistTime
                               strSQL3
                     Dbo.GenNonQuerySql(strSQL)
                 Else
+                    DR.Close()
                     strSQL = "Insert into RS_DistTime (Chp_ID,Ref_ID,Site_ID,SchClub_ID,Distance_Text,Distance_Meters,Time_Text,Time_Seconds) values (" & Chp_ID.ToString & "," & Ref_ID.ToString & "," & Site_ID.ToString & "," & SchClub_ID.ToString & ",'" & Replace(Dist, "'", "''") & "'," & IMeters.ToString & ",'" & Replace(strTime, "'", "''") & "'," & ISeconds.ToString & ") "
                     Dbo.GenNonQuerySql(strSQL)
                 End If
@@ -262,9 +264,12 @@ Public Class clsDistTime
                     If Not IsDBNull(DR("DT_ID")) Then
                         DT_ID = DR("DT_ID")
                     End If
+                    DR.Close()
                     strSQL3 = " Where DT_ID=" & DT_ID.ToString
                     strSQL = "Delete From RS_DistTime  " + strSQL3
                     Dbo.GenNonQuerySql(strSQL)
+                Else
+                    DR.Close()
                 End If
             End If
         Catch
