@@ -251,7 +251,8 @@ Imports OleDb
                 Return DirectCast(clsGlobals.XSites.oItems.Item(Site_ID), clsSite).GameSiteAddress
             ElseIf Home_ID > 0 And clsGlobals.XTeams.oItems.Contains(Home_ID) = True Then
                 Te = DirectCast(clsGlobals.XTeams.oItems.Item(Home_ID), clsTeam)
-                Return DirectCast(clsGlobals.XSchClubs.oItems.Item(Te.SchClubID), clsSchClub).Address
+                If clsGlobals.XSchClubs.oItems.Contains(Te.SchClubID) = True Then Return DirectCast(clsGlobals.XSchClubs.oItems.Item(Te.SchClubID), clsSchClub).Address
+                Return " "
             Else
                 Return " "
             End If
@@ -408,7 +409,11 @@ Imports OleDb
         Home_ID = 0
         Visitor_ID = 0
         Site_ID = 0
-        GameDate = Date.Today.AddDays(1).ToShortDateString & " " & clsGlobals.DBPrefs.strGameTime
+        Try
+            GameDate = Date.Today.AddDays(1).ToShortDateString & " " & clsGlobals.DBPrefs.strGameTime
+        Catch
+            GameDate = Date.Today.AddDays(1).AddHours(18)
+        End Try
         NumberRefs = clsGlobals.DBPrefs.DefNumberRefs
         Status = "On"
         Score = "0-0"
@@ -464,6 +469,8 @@ Imports OleDb
             PaidRefs(IPos) = clsGlobals.CheckL(IIf(IsDBNull(Dr.Item("Paid")), "N", Dr.Item("Paid")), "Y")
             Distance_Text(IPos) = IIf(IsDBNull(Dr.Item("Distance_Text")), "", Dr.Item("Distance_Text"))
             Time_Text(IPos) = IIf(IsDBNull(Dr.Item("Time_Text")), "", Dr.Item("Time_Text"))
+            Distance_Meters(IPos) = IIf(IsDBNull(Dr.Item("Distance_Meters")), 0, Dr.Item("Distance_Meters"))
+            Time_Seconds(IPos) = IIf(IsDBNull(Dr.Item("Time_Seconds")), 0, Dr.Item("Time_Seconds"))
             Pay(IPos) = IIf(IsDBNull(Dr.Item("Pay")), 0, Dr.Item("Pay"))
         Loop
         Dr.Close()
@@ -516,12 +523,16 @@ Imports OleDb
                 End If
                 ' Distance and time are looked up only when no distance text is held for the
                 ' slot, so text that was loaded or set earlier is kept as it is.
+                Meters = Distance_Meters(I)
+                Seconds = Time_Seconds(I)
                 If Distance_Text(I).Length = 0 Then
                     DistTime.GetDistanceTime(Me, I, AssRefs(I), Distance_Text(I), Time_Text(I), Meters, Seconds)
+                    Distance_Meters(I) = Meters
+                    Time_Seconds(I) = Seconds
                 End If
                 Sql = "Insert into RS_RefGame (" &
                 "Chp_ID,Game_ID,Ref_ID,Pos,Notified,Confirmed,ReminderSent,Paid,Distance_Text,Distance_Meters,Time_Text,Time_Seconds,Pay) " &
-                "values (" & CStr(clsGlobals.Chp_ID) & "," & CStr(ItemID) & "," & CStr(AssRefs(I)) & "," & CStr(I) & ",'" & IIf(NotfRefs(I) = True, "Y", "N") & "','" & IIf(ConfRefs(I) = True, "Y", "N") & "','" & IIf(RemdRefs(I) = True, "Y", "N") & "','" & IIf(PaidRefs(I) = True, "Y", "N") & "'," & "'" & Replace(Distance_Text(I), "'", "''") & "'," & CStr(Meters) & "," & "'" & Replace(Time_Text(I), "'", "''") & "'," & CStr(Seconds) & "," & FormatNumber(Pay(I), 2) & ")"
+                "values (" & CStr(clsGlobals.Chp_ID) & "," & CStr(ItemID) & "," & CStr(AssRefs(I)) & "," & CStr(I) & ",'" & IIf(NotfRefs(I) = True, "Y", "N") & "','" & IIf(ConfRefs(I) = True, "Y", "N") & "','" & IIf(RemdRefs(I) = True, "Y", "N") & "','" & IIf(PaidRefs(I) = True, "Y", "N") & "'," & "'" & Replace(Distance_Text(I), "'", "''") & "'," & CStr(Meters) & "," & "'" & Replace(Time_Text(I), "'", "''") & "'," & CStr(Seconds) & "," & Pay(I).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ")"
                 clsGlobals.Dbo.GenNonQuerySql(Sql)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
