@@ -84,7 +84,7 @@ Public Class clsGames
                 MyBase.Remove(ID)
             End If
         Catch ex As Exception
-            If G Is Nothing Then MessageBox.Show("Error deleting Game GID: " & G.DID.ToString & vbCrLf & ex.Message) _
+            If G IsNot Nothing Then MessageBox.Show("Error deleting Game GID: " & G.DID.ToString & vbCrLf & ex.Message) _
                 Else MessageBox.Show("Error deleting Game_ID: " & ID.ToString & vbCrLf & ex.Message)
             Return False
         End Try
@@ -129,6 +129,10 @@ Public Class clsGames
         NSchClubsAdded = 0
         SchClubAddMess = ""
         MessSchClubsAdded = ""
+        NLeaguesAlreadyExist = 0
+        NLeaguesAdded = 0
+        LeagueAddMess = ""
+        MessLeaguesAdded = ""
         NTeamsAlreadyExist = 0
         NTeamsAdded = 0
         TeamAddMess = ""
@@ -270,9 +274,9 @@ Public Class clsGames
                 ' Each group of six columns maps by offset to positions 1 to 6; for example,
                 ' column 27 becomes Distance_Meters(1).
                 Case 21, 22, 23, 24, 25, 26 : kk = j - 20 : GNew.Distance_Text(kk) = tmp
-                Case 27, 28, 29, 30, 31, 32 : kk = j - 26 : GNew.Distance_Meters(kk) = CInt(tmp)
+                Case 27, 28, 29, 30, 31, 32 : kk = j - 26 : If tmp.Length > 0 Then GNew.Distance_Meters(kk) = CInt(tmp) Else GNew.Distance_Meters(kk) = 0
                 Case 33, 34, 35, 36, 37, 38 : kk = j - 32 : GNew.Time_Text(kk) = tmp
-                Case 39, 40, 41, 42, 43, 44 : kk = j - 38 : GNew.Time_Seconds(kk) = CInt(tmp)
+                Case 39, 40, 41, 42, 43, 44 : kk = j - 38 : If tmp.Length > 0 Then GNew.Time_Seconds(kk) = CInt(tmp) Else GNew.Time_Seconds(kk) = 0
                 Case 45, 46, 47, 48, 49, 50 : kk = j - 44
                     If tmp.Length > 0 Then GNew.Pay(kk) = CDbl(tmp) Else GNew.Pay(kk) = 0
                 Case 51 : GNew.GameType = tmp
@@ -420,6 +424,8 @@ Public Class clsGames
             End While
             Dr.Close() : Dr.Dispose()
         Catch
+        Finally
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
         End Try
     End Sub
 
@@ -489,7 +495,7 @@ Public Class clsGames
         For i = 1 To DBPrefs.DefMaxRefs
             ' Each RGi join is limited to rows for position i, so a game yields one row with up to
             ' DefMaxRefs referee column groups.
-            SWhereSql &= "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos=Null) "
+            SWhereSql &= "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos Is Null) "
             If i < DBPrefs.DefMaxRefs Then SWhereSql &= " and "
         Next
         sOrderSql = " Order by GameDate Asc "
