@@ -261,6 +261,7 @@ Public Class clsGlobals
                 If OpenDatabase(False) = True Then
                     frmAll2.InitAllTables()
                     frmAll2.Show()
+                    Return True
 
                 Else
                     MessageBox.Show("Could not reopen previous Database.", "Closing", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -305,45 +306,54 @@ Public Class clsGlobals
 
         ' A failed load stops here with False, leaving the collections read so far loaded.
         If Not XRefs.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
         If Not XSchClubs.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XLeagues.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XTeams.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XSites.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XGames.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XAsss.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XPlayers.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
 
         If Not XVideos.GetItemsFromDB() Then
+            frmMain.Cursor = Cursors.Default
             OpenDatabase = False
             Exit Function
         End If
@@ -427,6 +437,7 @@ Public Class clsGlobals
             Chapter_Code2 = tblChapterToImport.Rows(0).Item("Chapter_Code")
         Catch ex As Exception
             MessageBox.Show("Import_Access - problem getting Chapter Code to Import")
+            Return False
 
         End Try
 
@@ -438,6 +449,7 @@ Public Class clsGlobals
     ''' the dependent items are deleted first.
     ''' </summary>
     Public Shared Sub ClearChapter()
+        XVideos.DeleteAllItems()
         XPlayers.DeleteAllItems()
         XGames.DeleteAllItems()
         XTeams.DeleteAllItems()
@@ -1412,7 +1424,7 @@ Public Class clsGlobals
             If strOrderBy1.Length = 0 Then strOrderBy1 = "Game_Date"
             str2 = " Order by " & strOrderBy1 & " Asc "
 
-            Sql = str1 & strFrom & strWhere
+            Sql = str1 & strFrom & strWhere & str2
 
             GetTableAsss = Dbo.GetTab(Sql, "RefGames")
         Catch ex As Exception
@@ -1441,8 +1453,8 @@ Public Class clsGlobals
     ''' Opens the file in a new Excel instance only to read the first sheet's name.
     ''' </summary>
     Public Shared Sub GetWorkBookName(ByRef ExcelFile As String, ByRef WorkSheetName As String)
+        Dim ExcelApp As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
-            Dim ExcelApp As Microsoft.Office.Interop.Excel.Application
             ExcelApp = New Microsoft.Office.Interop.Excel.Application
             ExcelApp.Workbooks.Open(ExcelFile)
             Dim osheet As Microsoft.Office.Interop.Excel.Worksheet
@@ -1454,6 +1466,10 @@ Public Class clsGlobals
             ExcelApp.Quit()
             GC.Collect()
         Catch ex As Exception
+            If ExcelApp IsNot Nothing Then
+                ExcelApp.Quit()
+                GC.Collect()
+            End If
             MessageBox.Show("Unable to find Excel WorkSheet Name." & vbNewLine & ex.Message, "WorkSheet Name.", MessageBoxButtons.OK)
         End Try
 
@@ -1562,6 +1578,7 @@ Public Class clsGlobals
             End If
 
             cmb.BeginUpdate()
+            Try
 
             Do While Dr.Read
                 'Check for null column values in some table like players, sel is null so not selectable.
@@ -1614,9 +1631,13 @@ Public Class clsGlobals
             Loop
             ' No date reached today, so today goes at the end.
             If bOnOrAfter Then cmb.Items.Add(Now.Date.ToString(Pref.Display_mmddyy_Date))
-            Dr.Close()
-            Dr.Dispose()
-            cmb.EndUpdate()
+            Finally
+                cmb.EndUpdate()
+                If Dr IsNot Nothing Then
+                    Dr.Close()
+                    Dr.Dispose()
+                End If
+            End Try
             ' FindStringExact matches the item that equals the text, ignoring case.
             If cmb.Items.Contains(sAllD) Then
                 cmb.SelectedIndex = cmb.FindStringExact(sAllD)
@@ -2038,7 +2059,7 @@ Public Class clsGlobals
     ''' format's length: with "MM/dd/yy", "03/15/24 7:00 PM" gives date "03/15/24" and time " 7:00
     ''' PM".
     ''' </summary>
-    Public Shared Function GetDateFromString(strDateIn As String, strFldDesc As String, Optional bError As Boolean = False, Optional Msg As String = "") As Date
+    Public Shared Function GetDateFromString(strDateIn As String, strFldDesc As String, Optional ByRef bError As Boolean = False, Optional ByRef Msg As String = "") As Date
         Dim RetDate As Date = Now.Date
         Dim strDate As String
         Dim strTime As String
@@ -2047,8 +2068,8 @@ Public Class clsGlobals
         strTime = ""
         Try
             If strDate.Length > Pref.Display_mmddyy_Date.Length Then
-                strDate = strDateIn.Substring(0, Pref.Display_mmddyy_Date.Length)
-                strTime = strDateIn.Substring(Pref.Display_mmddyy_Date.Length)
+                strTime = strDate.Substring(Pref.Display_mmddyy_Date.Length)
+                strDate = strDate.Substring(0, Pref.Display_mmddyy_Date.Length)
             End If
             RetDate = System.DateTime.ParseExact(strDate, Pref.Display_mmddyy_Date, System.Globalization.DateTimeFormatInfo.InvariantInfo)
             If strTime.Length > 0 Then
