@@ -167,7 +167,7 @@ Public Class clsPrefClass
             Exit Function
         End If
 
-        ICurSep = SRLine.LastIndexOf("=")
+        ICurSep = SRLine.IndexOf("=")
         If (SRLine.StartsWith("/") And ICurSep > 0) Then
             Keyword = SRLine.Substring(0, ICurSep + 1)
             If SRLine.Length > ICurSep+1 Then Valu = SRLine.Substring(ICurSep+1)
@@ -315,6 +315,8 @@ Public Class clsPrefClass
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Exit Sub
         Catch ex As Exception
+            If SR IsNot Nothing Then SR.Close()
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             MessageBox.Show("Problem reading Preferences File: " & ex.Message)
         End Try
     End Sub
@@ -325,7 +327,7 @@ Public Class clsPrefClass
             If Len(PreferencesFile) = 0 Then Exit Sub
             If IO.File.Exists(PreferencesFile) Then IO.File.Delete(PreferencesFile)
 
-            Dim SW As New System.IO.StreamWriter(PreferencesFile)
+            Using SW As New System.IO.StreamWriter(PreferencesFile)
 
             If RefExDir.Length > 0 Then SW.WriteLine(KeyWordsI(2) & RefExDir)
             If TeamExDir.Length > 0 Then SW.WriteLine(KeyWordsI(3) & TeamExDir)
@@ -368,6 +370,7 @@ Public Class clsPrefClass
             SW.WriteLine(KeyWordsI(1))
 
             SW.Close()
+            End Using
             Exit Sub
         Catch ex As Exception
             MessageBox.Show("Problem writing Preferences File: " & ex.Message)
