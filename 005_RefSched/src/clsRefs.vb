@@ -265,6 +265,7 @@ Public Class clsRefs
             ' Any error ends reading silently. Days added before the error stay on RNew.
             Dr.Close()
         Catch
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
         End Try
     End Sub
 End Class
