@@ -121,6 +121,7 @@ Public Class clsSchClub
             Dr.Close() : Dr.Dispose()
 
         Catch e As Exception
+            If Dr IsNot Nothing AndAlso Not Dr.IsClosed Then Dr.Close()
             MessageBox.Show("Unable to read Teams Table in Database." + vbCrLf + _
                             "Table may be in Edit mode.")
             Return False
