@@ -111,12 +111,15 @@ Imports OleDb
             ' before the games are.
             Sql = "Select Game_ID From RS_Games where RS_Games.Home_ID=" & ItemID & " or RS_Games.Visitor_ID=" & ItemID
             Dr = Dbo.GenGetReader(Sql)
-            Do While Dr.Read
-                Sql = "Delete from RS_RefGame where Game_ID=" & Dr(0).ToString
-                Dbo.GenNonQuerySql(Sql)
-            Loop
-            Dr.Close()
-            Dr.Dispose()
+            Try
+                Do While Dr.Read
+                    Sql = "Delete from RS_RefGame where Game_ID=" & Dr(0).ToString
+                    Dbo.GenNonQuerySql(Sql)
+                Loop
+            Finally
+                Dr.Close()
+                Dr.Dispose()
+            End Try
             Sql = "Delete from RS_Games where RS_Games.Home_ID=" & ItemID & " or RS_Games.Visitor_ID=" & ItemID
             Dbo.GenNonQuerySql(Sql)
 
