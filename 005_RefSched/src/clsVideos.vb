@@ -78,7 +78,7 @@ Public Class clsVideo
 
     ''' <summary>
     ''' Fields are reset before reading, so a null column does not keep the previous row's value.
-    ''' Description is not reset, so a null Description keeps the value the object already holds.
+    ''' Description is reset too, so a null Description reads as an empty string.
     ''' Vid_ID must not be null, since CInt fails on DBNull.
     ''' </summary>
     Public Overrides Sub GetData(Rw As OleDb.OleDbDataReader)
@@ -89,6 +89,7 @@ Public Class clsVideo
         Url = ""
         Vid_Url = "Video"
         Rating = ""
+        Description = ""
         If Not IsDBNull(Rw.Item("DID")) Then DID = CInt(Rw.Item("DID"))
         If Not IsDBNull(Rw.Item("ItemText")) Then ItemText = CStr(Rw.Item("ItemText"))
         If Not IsDBNull(Rw.Item("Title")) Then Title = CStr(Rw.Item("Title"))
