@@ -122,7 +122,7 @@ Partial Public Class formAllList
     Sub AddAssFunctionConstraint(ByRef Whr As String)
         If cmbFunctionsAsss.Text = "Show All" Then Exit Sub
         If cmbFunctionsAsss.SelectedIndex = 1 Then
-            Whr &= " and (A.Ref_ID=0 or A.Ref_ID=null) "
+            Whr &= " and (A.Ref_ID=0 or A.Ref_ID is null) "
         ElseIf cmbFunctionsAsss.SelectedIndex = 2 Then
             Whr &= " and " & Dbo.SqlUpper & "(R.ActiveFlag)='N' "
         ElseIf cmbFunctionsAsss.SelectedIndex = 3 Then
@@ -207,7 +207,7 @@ Partial Public Class formAllList
                 Dim dy As Date = Date.ParseExact(ddlAsssDate.Text, Pref.Display_mmddyy_Date, System.Globalization.DateTimeFormatInfo.InvariantInfo)
                 ' GameDate carries a time, so a whole day runs from dy to the next midnight. For
                 ' example, dy = 3/5 00:00 and d2 = 3/6 00:00, so a game at 3/5 19:00 is "on this
-                ' date". BETWEEN is inclusive, so a game at 3/6 00:00 also matches.
+                ' date". The upper bound is exclusive, so a game at 3/6 00:00 does not match.
                 Dim d2 As Date = dy.AddDays(1)
                 If ddlAsssOnOrAfter.SelectedIndex = 0 Then      'On or after this date.
                     Whr &= " and (G.GameDate >= " & Dbo.SqlDate(dy) & ") "
@@ -216,7 +216,7 @@ Partial Public Class formAllList
                 ElseIf ddlAsssOnOrAfter.SelectedIndex = 3 Then  'On or before this date List
                     Whr &= " and (G.GameDate <= " & Dbo.SqlDate(d2) & ") "
                 ElseIf ddlAsssOnOrAfter.SelectedIndex = 1 Then  'On this date
-                    Whr &= " and (G.GameDate between " & Dbo.SqlDate(dy) & " and " & Dbo.SqlDate(d2) & ") "
+                    Whr &= " and (G.GameDate >= " & Dbo.SqlDate(dy) & " and G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 End If
             End If
             If ddlAsssRef.Text <> "ALL" Then
@@ -260,7 +260,7 @@ Partial Public Class formAllList
             Whr &= " and A.Chp_ID=" & Chp_ID.ToString
 
             If strSortKeyAsss.Length = 0 Then strSortKeyAsss = "GameDate"
-            If strSortKeyAsss = "GID" Or strSortKeyAsss = "AID" Then strSortKeyAsss = "G.DID+A.Pos"
+            If strSortKeyAsss = "GID" Or strSortKeyAsss = "AID" Then strSortKeyAsss = "G.DID * 10 + A.Pos"
             OrderBy = " Order by " & strSortKeyAsss & strSortDirAsss & ",A.Game_ID Asc, A.Pos Asc"
             Sql = Sel & Flds & Frm & Tabs & Whr
             ' Order By is added only when the key text occurs in Flds. Any other key leaves the
