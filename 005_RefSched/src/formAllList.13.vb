@@ -371,7 +371,7 @@ Partial Public Class formAllList
                 strSortKeySites = "SchClubName+Si.GameSite"
             End If
             If strSortKeySites = "SID" Then
-                strSortKeySites = "S.DID"
+                strSortKeySites = "Si.DID"
             End If
             Whr &= " and Si.Chp_ID=" & Chp_ID.ToString
             Ord = " Order by " & strSortKeySites & strSortDirSites
