@@ -316,6 +316,7 @@ Partial Public Class formAllList
     Sub WrtGamesXlsTxtCal(ByVal FileName As String, ByVal Dest As String, ByVal bInform As Boolean, ByRef ICnt As Int32)
 
         If Dest = "Excel" Then
+            Dim ICntStart As Int32 = ICnt
             OutputExcel(Subject.Games)
             If Not blnEECancel Then
                 Dim Ok2Wrt As Boolean
@@ -324,17 +325,18 @@ Partial Public Class formAllList
                     ' Excel is hidden before the replace prompt so the dialog is not covered.
                     OExcelList.Visible = False
                     Ok2Wrt = AskYesNoCancel("Replace " & FileName & "?", "Replace Existing File", Pref.bExportInform)
-                    If blnEECancel Then Return
+                    If blnEECancel Then Ok2Wrt = False
                 End If
                 Try
                     If Ok2Wrt Then
                         ' The old file is deleted first so SaveAs does not raise Excel's own
-                        ' overwrite prompt. Any failure is swallowed and ICnt is not incremented.
+                        ' overwrite prompt. Any failure is reported and ICnt is not incremented.
                         File.Delete(FileName)
                         OBookList.Saveas(FileName)
                         ICnt += 1
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Export Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
             If OBookList IsNot Nothing Then
@@ -360,7 +362,7 @@ Partial Public Class formAllList
             Application.DoEvents()
             OExcelList = Nothing
             OBookList = Nothing
-            If Not blnEECancel And bInform Then
+            If Not blnEECancel And bInform And ICnt > ICntStart Then
                 ' Cancel here sets blnEECancel, which stops any further exports in the batch.
                 If (MessageBox.Show(NRowsList.ToString & " " & SingPlrl("Games", NRowsList) & " written to :" & vbCrLf & FileName, NRowsList.ToString & " " & SingPlrl("Games", NRowsList) & _
                                     " written.", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Cancel) Then
@@ -479,17 +481,18 @@ Partial Public Class formAllList
                 Next
                 lWhr &= ") and "
             ElseIf OtherCmbFieldName.Contains("GameDate") Then
-                ' This reads ddlGamesOnOrAfter's index for every GameDate constraint. d2 is the
+                ' This reads the On or After selector that belongs to the date combo. d2 is the
                 ' following day, for example 03/05 gives d2 = 03/06.
+                Dim ooa As ComboBox = If(OtherCmb Is ddlAsssDate, ddlAsssOnOrAfter, ddlGamesOnOrAfter)
                 dy = DateTime.ParseExact(OtherCmb.Text, Pref.Display_mmddyy_Date, System.Globalization.DateTimeFormatInfo.InvariantInfo)
                 d2 = dy.AddDays(1)
-                If ddlGamesOnOrAfter.SelectedIndex = 0 Then
+                If ooa.SelectedIndex = 0 Then
                     lWhr &= " (" & OtherCmbFieldName & " >= " & Dbo.SqlDate(dy) & ") and "
-                ElseIf ddlGamesOnOrAfter.SelectedIndex = 2 Then
+                ElseIf ooa.SelectedIndex = 2 Then
                     lWhr &= " (" & OtherCmbFieldName & " < " & Dbo.SqlDate(dy) & ") and "
-                ElseIf ddlGamesOnOrAfter.SelectedIndex = 3 Then
+                ElseIf ooa.SelectedIndex = 3 Then
                     lWhr &= " (" & OtherCmbFieldName & " <= " & Dbo.SqlDate(d2) & ") and "
-                ElseIf ddlGamesOnOrAfter.SelectedIndex = 1 Then
+                ElseIf ooa.SelectedIndex = 1 Then
                     ' BETWEEN is inclusive, so a time of exactly midnight on d2 also matches "On".
                     lWhr &= " (" & OtherCmbFieldName & " between " & Dbo.SqlDate(dy) & " and " & Dbo.SqlDate(d2) & ") and "
                 End If
