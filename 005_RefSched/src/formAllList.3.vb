@@ -141,7 +141,7 @@ Partial Public Class formAllList
                 Grp = RSelGrp
             ElseIf cmbFunctionsRefs.SelectedIndex = 2 Then
                 ' Show Refs without Rules Int. Meeting
-                Whr = "Where (" & Dbo.SqlIsNull("RulesIntAttended") & " or RulesIntAttended<>'Y') "
+                Whr = "Where R.Ref_ID <> 0 and (" & Dbo.SqlIsNull("RulesIntAttended") & " or RulesIntAttended<>'Y') "
             ElseIf cmbFunctionsRefs.SelectedIndex = 3 Then
                 ' Show Refs with # of Assignments
                 Sel = RSel & ",Count(*) as NumGames "
@@ -153,13 +153,13 @@ Partial Public Class formAllList
                 Ord = "Order by Count(*) Desc,R.Lastname, R.Firstname "
             ElseIf cmbFunctionsRefs.SelectedIndex = 4 Then
                 ' Show Refs with Dues not Paid
-                Whr = "Where (" & Dbo.SqlIsNull("DuesPaid") & " or DuesPaid<>'Y') "
+                Whr = "Where R.Ref_ID <> 0 and (" & Dbo.SqlIsNull("DuesPaid") & " or DuesPaid<>'Y') "
             ElseIf cmbFunctionsRefs.SelectedIndex = 5 Then
                 ' Show Refs with Fees Owed
-                Whr = "Where FeesOwed>0 "
+                Whr = "Where R.Ref_ID <> 0 and FeesOwed>0 "
             ElseIf cmbFunctionsRefs.SelectedIndex = 6 Then
                 ' Show Refs with Fees Due
-                Whr = "Where FeesDue>0 "
+                Whr = "Where R.Ref_ID <> 0 and FeesDue>0 "
             ElseIf cmbFunctionsRefs.SelectedIndex = 7 Then
                 ' Show Refs with Assignments Not Paid
                 If dtFeesDueDate = #1/1/1900# Then
@@ -174,7 +174,7 @@ Partial Public Class formAllList
                 ' Games with no date count as 1/1/1900 and so are always included. The cutoff is
                 ' the day after the due date, so with a due date of 3/15 a game at 7 PM on 3/15
                 ' still counts.
-                Whr = RSelWhr & " and A.Paid <> 'Y' and " & Dbo.Sqliif(Dbo.SqlIsNull("GameDate"), Dbo.SqlDate(#1/1/1900#), "GameDate") & " <= " & Dbo.SqlDate(dtFeesDueDate.AddDays(1))
+                Whr = RSelWhr & " and A.Paid <> 'Y' and " & Dbo.Sqliif(Dbo.SqlIsNull("GameDate"), Dbo.SqlDate(#1/1/1900#), "GameDate") & " < " & Dbo.SqlDate(dtFeesDueDate.AddDays(1))
                 Grp = RSelGrp
 
             ElseIf cmbFunctionsRefs.SelectedIndex = 8 Then
@@ -199,11 +199,11 @@ Partial Public Class formAllList
 
             ElseIf cmbFunctionsRefs.SelectedIndex = 11 Then
                 ' Show Refs with MeetingsAttended<6
-                Whr = "Where MeetingsAttended<6 "
+                Whr = "Where R.Ref_ID <> 0 and MeetingsAttended<6 "
 
             ElseIf cmbFunctionsRefs.SelectedIndex = 12 Then
                 ' Show Refs without Email
-                Whr = "Where (" & Dbo.SqlIsNull("Email") & " or len(Rtrim(Email))=0) "
+                Whr = "Where R.Ref_ID <> 0 and (" & Dbo.SqlIsNull("Email") & " or len(Rtrim(Email))=0) "
 
             End If
 
@@ -330,7 +330,8 @@ Partial Public Class formAllList
             Dim arrImage(), NewArrImage() As Byte
             Dim ms As System.IO.MemoryStream
             arrImage = CType(dr.Item("Image_Content"), Byte()) 'This is the image read from the database
-            Dim img As Image = Image.FromStream(New System.IO.MemoryStream(arrImage))
+            Dim srcMs As New System.IO.MemoryStream(arrImage)
+            Dim img As Image = Image.FromStream(srcMs)
 
             ' ht holds the thumbnail width. For example, a 400x300 image gives asp 1.333 and a
             ' width of 67 at height 50.
@@ -342,11 +343,16 @@ Partial Public Class formAllList
             ' bytes are replaced.
             bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
             dr.Item("Image_Content") = ms.ToArray
+            ms.Dispose()
+            bmp.Dispose()
+            img.Dispose()
+            srcMs.Dispose()
         End If
     End Sub
     Public Function GetFeesDueDate() As DateTime
         Dim dueDateForm As New formRefFeesDueDate
         dueDateForm.ShowDialog()
+        dueDateForm.Dispose()
 
         ' This returns whatever dtFeesDueDate holds once the dialog closes; no dialog result is
         ' checked.
