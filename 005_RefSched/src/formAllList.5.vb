@@ -228,6 +228,8 @@ Partial Public Class formAllList
 
                             Catch ex As Exception
                                 ShowEmailErrorMessage(1, ex)
+                            Finally
+                                Mail1.Dispose()
                             End Try
                         End If
 
@@ -388,7 +390,7 @@ Partial Public Class formAllList
 
         Dim DelMsg As String
 
-        If DGSchClubs.RowCount <> (XSchClubs.oItems.Count - 1) Then
+        If TblRefs.Rows.Count <> (XRefs.oItems.Count - 1) Then
             DelMsg = "Delete all Refs (Including Undisplayed Refs) (This will also delete all Game assignments)?"
         Else
             DelMsg = "Delete all Refs (and all Game assignments)?"
