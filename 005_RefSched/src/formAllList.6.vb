@@ -198,9 +198,9 @@ Partial Public Class formAllList
                 Ord = ""
             Else
                 Sql = Sel & Frm & Whr
-                ' Order by is added only when the sort key text appears word for word in Sel. Any
-                ' other key runs the query unsorted rather than risk an unknown column.
-                If Sel.Contains(strSortKeyTeams) Then
+                ' Order by is added only when the sort key text appears word for word in Sel, or is
+                ' the default key. Any other key runs the query unsorted rather than risk an unknown column.
+                If Sel.Contains(strSortKeyTeams) OrElse strSortKeyTeams = "SchClubName+T.TeamType+T.NickName" Then
                     Sql = Sql & Ord
                 End If
 
@@ -563,6 +563,7 @@ Partial Public Class formAllList
                                         "Email Address: " & T.CoachEmail, "Mail Sent.", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                         Catch ex As Exception
+                            Cursor = Cursors.Default
                             ShowEmailErrorMessage(1, ex)
                         End Try
                     End If
@@ -571,8 +572,10 @@ Partial Public Class formAllList
                     If clsGlobals.blnEECancel Then Exit For
 
                 Catch ex As Exception
-                    MessageBox.Show(FileName & " was not found.", "Schedule File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(ex.Message, "Team Schedule not emailed.", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Continue For
+                Finally
+                    If SchedMessage IsNot Nothing Then SchedMessage.Dispose()
                 End Try
 
             Next
