@@ -105,8 +105,13 @@ Partial Public Class formAllList
 					End If
 				Next I
 			Next DR
-			' Header names are 0-based, one for each entry in IEESel.
-			For J = 1 To NEESel : ColNamesSel(J - 1) = ColNames(IEESel(J) - 1) : Next J
+			' Header names are 0-based and packed the same way as the data columns.
+			NColsSel = -1
+			For J = 1 To NEESel
+				If IEESelF(IEESel(J)) = 0 Then Continue For
+				NColsSel += 1 : ColNamesSel(NColsSel) = ColNames(IEESel(J) - 1)
+			Next J
+			For J = NColsSel + 1 To NEESel - 1 : ColNamesSel(J) = "" : Next J
 
 		Catch ex As Exception
 			MessageBox.Show("GetData Export Problem", "Export Problem", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -125,7 +130,7 @@ Partial Public Class formAllList
 		For R = 0 To NumRows - 1
 			For C = 0 To NumCols - 1
 				' Every cell in the used range must hold a string for Length to be read.
-				If CVals(R, C).Length > IColWid(C) Then IColWid(C) = CVals(R, C).Length
+				If Len(CVals(R, C)) > IColWid(C) Then IColWid(C) = Len(CVals(R, C))
 			Next C
 		Next R
 		For C = 0 To NumCols - 1
@@ -275,6 +280,8 @@ Partial Public Class formAllList
 					If blnEECancel Then Exit For
 				Catch ex As Exception
 					MessageBox.Show(FileName & " was not found.", "Schedule File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+				Finally
+					If mail IsNot Nothing Then mail.Dispose()
 				End Try
 			Next DR
 		End If
