@@ -22,7 +22,7 @@ Partial Public Class formAllList
             For i = 1 To DBPrefs.DefMaxRefs
                 ' RGi.Pos=i pins each alias to slot i. Without it, each game would repeat once per
                 ' combination of its RS_RefGame rows.
-                Whr &= "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos=Null) "
+                Whr &= "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos Is Null) "
                 If i < DBPrefs.DefMaxRefs Then Whr &= " and "
             Next i
         ElseIf cmbFunctionsGames.SelectedIndex = 1 Then ' Under Assigned
@@ -91,7 +91,7 @@ Partial Public Class formAllList
                 ' outer Catch reports it and the grid is not reloaded.
                 dy = Date.ParseExact(ddlGamesDate.Text, Pref.Display_mmddyy_Date, Globalization.DateTimeFormatInfo.InvariantInfo)
                 ' d2 is the next midnight. Option 1 keeps a single day: for dy 03/15 it matches
-                ' 03/15 00:00 through 03/16 00:00, both inclusive. Option 3 uses d2 so the whole
+                ' 03/15 00:00 up to but not including 03/16 00:00. Option 3 uses d2 so the whole
                 ' chosen day counts as on or before.
                 d2 = dy.AddDays(1)
                 If ddlGamesOnOrAfter.SelectedIndex = 0 Then
@@ -101,7 +101,7 @@ Partial Public Class formAllList
                 ElseIf ddlGamesOnOrAfter.SelectedIndex = 3 Then
                     Whr &= " and (G.GameDate <= " & Dbo.SqlDate(d2) & ") "
                 ElseIf ddlGamesOnOrAfter.SelectedIndex = 1 Then
-                    Whr &= " and (G.GameDate between " & Dbo.SqlDate(dy) & " and " & Dbo.SqlDate(d2) & ") "
+                    Whr &= " and (G.GameDate >= " & Dbo.SqlDate(dy) & " and G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 End If
             End If
             If ddlGamesRef.Text <> "ALL" And Not bNoGames Then
@@ -198,13 +198,13 @@ Partial Public Class formAllList
             ' With N slots and the grid count as above, the name column for slot i is
             ' Count-2N+i-1. Example: N=3 and 18 columns gives Ref1 at 12 and Ref1 Pay at 15. Slots
             ' above MaxNumberRefs are hidden.
-            k = DGGames.Columns.Count - DBPrefs.DefMaxRefs * 2 + (i - 1) + IAddOne
+            k = DGGames.Columns.Count - DBPrefs.DefMaxRefs * 2 + (i - 1) + IAddOne - If(bAddChapterCode, 1, 0)
             If DGGames.Columns(k) IsNot Nothing Then
                 DGGames.Columns(k).Visible = (i <= MaxNumberRefs)
                 DGGames.Columns(k).HeaderText = DBPrefs.RefTit(i, DBPrefs.DefMaxRefs)
             End If
 
-            k = DGGames.Columns.Count - DBPrefs.DefMaxRefs + (i - 1) + IAddOne
+            k = DGGames.Columns.Count - DBPrefs.DefMaxRefs + (i - 1) + IAddOne - If(bAddChapterCode, 1, 0)
             If DGGames.Columns(k) IsNot Nothing Then
                 DGGames.Columns(k).Visible = (i <= MaxNumberRefs)
                 DGGames.Columns(k).HeaderText = DBPrefs.RefTit(i, DBPrefs.DefMaxRefs) & " Pay"
@@ -220,12 +220,12 @@ Partial Public Class formAllList
         ixMM = 0
         For i = 1 To DBPrefs.DefMaxRefs
             k = DGGames.Columns.Count - DBPrefs.DefMaxRefs + (i - 1) + ixMM ' Refs are in the 2nd set of columns of the grid
-            If ColNames.Length >= k Then ColNames(k) = DGGames.Columns(k).HeaderText
+            If ColNames.Length > k Then ColNames(k) = DGGames.Columns(k).HeaderText
         Next i
         k = DGGames.Columns.Count - (DBPrefs.DefMaxRefs + 3) + ixMM ' Chapter
-        If ColNames.Length >= k Then ColNames(k) = DGGames.Columns(k).HeaderText
+        If ColNames.Length > k Then ColNames(k) = DGGames.Columns(k).HeaderText
         k = DGGames.Columns.Count - (DBPrefs.DefMaxRefs + 2) + ixMM ' ID
-        If ColNames.Length >= k Then ColNames(k) = DGGames.Columns(k).HeaderText
+        If ColNames.Length > k Then ColNames(k) = DGGames.Columns(k).HeaderText
     End Sub
 
     Public Sub TestingRowEditing()
