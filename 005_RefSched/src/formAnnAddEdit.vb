@@ -87,8 +87,11 @@ Public Class formAnnAddEdit
 
         Try
             If GVAnn.RowCount > 0 Then
-                ' With an empty grid IDichtung stays 0, so Update and Delete then target Ann_ID=0.
+                ' With an empty grid there is no Ann_ID, so Update and Delete stop below.
                 IDichtung = CInt(GVAnn.SelectedRows(0).Cells(0).Value)
+            ElseIf sender IsNot btnAdd Then
+                MessageBox.Show("No Announcement is selected.")
+                Exit Sub
             End If
             ' Apostrophes are removed because the text goes inside a single-quoted SQL literal,
             ' where one would end the literal early.
@@ -206,11 +209,13 @@ Public Class formAnnAddEdit
 
 
     Private Sub GVAnn_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GVAnn.SelectionChanged
-        ' Selection changes raised while binding are ignored, and load errors are discarded here.
+        ' Selection changes raised while binding are ignored, and a failed load clears the message box.
         If bLoaded Then
             Try
                 LoadSelection()
-            Catch
+            Catch ex As Exception
+                txtMessage.Text = ""
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
