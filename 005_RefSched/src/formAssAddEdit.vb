@@ -222,6 +222,7 @@ Public Class formAssAddEdit
                 ' Notified follows what the email dialog reports unless the dialog was cancelled.
                 Me.chkNRef1.Checked = frm.bEmailSent
             End If
+            frm.Dispose()
         End If
 
     End Sub
@@ -320,6 +321,8 @@ Public Class formAssAddEdit
         Dim R As clsRef
         Dim OldRef As clsRef
         Dim EmailSent As Boolean = False
+        bTextChanged = False
+        bEssentialChange = False
 
         A = curItem
         Call GetScreenRefInfo()
@@ -451,11 +454,12 @@ Public Class formAssAddEdit
 
     Sub GetScreenRefInfo()
 
-        ' AssRef is only overwritten when a ref's text matches the combo text, and if two texts
+        ' AssRef is 0 unless a ref's text matches the combo text, and if two texts
         ' repeat, the last match wins.
+        AssRef = 0
         For Each de As DictionaryEntry In XRefs.oItems
-            R = CType(de.Value, clsRef)
-            If R.Text = cmbRef1.Text Then AssRef = R.ItemID
+            Dim CurRef As clsRef = CType(de.Value, clsRef)
+            If CurRef.Text = cmbRef1.Text Then AssRef = CurRef.ItemID
         Next de
 
         NotfRef = Me.chkNRef1.Checked
@@ -898,11 +902,11 @@ Public Class formAssAddEdit
         Set(ByVal Value As Integer)
             ' Setting SelectedItem fires SelectedIndexChanged, which loads the item. When it is
             ' already selected no event fires, so the item is loaded directly.
-            curItem = CType(XAsss.oItems(Value), clsAss)
-            If cmbItems.SelectedItem <> curItem.Text Then
-                cmbItems.SelectedItem = curItem.Text
+            Dim NewItem As clsAss = CType(XAsss.oItems(Value), clsAss)
+            If cmbItems.SelectedItem <> NewItem.Text Then
+                cmbItems.SelectedItem = NewItem.Text
             Else
-                LoadItem(curItem.Text)
+                LoadItem(NewItem.Text)
             End If
         End Set
         Get
