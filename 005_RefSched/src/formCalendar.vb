@@ -258,7 +258,7 @@ Public Class formCalendar
                     ' Each RGi alias is limited to assignment position i, so column Ref1 holds the
                     ' position-1 ref, and so on. Without this, every RefGame row would pair with
                     ' every other, and each game would repeat.
-                    strWhr += "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos=Null) "
+                    strWhr += "(RG" & i & ".Pos=" & i & " or RG" & i & ".Pos Is Null) "
                     If i < DBPrefs.DefMaxRefs Then strWhr += " and "
                 Next
             End If
@@ -304,6 +304,7 @@ Public Class formCalendar
             strWhr += " and G.Chp_ID=" & Chp_ID.ToString
 
             ' Assume the Order By is the same as for the Games Grid:
+            strSortKey = strSortKeyGames
             If strSortKey.Length = 0 Then strSortKey = "GameDate"
             ' Grid sort keys that use the table name are changed to the G alias used in this
             ' query.
@@ -401,8 +402,9 @@ Public Class formCalendar
             PrintAllMonths()
         Else
             ' The month is written to a file first only when calendars are HTML and schedules are
-            ' always written. Otherwise strCalFile stays empty.
+            ' always written. Otherwise the current calendar file, Cal.strCalFile, is printed.
             If Pref.bCalFilesAsHtml And Pref.bAlwaysWriteSchedules Then AutoSaveCalFile(strCalFile, R, T, True, Pref.bCalFilesAsHtml)
+            If strCalFile.Length = 0 Then strCalFile = Cal.strCalFile
             PrintCal(strCalFile, True)
         End If
     End Sub
@@ -445,6 +447,9 @@ Public Class formCalendar
         If bShowSetupMenu Then
             If PSD.ShowDialog() = DialogResult.OK Then
                 PrintDocument1.Print()
+            Else
+                Cursor.Current = Cursors.Default
+                Return False
             End If
         Else
             PrintDocument1.Print()
@@ -792,6 +797,8 @@ Public Class formCalendar
             ' Any failure outside the send, such as building an Attachment from a path that is not
             ' there, is reported as a missing file. strEmlAddr holds the last path tried.
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            If Min IsNot Nothing Then Min.Dispose()
         End Try
         Return False
     End Function
@@ -859,6 +866,7 @@ Public Class formCalendar
                 End If
             Next
             If (Pref.bEmailCalEmbed) Then Min.Body += "</body></html>"
+            strEmlAddr = Min.To(0).Address
             Try
                 If AskYesNoCancel("Mail Schedule Calendar for: " & T.Text _
                                    & vbCrLf & "to: " & vbCrLf + vbCrLf + strEmlName + vbCrLf _
@@ -879,6 +887,8 @@ Public Class formCalendar
 
         Catch exp As Exception
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            If Min IsNot Nothing Then Min.Dispose()
         End Try
         Return False
     End Function
@@ -966,6 +976,8 @@ Public Class formCalendar
 
         Catch exp As Exception
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            If Min IsNot Nothing Then Min.Dispose()
         End Try
         Return False
     End Function
