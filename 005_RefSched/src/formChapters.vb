@@ -161,6 +161,7 @@ Public Class formChapters
         LoadCombo(ddlChapters, "Select * from RS_Chapters Order by Chapter_Code", "Chapter_Code", 0)
         Iloaded = True
         ddlChapters.Text = tmpChapter_Code
+        TmpSelectChapter()
         SelectChapter()
     End Sub
 
@@ -222,6 +223,7 @@ Public Class formChapters
 
     Public Sub DeleteChapter()
         ' The chapter's contents are cleared before its row is removed.
+        SelectChapter()
         ClearChapter()
         Sql = "Delete from RS_Chapters Where Chp_ID=" & Chp_ID.ToString
         Dbo.GenNonQuerySql(Sql)
