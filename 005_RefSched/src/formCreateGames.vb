@@ -224,6 +224,7 @@ Public Class formCreateGames
 
                 ' Fewer sites than real games per row narrow the rows: 6 teams (15 games) on 2
                 ' sites give MDpW = 2 and 8 rows.
+                MDpW = MSpW
                 If NK < MSpW Then MDpW = NK
                 MaxMatchCnt = (L + MDpW - 1) \ MDpW
 
