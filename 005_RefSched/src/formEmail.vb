@@ -149,10 +149,10 @@ Public Class formEmail
                 email.Subject = txtEmailSubject.Text
                 email.Body = EmailBody(True)
                 '*** Show Recipients List if More Than Max to Show
-                If ND > NoRecipientsToList Then
-                    ' Added only when ND is over 30. For example, 40 distinct addresses give "Plus
-                    ' 10 others...".
-                    SM &= vbCrLf & vbCrLf & "Plus " & (email.To.Count - NoRecipientsToList) & " others..."
+                If ND >= NoRecipientsToList Then
+                    ' Added once ND reaches 30. For example, 40 entries give "Plus
+                    ' 11 others...".
+                    SM &= vbCrLf & vbCrLf & "Plus " & (ND - NoRecipientsToList + 1) & " others..."
                 End If
                 '*** Send Email Message ***
                 Try
@@ -177,6 +177,8 @@ Public Class formEmail
             MessageBox.Show("Email problem",
                             "Problem sending email message", MessageBoxButtons.OK, MessageBoxIcon.Information)
             SendEmail = False
+        Finally
+            sClient.Dispose()
         End Try
     End Function
 
