@@ -454,6 +454,8 @@ Partial Public Class formGameAddEdit
             Else
                 G.CopyGame(GNew)
             End If
+            GNew.Home_ID = Home_ID
+            GNew.Visitor_ID = Visitor_ID
 
             ' The site conflict check runs only with a valid date, a non-blank site and the
             ' preference turned on.
@@ -492,17 +494,16 @@ Partial Public Class formGameAddEdit
             End If
 
             GetScreenRefInfo()
-            ' ARef holds only slots whose AssRefs value is above zero, so its index follows slot
-            ' number only while no earlier slot is empty. With slots 1 and 3 filled, ARef has two
-            ' refs, and i = 3 takes the "not assigned" branch.
+            ' ARef holds one ref per slot, with an empty ref (ID 0) for a slot whose AssRefs value
+            ' is not above zero, so its index always follows slot number.
             ARef = New ArrayList
             RIn = New clsRef
             For J = 1 To NumberRefs
                 ROut = New clsRef
                 If AssRefs(J) > 0 Then
                     ROut.GetFromDB(AssRefs(J))
-                    ARef.Add(ROut)
                 End If
+                ARef.Add(ROut)
             Next
             For i = 1 To NumberRefs
                 ' The first missing position ends the loop. It is reported only when refs must be
@@ -554,6 +555,7 @@ Partial Public Class formGameAddEdit
                     ' The list is rebuilt for each i so that each assigned ref is checked in turn
                     ' against the rest.
                     ROthers = New ArrayList
+                    RIn = New clsRef
                     For J = 1 To Me.NumberRefs
                         If J <= ARef.Count Then
                             R = ARef(J - 1)
@@ -600,6 +602,7 @@ Partial Public Class formGameAddEdit
             If Not IsNumeric(txtPay6.Text) Then ChkSave = False : Msg = Msg & "Ref6 fee is not Numeric." & vbCrLf
         Catch ex As Exception
             MessageBox.Show("ChkSave Exception: " & ex.Message)
+            ChkSave = False
 
         End Try
 
