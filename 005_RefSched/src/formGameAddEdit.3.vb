@@ -167,6 +167,7 @@ Partial Public Class formGameAddEdit
             '*** Saving an existing item (on user command)
             G.SavetoDB()
             XAsss.UpdateGameAssignments(G)
+            bSaved = True
 
             SB.Panels(0).Text = G.Text & " saved."
             MessageBox.Show(G.Text & " saved.", "Game Saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -181,6 +182,7 @@ Partial Public Class formGameAddEdit
                 G.AddtoDB(False, True)
                 XGames.oAdd(G)
                 XAsss.UpdateGameAssignments(G)
+                bSaved = True
                 curItem = DirectCast(XGames.oItems(0), clsGame)
                 SB.Panels(0).Text = G.Text & " added."
                 MessageBox.Show(G.Text & " added.", "Game Added", MessageBoxButtons.OK, MessageBoxIcon.Information)
