@@ -160,6 +160,7 @@ Public Class formLeagueAddEdit
             System.Windows.Forms.MessageBox.Show(L.Text & " added.", "League Added", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
         End If
         LoadItems()
+        SaveItem = True
     End Function
 
 
