@@ -138,7 +138,7 @@ Public Class RefSchedMainTests
         Assert.StartsWith("Attention Refs: <br />Lee, Ann<br />Day, Bob<br /><br />", B2)
         Assert.Contains("The Game Details have Changed.", B2)
         ' Several refs get the plain map search, not directions from one ref's address.
-        Assert.Contains("maps.google.com?q=1 Main St", B2)
+        Assert.Contains("maps.google.com?q=1%20Main%20St", B2)
         Assert.Contains("You are no longer Assigned to Ref this Game.", fm.EmailBody(One, 3))
         Assert.DoesNotContain("Assigned to Ref this Game.", B2)
     End Sub

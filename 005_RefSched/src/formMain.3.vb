@@ -21,9 +21,9 @@ Partial Public Class formMain
         End If
 
         If bHasAddress Then
-            SiteAddr = "<b><a href='" & "https://maps.google.com/maps?saddr=" & R.Address & "&daddr=" & G.GameSiteAddress & "' target='_Blank'>" & G.GameSiteAddress & "</a></b><br /><br />"
+            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(R.Address) & "&daddr=" & Uri.EscapeDataString(G.GameSiteAddress)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
         Else
-            SiteAddr = "<b><a href='https://maps.google.com?q=" & G.GameSiteAddress & "' target='_Blank'>" & G.GameSiteAddress & "</a></b><br /><br />"
+            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com?q=" & Uri.EscapeDataString(G.GameSiteAddress)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
         End If
         Return G.ShortText & "<br />Game Date: " & G.GameDate.ToShortDateString & "<br />Game Time: " & G.GameDate.ToShortTimeString & "<br />Game Site: " & G.GameSite & "<br />Game Site Address: " & SiteAddr
     End Function
@@ -85,6 +85,10 @@ Partial Public Class formMain
 
         Catch Ex As Exception
             MessageBox.Show("Email problem", "Problem sending email message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            Cursor = Cursors.Default
+            If ERMsg IsNot Nothing Then ERMsg.Dispose()
+            SmtpMail.Dispose()
         End Try
 
         Return False
@@ -142,11 +146,17 @@ Partial Public Class formMain
                 SiteName = Si.GameSite
 
 
-            Case "Games", "Assignments"
+            Case "Games"
 
                 If frmAll2.ddlGamesRef.Text.ToUpper() <> "ALL" Then RefName = frmAll2.ddlGamesRef.Text
                 If frmAll2.ddlGamesTeam.Text.ToUpper() <> "ALL" Then TeamName = frmAll2.ddlGamesTeam.Text
                 If frmAll2.ddlGamesGameSite.Text.ToUpper() <> "ALL" Then SiteName = frmAll2.ddlGamesGameSite.Text
+
+            Case "Assignments"
+
+                If frmAll2.ddlAsssRef.Text.ToUpper() <> "ALL" Then RefName = frmAll2.ddlAsssRef.Text
+                If frmAll2.ddlAsssTeam.Text.ToUpper() <> "ALL" Then TeamName = frmAll2.ddlAsssTeam.Text
+                If frmAll2.ddlAsssGameSite.Text.ToUpper() <> "ALL" Then SiteName = frmAll2.ddlAsssGameSite.Text
 
             Case Else
                 ' Only the first filter that is not "ALL" is used, in this order: games ref,
