@@ -20,6 +20,7 @@ Partial Public Class formMain
 		Dim R As clsRef
 		Dim strRefText As String = ""
 		Dim frmChapters As New formChapters(frmMain)
+		Dim bDb2Opened As Boolean = False
 
 		Try
 			' Announcements are counted straight from the table because no in-memory item
@@ -67,6 +68,7 @@ Partial Public Class formMain
 				ImportFileName = OF1.FileName
 			End If
 			' Fills tblChapterToImport with the source chapter rows, one iteration each below.
+			bDb2Opened = True
 			If Not OpenDb2GetChp_ID2(tblChapterToImport) Then Exit Sub
 			If Not bDoImport Then Exit Sub
 
@@ -88,7 +90,7 @@ Partial Public Class formMain
 				End If
 
 				' A failed import leaves the whole sub at once. Collections imported before it
-				' stay imported, and Dbo2 is not closed because the close below is skipped.
+				' stay imported, and Dbo2 is closed by the Finally below.
 				If Not XRefs.Import(False, DSrc.AccessSS) Then Exit Sub
 				blnRefsChanged = True
 				If Not XSchClubs.Import(False, DSrc.AccessSS) Then Exit Sub
@@ -209,8 +211,8 @@ Partial Public Class formMain
 				End If
 			Next
 
-			' Reached only when every chapter finished. An early Exit Sub above leaves these
-			' import flags set.
+			' Reached only when every chapter finished. An early Exit Sub above is handled by
+			' the Finally below.
 			Dbo2.CloseDB()
 
 			If bImportAll Then
@@ -220,8 +222,17 @@ Partial Public Class formMain
 			Dbo.bDoImport = bDoImport
 			Dbo2.bDoImport = bDoImport
 			bImportAll = False
+			bDb2Opened = False
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, "Unexpected exception", MessageBoxButtons.OK, MessageBoxIcon.Information)
+		Finally
+			If bDb2Opened Then
+				Dbo2.CloseDB()
+				bDoImport = False
+				Dbo.bDoImport = bDoImport
+				Dbo2.bDoImport = bDoImport
+				bImportAll = False
+			End If
 		End Try
 	End Sub
 
