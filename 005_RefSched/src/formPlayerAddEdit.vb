@@ -96,7 +96,8 @@ Public Class formPlayerAddEdit
         XTeams.LoadComboWithItems(cmbTeam, False)
         cmbTeam.SelectedIndex = 0
         If curItem IsNot Nothing Then
-            cmbTeam.SelectedItem = curItem.Team_ID
+            XTeams.FindItemWithID(curItem.Team_ID, T)
+            If T.ID > 0 Then cmbTeam.SelectedItem = T.TextA
         End If
     End Sub
 
@@ -619,13 +620,17 @@ Public Class formPlayerAddEdit
             ' resize bitmap
             Dim b As Bitmap = New Bitmap(w, h)
             Dim g As Graphics = Graphics.FromImage(b)
-            g.DrawImage(Image.FromFile(s), 0, 0, w, h)
+            g.DrawImage(Img, 0, 0, w, h)
+            g.Dispose()
+            Img.Dispose()
             Try
                 If NoWrite() Then Exit Sub
                 ' save to database and preview
                 SavePicture(b, Player_ID)
             Catch ex As Exception
                 MessageBox.Show("An Error Occured: " + ex.Message)
+            Finally
+                b.Dispose()
             End Try
         End If
     End Sub
