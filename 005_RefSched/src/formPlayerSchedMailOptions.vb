@@ -11,6 +11,7 @@ Public Class formPlayerSchedMailOptions
         Me.chkDefaultDirectory.Checked = clsGlobals.Pref.bExportUseDefaultDir
         Me.chkSelectPlayers.Checked = clsGlobals.Pref.bExportSelectItems
         Me.chkNotifyConfirmSent.Checked = clsGlobals.Pref.bExportInform
+        Me.chkSelectFieldsToExport.Checked = clsGlobals.Pref.bExportSelectFlds
         If Me.FileType = "Calendar" Then
             Me.chkSelectFieldsToExport.Visible = False
         Else
@@ -19,8 +20,7 @@ Public Class formPlayerSchedMailOptions
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' For Calendar this box is hidden and never loaded from a preference, so it stays
-        ' unchecked and False is saved.
+        ' For Calendar this box is hidden but loaded, so the preference is saved unchanged.
         clsGlobals.Pref.bExportSelectFlds = chkSelectFieldsToExport.Checked
         clsGlobals.Pref.bExportUseDefaultDir = chkDefaultDirectory.Checked
         clsGlobals.Pref.bExportSelectItems = chkSelectPlayers.Checked
