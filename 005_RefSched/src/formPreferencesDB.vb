@@ -56,8 +56,8 @@ Public Class formPreferencesDB
         strSports(16) = "Tennis"
         strSports(17) = "Cricket"
 
-        DefMaxRefsin = DBPrefs.DefMaxRefs
         DBPrefs.GetPrefFromDB(Dbo, Chp_ID, False)
+        DefMaxRefsin = DBPrefs.DefMaxRefs
         cmbMaxRefs.Items.Clear()
         cmbNumberRefs.Items.Clear()
         ' Only 1 to 6 are offered. A stored value outside that range leaves the combo unselected
@@ -209,10 +209,10 @@ Public Class formPreferencesDB
             For i = 0 To strPasswordChk.Length - 1
                 If txtDefPassword.Text.Contains(strPasswordChk.Substring(i, 1)) Then
                     MessageBox.Show("Password cannot contain any one of the following characters: " & strPasswordChk, "Password Character Restrictions", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Exit For
+                    Exit Sub
                 End If
             Next
-            ' DefMaxRefsin is the value DBPrefs held before Load reloaded it from the database. An
+            ' DefMaxRefsin is the value Load read from the database. An
             ' empty combo text makes CInt throw, which lands in the outer catch.
             If CInt(cmbMaxRefs.Text) < DefMaxRefsin And XRefs.oItems.Count > 1 Then
                 Dim re = MessageBox.Show("Decreasing the 'Max # Refs to Allow (per game)'," & vbCrLf & "will cause all Ref assignments above the new number to be erased." & vbCrLf & vbCrLf & "Do you want to continue?", "'Max # Refs to Allow' Decreased.", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
@@ -222,6 +222,20 @@ Public Class formPreferencesDB
             ' Fills DefMaxRefs and DefNumberRefs. It returns False after clamping the default down
             ' to the max, so OK must be pressed again.
             If Not ChkRefs(DefMaxRefs, DefNumberRefs) Then Exit Sub
+            Try
+                DBPrefs.DefHRFee = CDbl(txtHRFee.Text)
+            Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show("Head Ref Fee must be Numeric.", "Conversion Error.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
+            Try
+                DBPrefs.DefRefFee = CDbl(txtRFee.Text)
+            Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show("Ref Fee must be Numeric.", "Conversion Error.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             Me.Cursor = Cursors.WaitCursor
 
             DBPrefs.DefMaxRefs = DefMaxRefs
@@ -244,20 +258,6 @@ Public Class formPreferencesDB
             If DBPrefs.Sport <> cmbSport.Text And chkRefRoleTitles.Checked Then bRestartNeeded = True
             DBPrefs.Sport = cmbSport.Text
             DBPrefs.ChapterTitle = txtChapterTitle.Text
-            Try
-                DBPrefs.DefHRFee = CDbl(txtHRFee.Text)
-            Catch ex As Exception
-                Me.Cursor = Cursors.Default
-                MessageBox.Show("Head Ref Fee must be Numeric.", "Conversion Error.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Exit Sub
-            End Try
-            Try
-                DBPrefs.DefRefFee = CDbl(txtRFee.Text)
-            Catch ex As Exception
-                Me.Cursor = Cursors.Default
-                MessageBox.Show("Ref Fee must be Numeric.", "Conversion Error.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Exit Sub
-            End Try
 
             DBPrefs.gState = txtState.Text
             DBPrefs.bAssignRefs = chkAssignRefs.Checked
@@ -376,7 +376,7 @@ Public Class formPreferencesDB
         For i = 0 To strPasswordChk.Length - 1
             If txtDefPassword.Text.Contains(strPasswordChk.Substring(i, 1)) Then
                 MessageBox.Show("Password cannot contain any one of the following characters: " & strPasswordChk, "Password Character Restrictions", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Exit For
+                Exit Sub
             End If
         Next
         DBPrefs.strDefRefIntPassword = txtDefPassword.Text
