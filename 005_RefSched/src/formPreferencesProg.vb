@@ -139,8 +139,8 @@ Public Class formPreferencesProg
         Dim bDateFormatChanged As Boolean = False ' changed date format
         ' Compare before overwriting. The main form is refreshed only after Pref.Write and only
         ' when the format really changed.
-        If Pref.Display_mmddyy_Date <> cmbDateFormat.Text Then bDateFormatChanged = True
-        Pref.Display_mmddyy_Date = cmbDateFormat.Text
+        If cmbDateFormat.Text.Length > 0 AndAlso Pref.Display_mmddyy_Date <> cmbDateFormat.Text Then bDateFormatChanged = True
+        If cmbDateFormat.Text.Length > 0 Then Pref.Display_mmddyy_Date = cmbDateFormat.Text
         Dbo.Display_mmddyy = Pref.Display_mmddyy_Date
         Pref.LocalServer = txtLocSSServer.Text
         Pref.LocalDB = txtLocSSDB.Text
@@ -384,6 +384,7 @@ Public Class formPreferencesProg
         Pref.intEmailPort = strOldPort
         Pref.AssignersEmailAddr = strOldFrom
         Pref.EmailPassword = strOldPw
+        smtp.Dispose()
     End Sub
 
     ''' <summary>
