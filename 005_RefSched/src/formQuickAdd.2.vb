@@ -547,7 +547,7 @@ Partial Public Class formQuickAdd
                 ' A league not yet in XLeagues is created with the default fees and, once saved,
                 ' added to XLeagues. A later slot naming the same league then finds it instead of
                 ' creating it twice.
-                If Not XLeagues.FindItemWithText(T.League, L) Then
+                If T.League.Length > 0 AndAlso Not XLeagues.FindItemWithText(T.League, L) Then
                     L = New clsLeague
                     L.League = T.League
                     L.Ref1Fee = DBPrefs.DefHRFee
