@@ -33,6 +33,7 @@ Public Class formRefAddEdit
     Dim dy As Date
     Private bDaysChanged As Boolean
     Private bGamesRemoved As Boolean
+    Private bRemoveFailed As Boolean
     Private bCancel As Boolean
     Private bAskSave As Boolean
     Private bTextChanged As Boolean
@@ -906,9 +907,9 @@ Public Class formRefAddEdit
                 End If
             End If
 
-            ' True is returned when no games were found or the user agreed to remove the ref from
-            ' them. A refusal, an unsaved ref or a query error returns False, and callers then add
-            ' nothing.
+            ' True is returned when no games were found or the ref was removed from them. A
+            ' refusal, a failed removal, an unsaved ref or a query error returns False, and callers
+            ' then add nothing.
             If GameList.Count > 0 Then
                 strTmp = GSubs.SingPlrl("Game", GameList.Count)
                 If MessageBox.Show(curItem.NameFL & " has " & GameList.Count.ToString & " " & strTmp _
@@ -919,6 +920,10 @@ Public Class formRefAddEdit
                 strTmp & " During Date Range", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                     'remove ref from games
                     RemoveFromGames(GameList)
+                    If bRemoveFailed Then
+                        CheckIfGames = False
+                        Exit Function
+                    End If
                 Else
                     CheckIfGames = False
                     Exit Function
@@ -978,18 +983,22 @@ Public Class formRefAddEdit
 
         Dim GameCnts As Integer = GameList.Count
         Dim GID As Integer
+        bRemoveFailed = False
         For i = 0 To GameCnts - 1
             GID = GameList(i)
             ' Clears the ref from the assignment row instead of deleting the row, so the game
             ' keeps its slot.
             Sql = "Update RS_RefGame Set Ref_ID=0 where Ref_ID=" & curItem.ItemID & " and Game_ID=" & GID
             Try
-                Dbo.GenNonQuerySql(Sql)
+                ' GenNonQuerySql shows its own error and returns 0; a game listed twice (the ref in
+                ' two slots) is cleared by its first update.
+                If Dbo.GenNonQuerySql(Sql) = 0 And GameList.IndexOf(GID) = i Then Throw New Exception("The ref was not removed.")
             Catch ex As Exception
                 MessageBox.Show("Error Removing Ref: " & Me.txtFirstname.Text & " " & Me.txtLastname.Text & " . From Game " & GID & "." & vbCrLf & ex.Message, _
                 "Error Removing Ref from Games.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Stops at the first failure. The refresh below then does not run, even for
                 ' updates that succeeded.
+                bRemoveFailed = True
                 Exit Sub
             End Try
         Next
@@ -1175,7 +1184,9 @@ Public Class formRefAddEdit
             'instantiate the graphics object
             g = Graphics.FromImage(bm)
             'draw the image to the bitmap
-            g.DrawImage(Image.FromFile(strfile), 0, 0, PictureWidth, PictureHeight)
+            g.DrawImage(tmp, 0, 0, PictureWidth, PictureHeight)
+            g.Dispose()
+            tmp.Dispose()
 
             Try
                 ' When NoWrite() is True nothing is stored.
@@ -1286,9 +1297,9 @@ Public Class formRefAddEdit
             UADay.dtUADate = Me.calUA.SelectionRange.Start
             UADay.dtUADateEnd = Me.calUA.SelectionRange.End
             idelta = (UADay.dtUADateEnd - UADay.dtUADate).Days
-            ' IMultiDay is set only when the selection spans three or more days (idelta of 2 or
+            ' IMultiDay is set when the selection spans two or more days (idelta of 1 or
             ' more). The bolding loop below still covers every selected day.
-            If idelta > 1 Then
+            If idelta > 0 Then
                 UADay.IMultiDay = 1
             End If
 
@@ -1390,9 +1401,8 @@ Public Class formRefAddEdit
         Handles dateBirth.ValueChanged
 
         Me.lblAge.Text = ""
-        ' Tests the stored birth date, not the picker, so while the saved date is the 01/01/1900
-        ' marker no age shows.
-        If R.BirthDate <> CDate("01/01/1900") Then
+        ' Tests the picker, so while it holds the 01/01/1900 marker no age shows.
+        If Me.dateBirth.Value <> CDate("01/01/1900") Then
             Me.lblAge.Text = "Age: " & Me.GetAge(Me.dateBirth.Value).ToString
         End If
 
