@@ -41,7 +41,7 @@ Public Class formRefGameEmail
             Next
             strBody = strBody & "<br />"
         End If
-        strBody = strBody & "For the following Game: <br /><br />" & EmailGameDesc(G, bHtml, RefsToMail.Count, R)
+        strBody = strBody & "For the following Game: <br /><br />" & EmailGameDesc(G, bHtml, If(rbIndiv.Checked, 1, RefsToMail.Count), R)
 
         If rbGameRequest.Checked = True Then
             strBody = strBody & "Are you available to Ref this Game? <br /><br />Please Inform.<br /><br />Thanks,"
@@ -89,10 +89,10 @@ Public Class formRefGameEmail
                 bGameAddress = False
             End If
             If bGameAddress Then
-                strGameLocation = "<b><a href='http://maps.google.com/maps?saddr=" & R.Address & "&daddr=" & _
-                                G.GameSiteAddress & "' target='_Blank'>" & G.GameSiteAddress & "</a></b><br /><br />"
+                strGameLocation = "<b><a href='http://maps.google.com/maps?saddr=" & MapUrlPart(R.Address) & "&daddr=" & _
+                                MapUrlPart(G.GameSiteAddress) & "' target='_Blank'>" & G.GameSiteAddress & "</a></b><br /><br />"
             Else
-                strGameLocation = "<b><a href='http://maps.google.com?q=" & G.GameSiteAddress & "' target='_Blank'>" & _
+                strGameLocation = "<b><a href='http://maps.google.com?q=" & MapUrlPart(G.GameSiteAddress) & "' target='_Blank'>" & _
                 G.GameSiteAddress & "</a></b><br /><br />"
             End If
 
@@ -111,6 +111,10 @@ Public Class formRefGameEmail
         End If
 
         Return strDesc
+    End Function
+
+    Private Function MapUrlPart(ByVal s As String) As String
+        Return Uri.EscapeDataString(If(s, "")).Replace("'", "%27")
     End Function
 
     Public Function EmailSubject() As String
@@ -161,8 +165,12 @@ Public Class formRefGameEmail
         Catch ex As Exception
             ' This catches errors from setup and from building the message, as opposed to errors
             ' from Send itself.
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Email problem", "Problem sending email message", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
+        Finally
+            If email IsNot Nothing Then email.Dispose()
+            smtpMail.Dispose()
         End Try
 
     End Function
