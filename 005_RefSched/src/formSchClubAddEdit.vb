@@ -158,9 +158,9 @@ Public Class formSchClubAddEdit
         End If
 
         ' Built as "Last, First", e.g. "Smith, Jo". With both names blank it is ", ", which
-        ' CheckUniqueName lets pass.
+        ' CheckUniqueNameX lets pass.
         sItem = txtADLastName.Text & ", " & txtADFirstName.Text
-        If Not CheckUniqueName(sItem, "A") Then
+        If Not CheckUniqueNameX(sItem, "A") Then
             bOK = False
             Msg = Msg & "Username '" & sItem & "' with Internet Passwords must be unique across All ADs." & vbCrLf
         End If
