@@ -160,7 +160,7 @@ Public Class formSiteAddEdit
     End Function
 
     Public Function SaveItem() As Boolean Implements BaseItemAddEditForm.SaveItem
-        Dim bOK As Boolean
+        Dim bOK As Boolean = True
         ' The Save button's caption is the mode flag: "Add" for the (new) placeholder and "Save"
         ' for an existing site. LoadItem sets it.
         If cmdSave.Text = "Add" Then
@@ -441,7 +441,7 @@ Done:
     Private Sub pbAddress1_Click(sender As Object, e As EventArgs) Handles pbAddress1.Click
         Try
             ' Failures from StartProcess are shown to the user rather than raised.
-            Dim url As String = "https://maps.google.com?q=" + txtSiteAddress.Text
+            Dim url As String = "https://maps.google.com?q=" + Uri.EscapeDataString(txtSiteAddress.Text)
             StartProcess(url)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
