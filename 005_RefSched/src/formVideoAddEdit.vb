@@ -153,6 +153,7 @@ Public Class formVideoAddEdit
             MessageBox.Show(V.Text & " added.", "Video Added", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         LoadItems()
+        SaveItem = True
     End Function
 
     ''' <summary>
