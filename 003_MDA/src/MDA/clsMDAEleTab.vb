@@ -64,6 +64,7 @@ Public Class clsMDAEleTab
     Public IseCan() As Integer
     ' Saves Source parameter for Cancel Processing
     Private strSourceCan As String
+    Private NAtrSrtCan As Integer, IAtrSrtCan() As Integer
     'Hierarchy Variables
     Public IHierOn As Integer               ' Hierarchical Display 1=On, 0=Off
     Public IncludeFldName As Integer        ' Include Field Name is Hierarchy Nodes
@@ -826,6 +827,11 @@ Public Class clsMDAEleTab
     Public Sub SetCancel()
         'Save States
         strSourceCan = Source
+        NAtrSrtCan = NAtrSrt
+        ReDim IAtrSrtCan(NAtrSrt)
+        For I = 1 To NAtrSrt
+            IAtrSrtCan(I) = IAtrSrt(I)
+        Next
         NseCan = Nse
         ReDim IseCan(NseCan)
         For I = 1 To Nse
@@ -836,8 +842,12 @@ Public Class clsMDAEleTab
         'Remove Changes since last save
         If Source <> strSourceCan Then
             Source = strSourceCan
-            ISorted = 0
+            NAtrSrt = NAtrSrtCan
+            For I = 1 To NAtrSrtCan
+                IAtrSrt(I) = IAtrSrtCan(I)
+            Next
             Call Sort()
+            ISorted = 1
         End If
         ReDim IseFA(NElmt)
         Nse = NseCan
