@@ -214,7 +214,7 @@ Partial Public Class formAllList
                 ElseIf ddlAsssOnOrAfter.SelectedIndex = 2 Then  'Before this date
                     Whr &= " and (G.GameDate < " & Dbo.SqlDate(dy) & ") "
                 ElseIf ddlAsssOnOrAfter.SelectedIndex = 3 Then  'On or before this date List
-                    Whr &= " and (G.GameDate <= " & Dbo.SqlDate(d2) & ") "
+                    Whr &= " and (G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 ElseIf ddlAsssOnOrAfter.SelectedIndex = 1 Then  'On this date
                     Whr &= " and (G.GameDate >= " & Dbo.SqlDate(dy) & " and G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 End If

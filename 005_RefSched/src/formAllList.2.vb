@@ -491,10 +491,10 @@ Partial Public Class formAllList
                 ElseIf ooa.SelectedIndex = 2 Then
                     lWhr &= " (" & OtherCmbFieldName & " < " & Dbo.SqlDate(dy) & ") and "
                 ElseIf ooa.SelectedIndex = 3 Then
-                    lWhr &= " (" & OtherCmbFieldName & " <= " & Dbo.SqlDate(d2) & ") and "
+                    lWhr &= " (" & OtherCmbFieldName & " < " & Dbo.SqlDate(d2) & ") and "
                 ElseIf ooa.SelectedIndex = 1 Then
-                    ' BETWEEN is inclusive, so a time of exactly midnight on d2 also matches "On".
-                    lWhr &= " (" & OtherCmbFieldName & " between " & Dbo.SqlDate(dy) & " and " & Dbo.SqlDate(d2) & ") and "
+                    ' The upper bound is exclusive, so a time of exactly midnight on d2 is not "On".
+                    lWhr &= " (" & OtherCmbFieldName & " >= " & Dbo.SqlDate(dy) & " and " & OtherCmbFieldName & " < " & Dbo.SqlDate(d2) & ") and "
                 End If
             ElseIf OtherCmbFieldName.Contains("GameSite") Then
                 ' In case GameSite is null -- assume a blank Game has "Home Team Site" as default

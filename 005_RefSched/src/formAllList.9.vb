@@ -99,7 +99,7 @@ Partial Public Class formAllList
                 ElseIf ddlGamesOnOrAfter.SelectedIndex = 2 Then
                     Whr &= " and (G.GameDate < " & Dbo.SqlDate(dy) & ") "
                 ElseIf ddlGamesOnOrAfter.SelectedIndex = 3 Then
-                    Whr &= " and (G.GameDate <= " & Dbo.SqlDate(d2) & ") "
+                    Whr &= " and (G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 ElseIf ddlGamesOnOrAfter.SelectedIndex = 1 Then
                     Whr &= " and (G.GameDate >= " & Dbo.SqlDate(dy) & " and G.GameDate < " & Dbo.SqlDate(d2) & ") "
                 End If
