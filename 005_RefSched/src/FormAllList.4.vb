@@ -164,7 +164,7 @@ Partial Public Class formAllList
                         If ITextOutputType = 2 Then
                             ' This edits CVals in place, so the stripped values stay in the array
                             ' after this call.
-                            CVals(i, NCol) = CVals(i, NCol).Replace(",", "")
+                            If CVals(i, NCol) IsNot Nothing Then CVals(i, NCol) = CVals(i, NCol).Replace(",", "")
                         ElseIf ITextOutputType = 4 Then
                             If ColNamesSel(NCol) = "GameSiteAddress" Then
                                 Try
