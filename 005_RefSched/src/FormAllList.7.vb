@@ -149,6 +149,7 @@ Partial Public Class formAllList
                             Catch ex As Exception
                                 ' A send failure is reported and the loop moves on to the next
                                 ' site.
+                                Cursor = Cursors.Default
                                 ShowEmailErrorMessage(1, ex)
                             End Try
                         End If
@@ -156,7 +157,7 @@ Partial Public Class formAllList
                         ' the next site.
                         If blnEECancel Then Exit For
                     Catch ex As Exception
-                        MessageBox.Show(strLastFile & " was not found.", "Schedule File not found.",
+                        MessageBox.Show(ex.Message, "Site Schedule not emailed.",
                                         MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Finally
                         ' Disposing the message also releases its attachments and their files.

@@ -227,6 +227,7 @@ Partial Public Class formAllList
                                 End If
 
                             Catch ex As Exception
+                                Me.Cursor = Cursors.Default
                                 ShowEmailErrorMessage(1, ex)
                             Finally
                                 Mail1.Dispose()
@@ -236,7 +237,7 @@ Partial Public Class formAllList
                         If blnEECancel Then Exit For
 
                     Catch ex As Exception
-                        MessageBox.Show(FName2 & " was not found.", "Schedule File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MessageBox.Show(ex.Message, "Ref Schedule not emailed.", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End Try
 
                 Next

@@ -273,13 +273,14 @@ Partial Public Class formAllList
 						Catch ex As Exception
 							' A send failure is reported, and the loop continues with the next
 							' player.
+							Cursor = Cursors.Default
 							ShowEmailErrorMessage(1, ex)
 						End Try
 
 					End If
 					If blnEECancel Then Exit For
 				Catch ex As Exception
-					MessageBox.Show(FileName & " was not found.", "Schedule File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+					MessageBox.Show(ex.Message, "Player Schedule not emailed.", MessageBoxButtons.OK, MessageBoxIcon.Information)
 				Finally
 					If mail IsNot Nothing Then mail.Dispose()
 				End Try
