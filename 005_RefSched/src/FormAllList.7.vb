@@ -337,9 +337,9 @@ Partial Public Class formAllList
             Grp = ""
             Ord = " Order by " & strSortKeyPlayers & strSortDirPlayers
             Sql = Sel & Frm & Whr
-            ' Order by is added only when the sort key appears literally in Sel. A key not found
-            ' there, such as the compound default, leaves the query unsorted.
-            If Sel.Contains(strSortKeyPlayers) Then Sql = Sql & Ord
+            ' Order by is added only when the sort key appears literally in Sel, or is the
+            ' compound default. Any other key leaves the query unsorted.
+            If Sel.Contains(strSortKeyPlayers) OrElse strSortKeyPlayers = "S.SchClubName+TeamType+NickName" Then Sql = Sql & Ord
 
             DGPlayers.DataBindings.Clear()
             If chkPlayersShowImage.Checked Then

@@ -376,9 +376,9 @@ Partial Public Class formAllList
             Whr &= " and Si.Chp_ID=" & Chp_ID.ToString
             Ord = " Order by " & strSortKeySites & strSortDirSites
             Sql = Sel & Frm & Whr
-            ' Order by is added only when the sort key appears verbatim in Sel; otherwise rows
-            ' come back in database order.
-            If Sel.Contains(strSortKeySites) Then
+            ' Order by is added only when the sort key appears verbatim in Sel, or is the default
+            ' key; otherwise rows come back in database order.
+            If Sel.Contains(strSortKeySites) OrElse strSortKeySites = "SchClubName+Si.GameSite" Then
                 Sql &= Ord
             End If
             DGSites.DataBindings.Clear()
