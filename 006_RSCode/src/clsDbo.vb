@@ -970,7 +970,7 @@ Public Class clsDbo
         Try
             ' Fees are written with two decimals, for example 25 as 25.00. Quotes in the league
             ' name are doubled.
-            strSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & IDid.ToString & "," & IChpID.ToString & ",'" & Replace(League, "'", "''") & "'," & FormatNumber(Ref1Fee, 2) & "," & FormatNumber(Ref2Fee, 2) & ")"
+            strSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & IDid.ToString & "," & IChpID.ToString & ",'" & Replace(League, "'", "''") & "'," & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & "," & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ")"
             GenNonQuerySql(strSql)
 
         Catch ex As Exception
@@ -982,7 +982,7 @@ Public Class clsDbo
         Try
             ' Every league row with this chapter and name is updated, so duplicate names within a
             ' chapter all get the same fees.
-            strSql = "Update RS_Leagues Set Ref1Fee=" & FormatNumber(Ref1Fee, 2) & ", Ref2Fee=" & FormatNumber(Ref2Fee, 2) & " where Chp_ID=" & IChpID.ToString & " and League='" & Replace(League, "'", "''") & "'"
+            strSql = "Update RS_Leagues Set Ref1Fee=" & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ", Ref2Fee=" & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & " where Chp_ID=" & IChpID.ToString & " and League='" & Replace(League, "'", "''") & "'"
             GenNonQuerySql(strSql)
 
         Catch ex As Exception
