@@ -418,6 +418,8 @@ Public Class clsGames
                         End If
                         GNew.Distance_Text(k) = IIf(IsDBNull(Dr("Distance_Text")), "", Dr("Distance_Text"))
                         GNew.Time_Text(k) = IIf(IsDBNull(Dr("Time_Text")), "", Dr("Time_Text"))
+                        GNew.Distance_Meters(k) = IIf(IsDBNull(Dr("Distance_Meters")), 0, Dr("Distance_Meters"))
+                        GNew.Time_Seconds(k) = IIf(IsDBNull(Dr("Time_Seconds")), 0, Dr("Time_Seconds"))
                         GNew.Pay(k) = IIf(IsDBNull(Dr("Pay")), 0.0, Dr("Pay"))
                     End If
                 End If
