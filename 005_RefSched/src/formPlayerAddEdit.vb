@@ -662,9 +662,8 @@ Public Class formPlayerAddEdit
 
     Private Sub dateBirth_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dateBirth.ValueChanged
         lblAge.Text = ""
-        ' The age stays hidden while the stored birth date is the 1900 placeholder, even when the
-        ' picker changes.
-        If P.BirthDate <> CDate("01/01/1900") Then lblAge.Text = "Age: " & GetAge(dateBirth.Value).ToString
+        ' Tests the picker, so while it holds the 01/01/1900 marker no age shows.
+        If dateBirth.Value <> CDate("01/01/1900") Then lblAge.Text = "Age: " & GetAge(dateBirth.Value).ToString
     End Sub
 
     Function GetAge(ByVal BirthDate As Date) As Integer
