@@ -315,7 +315,7 @@ Partial Public Class formGameAddEdit
             bOK = False
         End If
         If bOK Then
-            Dim frm As New formRefGameEmail
+            Using frm As New formRefGameEmail
             frm.RefsToMail = RefEx
             frm.G = curItem
             frm.ShowDialog()
@@ -335,6 +335,7 @@ Partial Public Class formGameAddEdit
 
                 End Select
             End If
+            End Using
         End If
     End Sub
 
