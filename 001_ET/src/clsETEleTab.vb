@@ -576,6 +576,7 @@ Srch1Exit:
             SelMenuF.Show()
         Else
             SelMenuF.ShowDialog()
+            SelMenuF.Dispose()
         End If
 
     End Sub

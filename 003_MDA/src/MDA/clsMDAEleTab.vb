@@ -819,6 +819,7 @@ Public Class clsMDAEleTab
             SelMenuF.Show()
         Else
             SelMenuF.ShowDialog()
+            SelMenuF.Dispose()
         End If
     End Sub
     ''' <summary>

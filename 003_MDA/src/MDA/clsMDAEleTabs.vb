@@ -66,6 +66,7 @@ Public Class clsMDAEleTabs
                 fSelMenu.Show()
             Else
                 fSelMenu.ShowDialog()
+                fSelMenu.Dispose()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
