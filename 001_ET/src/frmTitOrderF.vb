@@ -140,6 +140,7 @@ Friend Class frmTitOrderF
 			If IPromptHier = vbYes Then
 				NAtDsp = NAtDsp + 1
 				IAtDsp(NAtDsp) = Selat.NAtFlds + 1
+				lbAvlDsp.SetItemChecked(Selat.NAtFlds, True)
 			End If
 		End If
 		' The display list is never left empty. It falls back to the name field.
