@@ -224,16 +224,13 @@ Public Class frmExcelExport
         Dim b As Boolean
         Dim b1 As Boolean
 
-        ' The list is rebuilt from scratch. Checks come from the saved Selat.IAgg, so unsaved
-        ' checks in clbAgg are lost.
+        ' The list is rebuilt from scratch and keeps the checks the user has in clbAgg now.
+        Dim prevAgg As New System.Collections.ArrayList(clbAgg.CheckedItems)
         clbAgg.Items.Clear()
         For i = 1 To clbColumns.Items.Count
             If (Not chkJustNum.Checked) Or ISetFldTyp(Selat.DT.Columns(i - 1).DataType.Name) = 1 _
                     Or ISetFldTyp(Selat.DT.Columns(i - 1).DataType.Name) = 3 Then
-                b = False
-                For k = 1 To Selat.NAgg
-                    If Selat.IAgg(k) = i Then b = True
-                Next
+                b = prevAgg.Contains(clbColumns.Items(i - 1))
                 'only do it if it is checked in Selected
                 b1 = False
                 For k = 1 To lbSelected.Items.Count
