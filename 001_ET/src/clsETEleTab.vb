@@ -1934,7 +1934,12 @@ Srch1Exit:
                          "Error Description: " & ex.Message
             MsgBox(Msg)
         Finally
-            ' Each release is tried on its own so one failure does not stop the others.
+            ' Each release is tried on its own so one failure does not stop the others. An Excel
+            ' that an error left hidden is quit.
+            Try
+                If Not CBool(ObjExcel.Visible) Then ObjExcel.DisplayAlerts = False : ObjExcel.Quit()
+            Catch
+            End Try
             Try
                 OSheet.Dispose()
             Catch

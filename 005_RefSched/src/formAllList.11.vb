@@ -252,7 +252,8 @@ Partial Public Class formAllList
             Finally
                 Try
                     ' Late-bound cleanup call. Any error here is swallowed so that it cannot
-                    ' replace the outcome of the print.
+                    ' replace the outcome of the print. Quit also ends an Excel that an error left running.
+                    OExcelList.Quit()
                     OExcelList.Dispose()
                 Catch
                 End Try

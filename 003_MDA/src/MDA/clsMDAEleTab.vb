@@ -1896,6 +1896,12 @@ Public Class clsMDAEleTab
             Catch exc As Exception
                 MsgBox("** An error occurred loading Excel **." & System.Environment.NewLine & _
                        "Error Description: " & exc.message, MsgBoxStyle.OkOnly)
+                ' The hidden Excel that the error left is quit.
+                Try
+                    objXL.DisplayAlerts = False
+                    objXL.Quit()
+                Catch
+                End Try
             End Try
             GC.Collect() 'call the garbage collector to release obj from memory
         End If
