@@ -407,6 +407,7 @@ Partial Public Class formAllList
             Finally
                 Attachment.Dispose()
                 Message.Dispose()
+                Smtp_Server.Dispose()
             End Try
 
         Catch ex As Exception

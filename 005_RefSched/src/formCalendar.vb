@@ -799,6 +799,7 @@ Public Class formCalendar
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             If Min IsNot Nothing Then Min.Dispose()
+            SmtpMail.Dispose()
         End Try
         Return False
     End Function
@@ -889,6 +890,7 @@ Public Class formCalendar
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             If Min IsNot Nothing Then Min.Dispose()
+            SmtpMail.Dispose()
         End Try
         Return False
     End Function
@@ -978,6 +980,7 @@ Public Class formCalendar
             MessageBox.Show(strEmlAddr & " was not found.", "Schedule Calendar File not found.", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             If Min IsNot Nothing Then Min.Dispose()
+            SmtpMail.Dispose()
         End Try
         Return False
     End Function

@@ -214,6 +214,8 @@ Partial Public Class formMain
             MessageBox.Show("Problem sending the Game Reminder Emails." & vbCrLf & vbCrLf & ex.Message, "Reminder Emails", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             bSendReminderEmailForce = False
+            If ERMsg IsNot Nothing Then ERMsg.Dispose()
+            SmtpMail.Dispose()
         End Try
     End Sub
 
