@@ -229,6 +229,37 @@ Public Class MDATests
     End Sub
 
     <Fact>
+    Public Sub SelectionMenu_SearchByName_CountsTheMatches()
+        Using Tmp As New TempFolder, Closer As New MsgBoxCatcher, Drv As New DialogDriver
+            Dim File As String = MakeCube(Tmp, Closer)
+            Dim M As MDA.clsMDA = OpenCube(File)
+            M.Present(0, 1)
+            Dim F As MDA.frmSelMenuS = Application.OpenForms.OfType(Of MDA.frmSelMenuS)().Single(Function(x) x.SelAts Is M.EleTabs)
+            Dim Counts As New List(Of String)
+            Drv.Handle("TitSrch", Sub(s) s.BeginInvoke(Sub()
+                                                          ' (option, pattern): Apple, Banana, Cherry; wildcards are on.
+                                                          For Each c In {("optContainsString", "B*A*N*A*N*A"), ("optContainsString", "*A?Z"), ("optBeginsWith", "P?E"), ("optContainsWord", "A*")}
+                                                              CType(DialogDriver.Ctl(s, c.Item1), RadioButton).Checked = True
+                                                              CType(DialogDriver.Ctl(s, "Text1"), TextBox).Text = c.Item2
+                                                              DialogDriver.Ctl(s, "btnSearch").PerformClick()
+                                                              Counts.Add(CType(DialogDriver.Ctl(s, "Label2"), Label).Text.Split(":"c)(1).Trim)
+                                                          Next
+                                                          DialogDriver.Ctl(s, "btnCancel").PerformClick()
+                                                      End Sub))
+            Try
+                F.mnutitle_Click(Nothing, EventArgs.Empty)
+            Finally
+                F.Close()
+            End Try
+            ' Eleven pattern pieces, a leading "*" whose later piece fails, a retry after a failed
+            ' piece ("P" of Apple) and a trailing "*" that takes the rest of the word.
+            Assert.Equal({"1", "0", "0", "1"}, Counts.ToArray())
+            Assert.Empty(Drv.Errors)
+            M.DbClose()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SelectionMenu_CalculationsDialog_AddsASum()
         Using Tmp As New TempFolder, Closer As New MsgBoxCatcher, Drv As New DialogDriver
             Dim File As String = MakeCube(Tmp, Closer)
