@@ -216,6 +216,7 @@ Public Class RefSchedItemsTests
                 Click(f, "btnStatus")
                 Click(f, "btnClear")
                 Assert.Equal(0, Count("Select count(*) from RS_SchClubs"))
+                Assert.False(Ui.Has("Sql Error"), Sh())
                 C(f, "ddlChapters").Text = "South"
                 Click(f, "btnDelete")
                 Click(f, "btnOk")
@@ -332,6 +333,24 @@ Public Class RefSchedItemsTests
         Assert.Equal(9, clsGlobals.XGames.oItems.Count - 1)
         Assert.Equal(0, Count("Select count(*) from RS_Games where Home_ID=Visitor_ID"))
         Assert.True(Count("Select count(*) from RS_Games where GameDate<" & clsGlobals.Dbo.SqlDate(start)) = 0)
+        ' Five teams on two chosen sites: the ten games go two a row, each on one of the sites.
+        SeedAll("Insert into RS_Teams (Chp_ID,DID,SchClub_ID,TeamType,NickName) values (1,5,1,'Boys Var','Lions')",
+                "Insert into RS_Sites (Chp_ID,DID,SchClub_ID,GameSite) values (1,1,1,'Field A')", "Insert into RS_Sites (Chp_ID,DID,SchClub_ID,GameSite) values (1,2,2,'Field B')")
+        Ui.OnDialog(Of formCreateGames)(
+            Sub(f)
+                Ui.OnDialog(Of MDA.frmSelMenuS)(Sub(m) PickRows(m, "Eagles", "Hawks", "Owls", "Bears", "Lions"))
+                Click(f, "btnSelectTeams")
+                CType(C(f, "rbGSGenFields"), RadioButton).Checked = True
+                Ui.OnDialog(Of MDA.frmSelMenuS)(Sub(m) PickRows(m, "Field"))
+                Click(f, "btnSelectGenGameSites")
+                CType(C(f, "dteGameDate"), DateTimePicker).Value = start.AddDays(120)
+                CType(C(f, "rbRoundRobin"), RadioButton).Checked = True
+                Click(f, "btnCreateGames")
+                Click(f, "btnDone")
+            End Sub)
+        Click(clsGlobals.frmAll2, "btnCreateGames")
+        Assert.True(Ui.Failure Is Nothing, Ui.Failure?.ToString & Sh())
+        Assert.True(10 = Count("Select count(*) from RS_Games where Site_ID>0"), Sh())
     End Sub
 
 
@@ -451,6 +470,14 @@ Public Class RefSchedItemsTests
             Sub(f) SetT(f, "cmbLeague", "Boys Var", "txtR1Fee", "30", "txtR2Fee", "20"),
             Sub(f) SetT(f, "cmbLeague", "Girls JV", "txtR1Fee", "25", "txtR2Fee", "15"),
             Sub(f) SetT(f, "txtR1Fee", "35"), "Boys Var", "Girls JV", "Ref1Fee=35")
+        ' Fees of 1000 or more are saved as they are.
+        Ui.OnDialog(Of formLeagueAddEdit)(Sub(fm)
+                                              SetT(fm, "cmbLeague", "Adult", "txtR1Fee", "1500", "txtR2Fee", "1000")
+                                              Click(fm, "cmdSave")
+                                              Click(fm, "cmdClose")
+                                          End Sub)
+        Click(clsGlobals.frmAll2, "btnAddLeagues")
+        Assert.True(1 = Count("Select count(*) from RS_Leagues where Ref1Fee=1500 and Ref2Fee=1000"), Sh())
     End Sub
 
     <Fact>
@@ -494,6 +521,17 @@ Public Class RefSchedItemsTests
                 Pick(f, "cmbTeam", "Hawks")
             End Sub,
             Sub(f) SetT(f, "txtPlyrPosition", "Keeper"), "Kim, Pat", "Ng, Lou", "PlyrPosition='Keeper'")
+        ' A player whose ID is no team's ID is deleted too.
+        Ui.OnDialog(Of formPlayerAddEdit)(Sub(fm)
+                                              SetT(fm, "txtFirstname", "Al", "txtLastname", "Ray")
+                                              Pick(fm, "cmbTeam", "Eagles")
+                                              Click(fm, "cmdSave")
+                                              Click(fm, "cmdClose")
+                                          End Sub)
+        Click(clsGlobals.frmAll2, "btnAddPlayers")
+        SelectRow("DGPlayers", Find(Of clsItem)(clsGlobals.XPlayers, "Ray, Al").ID)
+        Click(clsGlobals.frmAll2, "btnDeletePlayers")
+        Assert.True(0 = Count("Select count(*) from RS_Players") AndAlso Ui.Has("Delete Player: Ray, Al?"), Sh())
     End Sub
 
 
