@@ -264,6 +264,13 @@ Public Class RefSchedListsTests
         Dim DG As DataGridView = Ctl("DGGames")
         Raise(clsGlobals.frmAll2, "DGGames_ColumnHeaderMouseClick", HeaderClick(DG, "Game_Date"))
         Assert.Equal({"2", "1", "3"}, Col("DGGames", "GID"))
+        ' On the day of game 1: a game at the next midnight is not on it.
+        AddGame(1, 3, Now.Date.AddDays(2), 1, 1, "", {0}, {""})
+        clsGlobals.XGames.GetItemsFromDB()
+        CType(Ctl("ddlGamesOnOrAfter"), ComboBox).SelectedIndex = 1
+        Dim dd As ComboBox = Ctl("ddlGamesDate")
+        dd.SelectedIndex = dd.FindStringExact(Now.Date.AddDays(1).ToString(clsGlobals.Pref.Display_mmddyy_Date))
+        Assert.Equal({"1"}, Col("DGGames", "GID"))
         Assert.Empty(Boxes.Shown)
     End Sub
 
@@ -380,6 +387,12 @@ Public Class RefSchedListsTests
         Dim f As New formSetAssignments
         f.Show()
         ' Ann ranks first (class 1) but has game 2 already; Bob (class 2) is next.
+        DialogDriver.Ctl(f, "btnAutoAssign").PerformClick()
+        ' With "all refs" or "all assignments" unticked and none picked, Auto Assign does nothing.
+        CType(DialogDriver.Ctl(f, "chkAllRefs"), CheckBox).Checked = False
+        DialogDriver.Ctl(f, "btnAutoAssign").PerformClick()
+        CType(DialogDriver.Ctl(f, "chkAllRefs"), CheckBox).Checked = True
+        CType(DialogDriver.Ctl(f, "chkAllAsss"), CheckBox).Checked = False
         DialogDriver.Ctl(f, "btnAutoAssign").PerformClick()
         f.Close()
         Assert.Equal("1,1,1;1,2,2;2,1,1;2,2,2;3,1,2", RefsOf())
