@@ -71,6 +71,11 @@ Public Class RefSchedStartTests
         Assert.False(clsGlobals.bAlwaysWriteSchedules)
         Assert.False(clsGlobals.bTextFilesAsHtml)
         clsGlobals.bAlwaysWriteSchedules = True : clsGlobals.bTextFilesAsHtml = True
+        ' A value with "=" in it is read back whole.
+        P.EmailPassword = "pa=ss"
+        P.Write()
+        Q.Read()
+        Assert.Equal("pa=ss", Q.EmailPassword)
         Assert.DoesNotContain(Boxes.Shown, Function(b) b.Contains("Preferences File"))
     End Sub
 
