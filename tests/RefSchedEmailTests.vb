@@ -7,7 +7,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' Issue 13, the email jobs, on a database made through the program. The program's own email
+''' The email jobs, on a database made through the program. The program's own email
 ''' preferences point at the local SMTP server (stubs/smtp/smtp-server; .ci/run starts it, and the
 ''' tests start it when it is not up), and each test reads the messages the server kept.
 ''' </summary>

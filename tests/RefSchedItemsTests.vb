@@ -72,7 +72,7 @@ Public Class UiDriver
 End Class
 
 ''' <summary>
-''' Chapters and the add/edit/delete jobs of issue 12 (refs, orgs, leagues, teams, sites, games,
+''' Chapters and the add/edit/delete jobs (refs, orgs, leagues, teams, sites, games,
 ''' players, videos), Quick Add, Create Teams/Games/Players and Game Dates, each on a database made
 ''' by clsDbo.CreateDatabase and opened by clsGlobals.OpenDatabase as the start does. The list
 ''' window (frmAll2) is shown; its buttons and the add/edit dialogs are clicked as a user would.

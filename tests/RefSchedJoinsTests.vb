@@ -4,7 +4,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' What issue 7 joined or wrote for RefSched, through the program's own code: the calendar
+''' What was joined or written for RefSched, through the program's own code: the calendar
 ''' (clsCalendar drawing with clsBox/clsFont, game texts from clsGame.CalText) and the
 ''' announcement's update and delete SQL. The program's shared state (clsGlobals) is used as the
 ''' program uses it, on a database made in a temporary folder.

@@ -5,7 +5,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' Issue 12, the list window (clsGlobals.frmAll2: nine tabs, filters, sorts, canned reports),
+''' The list window (clsGlobals.frmAll2: nine tabs, filters, sorts, canned reports),
 ''' assignments (game and assignment forms, Set Assignments, Auto Assign, paid/not-paid report),
 ''' web announcements and the calendar, on a database made through the program.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' formMain's Database and Program menus (issue 10): Create New and Open an Access database, the
+''' formMain's Database and Program menus: Create New and Open an Access database, the
 ''' program and database preferences, the imports of refs, organisations, teams, sites, games and
 ''' assignments from Access, Excel and text files, and Exit. Each job is started by clicking its
 ''' menu item or toolbar button; the file dialogs are filled in and confirmed as their user does,

@@ -5,7 +5,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' Issue 11, formMain's menus and toolbar: views, lists to Excel or text, ref and team schedules,
+''' formMain's menus and toolbar: views, lists to Excel or text, ref and team schedules,
 ''' printing, tools and help, each clicked on the main window as its user clicks it, on a database
 ''' whose items are made through the program (clsDbo.CreateDatabase, OpenDatabase, the items' AddtoDB).
 ''' </summary>

@@ -4,7 +4,7 @@ Imports RefSched
 Imports Xunit
 
 ''' <summary>
-''' Issue 14, the SQL Server path on its stand-in (stubs/OleDb SQLOLEDB and stubs/SqlClient: one
+''' The SQL Server path on its stand-in (stubs/OleDb SQLOLEDB and stubs/SqlClient: one
 ''' SQLite file per database in the folder of REFSCHED_SQLSERVER_DIR, here each test's own temp
 ''' folder): create and open a database from the menus, work in it, a ref's photo, importing a
 ''' chapter to and from Access, and MDACreator/MDA on "SQL Server". The login dialogs are filled in
