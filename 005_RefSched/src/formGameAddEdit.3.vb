@@ -44,9 +44,9 @@ Partial Public Class formGameAddEdit
         Dim Site_ID As Integer = 0
         Dim bEmailed As Boolean = False
 
-        Dim RefsAdded() As Integer = New Integer(6) {}
-        Dim RefAdded As Integer = 0
-        Dim bRefAdded As Boolean = False
+        Dim RefsRemoved() As Integer = New Integer(6) {}
+        Dim RefRemoved As Integer = 0
+        Dim bRefRemoved As Boolean = False
 
         Dim NumRefsAss As Integer = 0
 
@@ -82,21 +82,21 @@ Partial Public Class formGameAddEdit
 
             For i = 1 To 6
                 If G.AssRefs(i) <> AssRefs(i) Then
-                    bRefAdded = True
+                    bRefRemoved = True
 
-                    '*** First make sure the new Assigned Refs are not just sliding up, not really being added
+                    '*** First make sure the old Assigned Refs are not just sliding, not really being removed
 
                     For J = 1 To G.NumberRefs
                         ' A ref that only moved slots is not collected. For example, old refs
                         ' {5,12} and new {12,5}: slot 1 differs, but 5 is still among the new
                         ' slots, so nothing is collected.
-                        If G.AssRefs(i) = 0 Or G.AssRefs(i) = AssRefs(J) Then bRefAdded = False
+                        If G.AssRefs(i) = 0 Or G.AssRefs(i) = AssRefs(J) Then bRefRemoved = False
                     Next
-                    If bRefAdded Then
-                        RefAdded += 1
-                        ' RefsAdded has indexes 0 to 6, and at most six slots can differ, so
-                        ' RefAdded stays within 1 to 6.
-                        RefsAdded(RefAdded) = G.AssRefs(i)
+                    If bRefRemoved Then
+                        RefRemoved += 1
+                        ' RefsRemoved has indexes 0 to 6, and at most six slots can differ, so
+                        ' RefRemoved stays within 1 to 6.
+                        RefsRemoved(RefRemoved) = G.AssRefs(i)
                     End If
 
                     ' Any slot difference counts as an essential change, even a pure reorder that
@@ -105,13 +105,13 @@ Partial Public Class formGameAddEdit
                 End If
             Next
 
-            'Inform added Refs about game
-            For i = 1 To RefAdded
+            'Inform removed Refs about game
+            For i = 1 To RefRemoved
 
                 ' The list is cleared for each ref, so each collected ref gets a separate mail.
                 ' IDs not found in XRefs are skipped.
                 RefsToMail.Clear()
-                If XRefs.FindItemWithID(RefsAdded(i), R) Then
+                If XRefs.FindItemWithID(RefsRemoved(i), R) Then
                     RefsToMail.Add(R)
                     If RefsToMail.Count > 0 Then
                         fMain.EmailRefGame(RefsToMail, G, 3)
