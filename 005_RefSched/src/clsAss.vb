@@ -115,7 +115,7 @@ Public Class clsAss
             & "Distance_Meters=" & Me.Distance_Meters & ", " _
             & "Time_Text='" & Replace(Me.Time_Text, "'", "''") & "', " _
             & "Time_Seconds=" & Me.Time_Seconds & ", " _
-            & "Pay=" & Me.Pay.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & " " _
+            & "Pay=" & Dbo.SqlMoney(Me.Pay) & " " _
             & "where " _
             & "Game_ID=" & Me.Game_ID & " and " _
             & "Pos=" & Me.Pos

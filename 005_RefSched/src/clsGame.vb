@@ -532,7 +532,7 @@ Imports OleDb
                 End If
                 Sql = "Insert into RS_RefGame (" &
                 "Chp_ID,Game_ID,Ref_ID,Pos,Notified,Confirmed,ReminderSent,Paid,Distance_Text,Distance_Meters,Time_Text,Time_Seconds,Pay) " &
-                "values (" & CStr(clsGlobals.Chp_ID) & "," & CStr(ItemID) & "," & CStr(AssRefs(I)) & "," & CStr(I) & ",'" & IIf(NotfRefs(I) = True, "Y", "N") & "','" & IIf(ConfRefs(I) = True, "Y", "N") & "','" & IIf(RemdRefs(I) = True, "Y", "N") & "','" & IIf(PaidRefs(I) = True, "Y", "N") & "'," & "'" & Replace(Distance_Text(I), "'", "''") & "'," & CStr(Meters) & "," & "'" & Replace(Time_Text(I), "'", "''") & "'," & CStr(Seconds) & "," & Pay(I).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ")"
+                "values (" & CStr(clsGlobals.Chp_ID) & "," & CStr(ItemID) & "," & CStr(AssRefs(I)) & "," & CStr(I) & ",'" & IIf(NotfRefs(I) = True, "Y", "N") & "','" & IIf(ConfRefs(I) = True, "Y", "N") & "','" & IIf(RemdRefs(I) = True, "Y", "N") & "','" & IIf(PaidRefs(I) = True, "Y", "N") & "'," & "'" & Replace(Distance_Text(I), "'", "''") & "'," & CStr(Meters) & "," & "'" & Replace(Time_Text(I), "'", "''") & "'," & CStr(Seconds) & "," & Dbo.SqlMoney(Pay(I)) & ")"
                 clsGlobals.Dbo.GenNonQuerySql(Sql)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)

@@ -26,13 +26,13 @@ Imports RSCode
     Public Overrides Function AddtoDBSql() As String
 
 
-        AddtoDBSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & DID.ToString & "," & Chp_ID & "," & "'" & SqlText(League) & "'," & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & "," & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ")"
+        AddtoDBSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & DID.ToString & "," & Chp_ID & "," & "'" & SqlText(League) & "'," & Dbo.SqlMoney(Ref1Fee) & "," & Dbo.SqlMoney(Ref2Fee) & ")"
 
     End Function
     Public Overrides Function SavetoDBSql() As String
 
 
-        SavetoDBSql = "Update RS_Leagues Set League='" & SqlText(League) & "',Ref1Fee=" & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ", Ref2Fee=" & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & " where League_Id=" & ItemID
+        SavetoDBSql = "Update RS_Leagues Set League='" & SqlText(League) & "',Ref1Fee=" & Dbo.SqlMoney(Ref1Fee) & ", Ref2Fee=" & Dbo.SqlMoney(Ref2Fee) & " where League_Id=" & ItemID
     End Function
     Public Overrides Function RemoveFromDB() As Boolean
         'removes Item from memory and permanent database, returns true on success

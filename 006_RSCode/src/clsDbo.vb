@@ -970,7 +970,7 @@ Public Class clsDbo
         Try
             ' Fees are written with two decimals, for example 25 as 25.00. Quotes in the league
             ' name are doubled.
-            strSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & IDid.ToString & "," & IChpID.ToString & ",'" & Replace(League, "'", "''") & "'," & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & "," & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ")"
+            strSql = "Insert into RS_Leagues (DID,Chp_ID,League,Ref1Fee,Ref2Fee) values (" & IDid.ToString & "," & IChpID.ToString & ",'" & Replace(League, "'", "''") & "'," & SqlMoney(Ref1Fee) & "," & SqlMoney(Ref2Fee) & ")"
             GenNonQuerySql(strSql)
 
         Catch ex As Exception
@@ -982,7 +982,7 @@ Public Class clsDbo
         Try
             ' Every league row with this chapter and name is updated, so duplicate names within a
             ' chapter all get the same fees.
-            strSql = "Update RS_Leagues Set Ref1Fee=" & Ref1Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ", Ref2Fee=" & Ref2Fee.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & " where Chp_ID=" & IChpID.ToString & " and League='" & Replace(League, "'", "''") & "'"
+            strSql = "Update RS_Leagues Set Ref1Fee=" & SqlMoney(Ref1Fee) & ", Ref2Fee=" & SqlMoney(Ref2Fee) & " where Chp_ID=" & IChpID.ToString & " and League='" & Replace(League, "'", "''") & "'"
             GenNonQuerySql(strSql)
 
         Catch ex As Exception
@@ -1839,6 +1839,12 @@ Public Class clsDbo
 
         Return SCurrency
 
+    End Function
+
+    ''' <summary>A money value as an SQL literal: two decimals and no group separators, e.g. 1500
+    ''' as 1500.00.</summary>
+    Public Function SqlMoney(ByVal Amount As Double) As String
+        Return Amount.ToString("0.00", System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Public Function SqlDate(ByVal dte As Date) As String
