@@ -150,9 +150,9 @@ Imports OleDb
                     If bSrcIsAddress = True Then
                         ' The link text falls back to strOrgType only when GameSite is empty,
                         ' which happens for a Site_ID not found in XSites.
-                        StrA = StrA & ", <a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(SrcAddress) & "&daddr=" & Uri.EscapeDataString(GameSiteAddress)) & "' target='_Blank'>" & CStr(IIf(GameSite.Length = 0, clsGlobals.DBPrefs.strOrgType, GameSite)) & "</a>"
+                        StrA = StrA & ", <a href='" & System.Net.WebUtility.HtmlEncode(clsGlobals.MapsUrl(GameSiteAddress, SrcAddress)) & "' target='_Blank'>" & CStr(IIf(GameSite.Length = 0, clsGlobals.DBPrefs.strOrgType, GameSite)) & "</a>"
                     Else
-                        StrA = StrA & ", <a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com?q=" & Uri.EscapeDataString(GameSiteAddress)) & "' target='_Blank'>" & CStr(IIf(GameSite.Length = 0, clsGlobals.DBPrefs.strOrgType, GameSite)) & "</a>"
+                        StrA = StrA & ", <a href='" & System.Net.WebUtility.HtmlEncode(clsGlobals.MapsUrl(GameSiteAddress)) & "' target='_Blank'>" & CStr(IIf(GameSite.Length = 0, clsGlobals.DBPrefs.strOrgType, GameSite)) & "</a>"
                     End If
                 End If
                 Return StrA

@@ -1992,6 +1992,14 @@ Public Class clsGlobals
             Next
         End If
     End Sub
+    ''' <summary>
+    ''' A Google Maps link to DestAddr: directions from SrcAddr when one is given, else a search for
+    ''' DestAddr. The addresses are escaped for the query string.
+    ''' </summary>
+    Public Shared Function MapsUrl(ByVal DestAddr As String, Optional ByVal SrcAddr As String = Nothing) As String
+        If SrcAddr Is Nothing Then Return "https://maps.google.com?q=" & Uri.EscapeDataString(DestAddr)
+        Return "https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(SrcAddr) & "&daddr=" & Uri.EscapeDataString(DestAddr)
+    End Function
     Public Shared Sub GetSrcDest(ByRef bSrcDest As Boolean, ByRef strSrc As String, ByRef R As clsRef, ByRef T As clsTeam)
         ' Get Source location for Distance calculation.
         bSrcDest = True

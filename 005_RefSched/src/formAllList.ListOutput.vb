@@ -172,9 +172,9 @@ Partial Public Class formAllList
                                     ' failure leaves that cell as plain text.
                                     GetSrcDest(bHomeSrc, SrcAddr, R, T)
                                     If bHomeSrc Then
-                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(SrcAddr) & "&daddr=" & Uri.EscapeDataString(CVals(i, NCol))) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
+                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode(MapsUrl(CVals(i, NCol), SrcAddr)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
                                     Else
-                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com?q=" & Uri.EscapeDataString(CVals(i, NCol))) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
+                                        strGoogleLoc = "<a href='" & System.Net.WebUtility.HtmlEncode(MapsUrl(CVals(i, NCol))) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(CVals(i, NCol)) & "</a>"
                                     End If
                                     ' The anchor replaces the stored value in CVals, so the array
                                     ' holds HTML from here on.

@@ -21,9 +21,9 @@ Partial Public Class formMain
         End If
 
         If bHasAddress Then
-            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com/maps?saddr=" & Uri.EscapeDataString(R.Address) & "&daddr=" & Uri.EscapeDataString(G.GameSiteAddress)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
+            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode(MapsUrl(G.GameSiteAddress, R.Address)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
         Else
-            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode("https://maps.google.com?q=" & Uri.EscapeDataString(G.GameSiteAddress)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
+            SiteAddr = "<b><a href='" & System.Net.WebUtility.HtmlEncode(MapsUrl(G.GameSiteAddress)) & "' target='_Blank'>" & System.Net.WebUtility.HtmlEncode(G.GameSiteAddress) & "</a></b><br /><br />"
         End If
         Return G.ShortText & "<br />Game Date: " & G.GameDate.ToShortDateString & "<br />Game Time: " & G.GameDate.ToShortTimeString & "<br />Game Site: " & G.GameSite & "<br />Game Site Address: " & SiteAddr
     End Function

@@ -494,7 +494,7 @@ Public Class formSchClubAddEdit
 
     Private Sub pbAddress1_Click(sender As Object, e As EventArgs) Handles pbAddress1.Click
         ' The escaped string covers spaces and commas in "Name Street City, State Zip".
-        Dim sURL As String = "https://maps.google.com?q=" & Uri.EscapeDataString(Address())
+        Dim sURL As String = MapsUrl(Address())
         clsGlobals.StartProcess(sURL)
     End Sub
 

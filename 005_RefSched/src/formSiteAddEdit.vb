@@ -441,7 +441,7 @@ Done:
     Private Sub pbAddress1_Click(sender As Object, e As EventArgs) Handles pbAddress1.Click
         Try
             ' Failures from StartProcess are shown to the user rather than raised.
-            Dim url As String = "https://maps.google.com?q=" + Uri.EscapeDataString(txtSiteAddress.Text)
+            Dim url As String = MapsUrl(txtSiteAddress.Text)
             StartProcess(url)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
