@@ -237,6 +237,8 @@ Partial Public Class clsMDABuilder
         ReDim Preserve MeasTit(NDTFlds)
         ReDim Preserve MeasSel(NDTFlds)
         NDim = 0
+        ' Values are grouped case-sensitively, so every sort of the source rows must be too.
+        DataTbl.CaseSensitive = True
         Dim f As New frmMDABuilder(Me)
         f.Setup()
         ' The builder dialog sets NDim, so AttrSel and NAttrSel can only be sized after it closes.
@@ -1351,7 +1353,6 @@ Partial Public Class clsMDABuilder
         Dim J As Integer
 
         MaxNElmt = 0
-        DV.Table.CaseSensitive = True
 
         For I = 1 To NDim
             DV.Sort = GSubs.AddBraket(DimTit(I))
@@ -1445,7 +1446,6 @@ Partial Public Class clsMDABuilder
                 SortStr = SortStr & ", "
             End If
         Next
-        DataTbl.CaseSensitive = True
         DV = New DataView(DataTbl, Nothing, SortStr, System.Data.DataViewRowState.CurrentRows)
 
         DV.Sort = SortStr
