@@ -43,21 +43,7 @@ Public Class ExcelExport2
             Cursor.Current = Cursors.Default
             MsgBox("** An error occurred loading Excel **." & vbCrLf & ex.Message)
         Finally
-            Try
-                Dim blnQuit As Boolean = OExcelRefs IsNot Nothing AndAlso Not CBool(OExcelRefs.Visible)
-                If blnQuit Then
-                    OExcelRefs.DisplayAlerts = False
-                    OExcelRefs.Quit()
-                End If
-                ReleaseRef(OSheetRefs)
-                ReleaseRef(OBookRefs)
-                ReleaseRef(OExcelRefs)
-                If blnQuit Then
-                    GC.Collect()
-                    GC.WaitForPendingFinalizers()
-                End If
-            Catch
-            End Try
+            QuitAndRelease()
         End Try
     End Sub
 
@@ -124,21 +110,26 @@ Public Class ExcelExport2
             Cursor.Current = Cursors.Default
             MsgBox("** An error occurred loading Excel **." & vbCrLf & ex.Message)
         Finally
-            Try
-                Dim blnQuit As Boolean = OExcelRefs IsNot Nothing AndAlso Not CBool(OExcelRefs.Visible)
-                If blnQuit Then
-                    OExcelRefs.DisplayAlerts = False
-                    OExcelRefs.Quit()
-                End If
-                ReleaseRef(OSheetRefs)
-                ReleaseRef(OBookRefs)
-                ReleaseRef(OExcelRefs)
-                If blnQuit Then
-                    GC.Collect()
-                    GC.WaitForPendingFinalizers()
-                End If
-            Catch
-            End Try
+            QuitAndRelease()
+        End Try
+    End Sub
+
+    ''' <summary>Quits an Excel that was left hidden and releases the sheet, book and application.</summary>
+    Private Sub QuitAndRelease()
+        Try
+            Dim blnQuit As Boolean = OExcelRefs IsNot Nothing AndAlso Not CBool(OExcelRefs.Visible)
+            If blnQuit Then
+                OExcelRefs.DisplayAlerts = False
+                OExcelRefs.Quit()
+            End If
+            ReleaseRef(OSheetRefs)
+            ReleaseRef(OBookRefs)
+            ReleaseRef(OExcelRefs)
+            If blnQuit Then
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+            End If
+        Catch
         End Try
     End Sub
 
