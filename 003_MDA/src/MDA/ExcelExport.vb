@@ -234,7 +234,7 @@ Public Class ExcelExport
     End Sub
 
     Private Sub chkJustNum_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkJustNum.CheckedChanged
-        Dim ICol, OKCtr, ClbAggCnt As Integer
+        Dim ICol, ClbAggCnt As Integer
         Dim bOK As Boolean
         'Reload Aggregate list box.
         Dim prevAgg As New System.Collections.ArrayList(clbAgg.CheckedItems)
