@@ -92,6 +92,14 @@ Public Class RefSchedJoinsTests
         Assert.Equal(3, CInt(Tbl.Rows(0)(0)))
         Assert.Equal("New's", CStr(Tbl.Rows(0)(1)))
         Assert.Equal("Y", CStr(Tbl.Rows(0)(2)))
+        ' A row is read back from its own table, and an added one finds its new ID.
+        Dim B As New clsAnn
+        Assert.True(B.GetFromDB(Id2))
+        Assert.Equal("Other", B.Ann_Message)
+        Dim C As New clsAnn With {.DID = 3, .IRefAssignerID = 1, .Ann_Date = "2030-03-01", .Ann_Message = "Added", .Ann_Hide = "N"}
+        Assert.True(C.AddtoDB(False, False))
+        Assert.Equal(CInt(clsGlobals.Dbo.GetTab("Select Ann_ID from RS_Announcements Where Message='Added'", "Ann").Rows(0)(0)), C.ItemID)
+        Assert.True(C.RemoveFromDB(C.ItemID))
 
         Assert.True(A.RemoveFromDB(Id1))
         Tbl = clsGlobals.Dbo.GetTab("Select Ann_ID from RS_Announcements", "Ann")

@@ -31,30 +31,34 @@ Public Class clsAnn : Inherits clsItem
         Return "Delete from RS_Announcements where RS_Announcements.Ann_ID=" & ItemID
     End Function
     Public Overrides Function GetFldsFromDBSql() As String
-        Return "Select *, SchClubName+'' as ItemText from RS_SchClubs "
+        Return "Select *, Message as ItemText from RS_Announcements "
     End Function
     Public Overrides Function GetItemFromDBSql() As String
-        Return GetFldsFromDBSql() & " where SchClub_Id=" & ItemID
+        Return GetFldsFromDBSql() & " where Ann_ID=" & ItemID
     End Function
     Public Overrides Function GetItemIDFromDBSql() As String
-        Return "Select SchClub_ID From RS_SchClubs Where SchClubName='" & Replace(Name, "'", "''") & "'  and Chp_ID=" + clsGlobals.Chp_ID.ToString
+        Return "Select Ann_ID From RS_Announcements Where DID=" & DID & " and Chp_ID=" + clsGlobals.Chp_ID.ToString
     End Function
     Public Overrides Function GetItemsFromDBSql() As String
         ' Constraints is appended straight after the Chp_ID test, so it must be empty or begin
         ' with its own " and ...".
-        Return GetFldsFromDBSql() & " Where Chp_ID=" + clsGlobals.Chp_ID.ToString + Constraints + " Order by SchClubName "
+        Return GetFldsFromDBSql() & " Where Chp_ID=" + clsGlobals.Chp_ID.ToString + Constraints + " Order by Ann_Date Desc "
 
     End Function
     Public Overrides Sub GetData(Rw As OleDb.OleDbDataReader)
-        ItemID = CInt(Rw("Ann_ID"))
+        ItemID = CInt(Rw("Ann_ID")) : IAnn_ID2 = ItemID
         ' Fields are cleared before the null checks so a NULL column leaves 0 or "" rather than
         ' values from an earlier row.
         DID = 0
         ItemText = ""
         Name = ""
+        Ann_Message = "" : Ann_Date = "" : Ann_Hide = "N"
 
         If Not IsDBNull(Rw("DID")) Then DID = CInt(Rw("DID"))
-        If Not IsDBNull(Rw("SchClubName")) Then ItemText = CStr(Rw("SchClubName"))
+        If Not IsDBNull(Rw("Message")) Then ItemText = CStr(Rw("Message")) : Ann_Message = ItemText
+        If Not IsDBNull(Rw("Ann_Date")) Then Ann_Date = CStr(Rw("Ann_Date"))
+        If Not IsDBNull(Rw("Ann_Hide")) Then Ann_Hide = CStr(Rw("Ann_Hide"))
+        If Not IsDBNull(Rw("RefAuthor_ID")) Then IRefAssignerID = CInt(Rw("RefAuthor_ID"))
     End Sub
     Public Overrides Sub Show(IAnnNum As Integer)
 
