@@ -193,7 +193,7 @@ Public Class formSetAssignments
             If AsssSel Is Nothing Then Exit Sub
             For Each rr As DataRow In AsssSel.Rows
                 A = New clsAss : A.Game_ID = rr("Game_ID") : A.Pos = rr("Pos")
-                A.GetFromDB(nr)
+                A.GetFromDB(A.Game_ID * 10 + A.Pos)
                 If A.ItemID > 0 Then SelAsss.Add(A)
             Next
         End If
