@@ -229,6 +229,8 @@ Public Class RefSchedMenusDbTests
         Click("tsmiImportRefsAccess", "OF1", src, "B")
         Click("tsmiImportRefsExcel", "OF1", Workbook("Refs.xlsx", {"Firstname", "Lastname", "Email"}, {"Bob", "Day", "bob@example.org"}))
         Click("tsmiImportRefsText", "OF1", TextFile("Refs.txt", "Firstname,Lastname,City", "Cy,Dunn,Springfield"))
+        ' Fixed width: a title with one space is one column, and a line without its last field is read.
+        Click("tsmiImportRefsText", "OF1", TextFile("RefsFixed.txt", "Firstname  Lastname  Ref Note  City         Zip", "Di         Fox       new       Shelbyville"))
 
         Assert.Contains(Boxes.Shown, Function(b) b.StartsWith("1 Refs Added"))
         Dim R As clsRef = Nothing
@@ -239,8 +241,10 @@ Public Class RefSchedMenusDbTests
         Assert.Equal("bob@example.org", R.Email)
         Assert.True(clsGlobals.XRefs.FindItemWithText("Dunn, Cy", R))
         Assert.Equal("Springfield", R.City)
-        Assert.Equal(3, GridRows("DGRefs").Count)
-        Assert.Equal(3, Count("Select Count(*) from RS_Refs"))
+        Assert.True(clsGlobals.XRefs.FindItemWithText("Fox, Di", R))
+        Assert.Equal("Shelbyville", R.City)
+        Assert.Equal(4, GridRows("DGRefs").Count)
+        Assert.Equal(4, Count("Select Count(*) from RS_Refs"))
     End Sub
 
     <Fact>
@@ -325,11 +329,13 @@ Public Class RefSchedMenusDbTests
     <Fact>
     Public Sub ImportAssignments_FromExcelAndText()
         NewDb("Chapter.mdb")
-        Click("tsmiImportAssignmentsExcel", "OF1", Workbook("Asss.xlsx", {"HomeTeam", "Visitors", "GameDate", "GameTime", "Ref", "RefPos"}, {"North;Boys Var;Lions", "South;Boys Var;Bears", "04/06/27", "6:00 PM", "Lee, Ann", "1"}))
+        Click("tsmiImportAssignmentsExcel", "OF1", Workbook("Asss.xlsx", {"HomeTeam", "Visitors", "GameDate", "GameTime", "Ref", "RefPos", "NumberRefs"}, {"North;Boys Var;Lions", "South;Boys Var;Bears", "04/06/27", "6:00 PM", "Lee, Ann", "1", "3"}))
         Click("tsmiImportAssignmentsText", "OF1", TextFile("Asss.txt", "HomeTeam,Visitors,GameDate,GameTime,Ref,RefPos", "North;Boys Var;Lions,South;Boys Var;Bears,04/06/27,6:00 PM,Day Bob,2"))
+        ' Without RefPos the ref takes the game's first free position.
+        Click("tsmiImportAssignmentsText", "OF1", TextFile("Asss3.txt", "HomeTeam,Visitors,GameDate,GameTime,Ref", "North;Boys Var;Lions,South;Boys Var;Bears,04/06/27,6:00 PM,Roe Jim"))
 
         Assert.Equal(1, Count("Select Count(*) from RS_Games"))
-        Assert.Equal(2, Count("Select Count(*) from RS_RefGame where Ref_ID>0"))
+        Assert.Equal(3, Count("Select Count(*) from RS_RefGame where Ref_ID>0"))
         Assert.Equal(2, GridRows("DGAsss").Where(Function(r) r.Contains("Lee") Or r.Contains("Day")).Count)
     End Sub
 

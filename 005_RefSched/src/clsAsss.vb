@@ -197,14 +197,14 @@ Public Class clsAsss
                         ' G below.
                         If FndAddGame(GNew, R, NAlreadyExist, MessItemsAlreadyExist, NAdded, MessItemsAdded, False) Then 'adds if not found
                             G = XGames.oItems(R)
-                            ' When RefPos was not given, the first position whose GNew.AssRefs
-                            ' entry is 0 is used. The scan runs up to NumberRefs, or up to 6 when
-                            ' NumberRefs is 0.
+                            ' When RefPos was not given, the first position of the existing game
+                            ' whose AssRefs entry is 0 is used. The scan runs up to NumberRefs, or
+                            ' up to 6 when NumberRefs is 0.
                             If ANew.Pos = 0 Then
-                                Dim N As Integer = GNew.NumberRefs
+                                Dim N As Integer = G.NumberRefs
                                 If N = 0 Then N = 6
                                 For i As Integer = 1 To N
-                                    If GNew.AssRefs(i) = 0 Then
+                                    If G.AssRefs(i) = 0 Then
                                         ANew.Pos = i
                                         Exit For
                                     End If

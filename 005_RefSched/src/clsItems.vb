@@ -320,12 +320,12 @@ Public MustInherit Class clsItems
         ElseIf SRLine.Contains("  ") Then
             'Find Columns and get SRLinenew with , seperated.
             ISplitType = 1
-            ' A column starts at each non-space that follows a space. "Name  Short" gives starts 0
-            ' and 6, a sentinel at 11, and lengths 6 and 5. A single space inside a title also
-            ' starts a column.
+            ' A column starts at each non-space that follows two or more spaces. "Name  Short" gives
+            ' starts 0 and 6, a sentinel at 11, and lengths 6 and 5. A single space inside a title
+            ' stays in its column, as the split on two spaces below keeps it in one title.
             For i = 0 To SRLine.Length - 1
                 If SRLine.Substring(i, 1) = " " Then
-                    If BInField Then BInField = False
+                    If BInField And SRLine.Substring(i).StartsWith("  ") Then BInField = False
                 ElseIf Not BInField Then
                     ' Fields past MaxImpSrcCol are ignored.
                     If NCol < MaxImpSrcCol Then
@@ -575,6 +575,8 @@ Public MustInherit Class clsItems
             ' commas.
             If ISplitType = 1 Then
                 SRLineNew = ""
+                ' A line shorter than the header is padded, so its empty last fields cut as "".
+                SRLine = SRLine.PadRight(ImpSrcColStartPos(NCol + 1))
                 For j = 1 To NCol
                     SRLineNew += SRLine.Substring(ImpSrcColStartPos(j), ImpSrcColLen(j)).Replace(",", "").Trim + CStr(IIf(j < NCol, ",", ""))
                 Next
