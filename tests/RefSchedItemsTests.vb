@@ -411,6 +411,15 @@ Public Class RefSchedItemsTests
         Assert.Equal("04:00 PM", row(1))
         Assert.True(CInt(row(2)) > 0)
         Assert.Equal(1, Count("Select count(*) from RS_Blocks where UserType='R' and Block_Subject=3 and Block_Type=1 and Block_DID=2 and Ref_DID=" & ann.DID))
+        ' A game on the range's middle day is refused, one on the day after it is not.
+        Dim Msg As String = ""
+        ann.GetFromDB(ann.ID)
+        Assert.False(ann.CheckIfRefAvailable(New clsGame, d0.AddDays(1).AddHours(18), Msg))
+        Assert.True(ann.CheckIfRefAvailable(New clsGame, d0.AddDays(3).AddHours(18), Msg), Msg)
+        ' Saving the personal info keeps a distinct alternate email.
+        ann.AltEmail = "ann@home.example.org"
+        Assert.True(ann.SavePersonalInfotoDB())
+        Assert.Equal("ann@home.example.org", clsGlobals.Dbo.GetTab("Select AltEmail from RS_Refs where Ref_ID=" & ann.ID, "r").Rows(0)(0))
         ' Delete one, then all.
         SelectRow("DGRefs", Find(Of clsRef)(clsGlobals.XRefs, "Ray, Bob").ID)
         Click(clsGlobals.frmAll2, "btnDeleteRefs")

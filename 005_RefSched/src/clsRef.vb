@@ -104,7 +104,7 @@ Public Class clsRef
         Return "Update RS_Refs Set Firstname='" & SqlQ(Firstname) & "',Lastname='" & SqlQ(Lastname) & "',StreetAddr='" & SqlQ(StreetAddr) & "',City='" & SqlQ(City) & "',State='" & SqlQ(State) & "',Zip='" & SqlQ(Zip) & "',HomePhone='" & SqlQ(HomePhone) & "',WorkPhone='" & SqlQ(WorkPhone) & "',CellPhone='" & SqlQ(CellPhone) & "',Email='" & SqlQ(Email) & "',AltEmail='" & SqlQ(AltEmail) & "',StartDate=" & Dbo.SqlDate(StartDate) & ", BirthDate=" & Dbo.SqlDate(BirthDate) & ", ActiveFlag='" & SqlQ(ActiveFlag) & "',Class='" & SqlQ(Clss) & "',DuesPaid='" & SqlQ(DuesPaid) & "',FeesOwed='" & FeesOwed.ToString("0.##") & "',FeesDue='" & (FeesDue).ToString("0.##") & "', MeetingsAttended=" & (MeetingsAttended) & ",RulesIntAttended='" & SqlQ(RulesIntAttended) & "',InternetDisplayPrivilege=" & InternetDisplayPrivilege.ToString & ",InternetPassword='" & SqlQ(Password) & "',TimeAvailable='" & SqlQ(TimeAvailable) & "' where Ref_Id=" & ItemID & " and Chp_ID=" & Chp_ID.ToString
     End Function
     Public Function SavePersonalInfotoDBSql() As String
-        Return "Update RS_Refs Set Firstname='" & SqlQ(Firstname) & "',Lastname='" & SqlQ(Lastname) & "',StreetAddr='" & SqlQ(StreetAddr) & "',City='" & SqlQ(City) & "',State='" & SqlQ(State) & "',Zip='" & SqlQ(Zip) & "',HomePhone='" & SqlQ(HomePhone) & "',WorkPhone='" & SqlQ(WorkPhone) & "',CellPhone='" & SqlQ(CellPhone) & "',Email='" & SqlQ(Email) & "',AltEmail='" & SqlQ(Email) & "',BirthDate=" & Dbo.SqlDate(BirthDate) & ", InternetPassword='" & SqlQ(Password) & "',TimeAvailable='" & SqlQ(TimeAvailable) & "' where Ref_Id=" & ItemID & " and Chp_ID=" & Chp_ID.ToString
+        Return "Update RS_Refs Set Firstname='" & SqlQ(Firstname) & "',Lastname='" & SqlQ(Lastname) & "',StreetAddr='" & SqlQ(StreetAddr) & "',City='" & SqlQ(City) & "',State='" & SqlQ(State) & "',Zip='" & SqlQ(Zip) & "',HomePhone='" & SqlQ(HomePhone) & "',WorkPhone='" & SqlQ(WorkPhone) & "',CellPhone='" & SqlQ(CellPhone) & "',Email='" & SqlQ(Email) & "',AltEmail='" & SqlQ(AltEmail) & "',BirthDate=" & Dbo.SqlDate(BirthDate) & ", InternetPassword='" & SqlQ(Password) & "',TimeAvailable='" & SqlQ(TimeAvailable) & "' where Ref_Id=" & ItemID & " and Chp_ID=" & Chp_ID.ToString
     End Function
     Public Overrides Function SavetoDB() As Boolean
         If NoWrite() Then Return False
@@ -559,8 +559,8 @@ Public Class clsRef
             'DATE is Unavailable?
             Sql = "Select * from RS_UnAvailableDays U " _
             & "left Join RS_Refs R on U.Ref_ID=R.Ref_ID where R.Ref_ID=" & ID.ToString _
-            & " and ((U.PartialDay=0 and " & clsGlobals.Dbo.SqlDate(dy) _
-            & " = UnavailableDay) or (U.PartialDay=1 and " _
+            & " and ((U.PartialDay=0 and (" & clsGlobals.Dbo.SqlDate(dy) & " = UnavailableDay or (U.MultiDay=1 and " _
+            & clsGlobals.Dbo.SqlDate(dy) & " >= UnavailableDay and " & clsGlobals.Dbo.SqlDate(dy) & " <= UADayEnd))) or (U.PartialDay=1 and " _
             & clsGlobals.Dbo.SqlDateTime(dy) & " >= StartTime and " & clsGlobals.Dbo.SqlDateTime(dy) & " <= EndTime))" _
             & " and U.Chp_ID=" & clsGlobals.Chp_ID.ToString & " "
             Dr2 = clsGlobals.Dbo.GenGetReader(Sql)

@@ -697,7 +697,7 @@ Public Class formAssAddEdit
                 'Then check the unavailable refs
                 Sql = "Select Distinct R.Ref_ID" & _
                     " from RS_Refs R Left Join RS_UnAvailableDays U on R.Ref_ID=U.Ref_ID" & _
-                    " where  ((U.PartialDay=0 and " & Dbo.SqlDate(dy) & " = UnavailableDay)" & _
+                    " where  ((U.PartialDay=0 and (" & Dbo.SqlDate(dy) & " = UnavailableDay or (U.MultiDay=1 and " & Dbo.SqlDate(dy) & " >= UnavailableDay and " & Dbo.SqlDate(dy) & " <= UADayEnd)))" & _
                     " or (U.PartialDay=1 and " & Dbo.SqlDateTime(dy) & " >= StartTime and " & Dbo.SqlDateTime(dy) & " <= EndTime))" & _
                     " and R.Chp_ID=" & Chp_ID.ToString
                 Dr = Dbo.GenGetReader(Sql)
