@@ -151,6 +151,33 @@ Public Class MDACreatorTests
                               "9|2|2|1|1.25", "10|2|2|2|4", "11|2|3|1|7", "12|2|3|2|3"},
                              Rows(cnn, "Select Numbers_ID, Region_ID, Product_ID, Measures_ID, Numbers From Numbers Order By Numbers_ID"))
             End Using
+
+            ' A date dimension is grouped by day, also where the other dimension alternates within the day.
+            Using cnn = Jet(src)
+                Exec(cnn, "Create Table Sold (Sold DateTime, Product Text(20), Qty Integer)")
+                For Each r In {({#3/1/2027 10:00 AM#, "Bolt", 1}), ({#3/1/2027 11:00 AM#, "Nut", 2}), ({#3/1/2027 12:00 PM#, "Bolt", 4})}
+                    Exec(cnn, "Insert Into Sold (Sold, Product, Qty) Values (?,?,?)", r)
+                Next
+            End Using
+            b = NewBuilder()
+            drv.Handle("frmCreateTableFromSql", Sub(f)
+                                                    DialogDriver.Ctl(f, "txtSql").Text = "Select * From Sold"
+                                                    DialogDriver.Ctl(f, "chkDateTrunc").Checked = True
+                                                    DialogDriver.Ctl(f, "btnOK").PerformClick()
+                                                End Sub)
+            Assert.True(b.SetCreateTableForms(dbi))
+            Dim cube2 = tmp.File("cube2.mdb")
+            drv.Handle("frmMDABuilder", Sub(f)
+                                            Tick(f, "clbDims", "Sold", "Product")
+                                            Tick(f, "clbMeasures", "Qty")
+                                            DialogDriver.Ctl(f, "txtMDAFile").Text = cube2
+                                            DialogDriver.Ctl(f, "btnOK").PerformClick()
+                                        End Sub)
+            Assert.True(b.CreateMDA(New clsDBAccessInfo With {.IDatabaseType = 1}, newDBI), String.Join(vbLf, boxes.Shown.Concat(drv.Errors)))
+            Using cnn = Jet(cube2)
+                Assert.Equal({"1|2027/03/01|Base_Element"}, Rows(cnn, "Select * From Sold Order By Sold_ID"))
+                Assert.Equal({"1|1|1|5", "1|2|1|2"}, Rows(cnn, "Select Sold_ID, Product_ID, Measures_ID, Numbers From Numbers Where Numbers<>0 Order By Product_ID"))
+            End Using
         End Using
     End Sub
 

@@ -1441,6 +1441,13 @@ Partial Public Class clsMDABuilder
         Dim SortStr As String = ""
 
         For I = 1 To NSort
+            ' A date grouped by day is sorted by day too, so the rows of one day stay together
+            ' under the later sort keys.
+            If bDateTrunc And AtFldTyp(ISortFld(I)) = 2 Then
+                For Each Rw As DataRow In DataTbl.Rows
+                    If Not IsDBNull(Rw(AtFldTit(ISortFld(I)))) Then Rw(AtFldTit(ISortFld(I))) = CDate(Rw(AtFldTit(ISortFld(I)))).Date
+                Next
+            End If
             SortStr = SortStr & AtFldTit(ISortFld(I))
             If I <> NSort Then
                 SortStr = SortStr & ", "
