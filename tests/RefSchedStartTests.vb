@@ -47,6 +47,9 @@ Public Class RefSchedStartTests
         P.bAlwaysWriteSchedules = False
         P.bTextFilesAsHtml = False
         P.Write()
+        ' The file holds the email password, so only its owner may read it.
+        Dim Stat As New Diagnostics.ProcessStartInfo("stat", "-c %a """ & P.PreferencesFile & """") With {.RedirectStandardOutput = True, .UseShellExecute = False}
+        Assert.Equal("600", Diagnostics.Process.Start(Stat).StandardOutput.ReadToEnd().Trim())
 
         Dim Q As New clsPrefClass
         Q.PreferencesFile = P.PreferencesFile

@@ -321,11 +321,19 @@ Public Class clsPrefClass
         End Try
     End Sub
 
+    Private Declare Function chmod Lib "libc" (ByVal path As String, ByVal mode As Integer) As Integer
+
     Public Sub Write()
 
         Try
             If Len(PreferencesFile) = 0 Then Exit Sub
             If IO.File.Exists(PreferencesFile) Then IO.File.Delete(PreferencesFile)
+            ' The file holds the email password, so on Unix it is made readable by its owner alone
+            ' before anything is written to it.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                IO.File.Create(PreferencesFile).Close()
+                chmod(PreferencesFile.Replace("\", "/"), &O600)
+            End If
 
             Using SW As New System.IO.StreamWriter(PreferencesFile)
 
