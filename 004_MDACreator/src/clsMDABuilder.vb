@@ -1444,8 +1444,9 @@ Partial Public Class clsMDABuilder
             ' A date grouped by day is sorted by day too, so the rows of one day stay together
             ' under the later sort keys.
             If bDateTrunc And AtFldTyp(ISortFld(I)) = 2 Then
+                Dim Fld As String = AtFldTit(ISortFld(I))
                 For Each Rw As DataRow In DataTbl.Rows
-                    If Not IsDBNull(Rw(AtFldTit(ISortFld(I)))) Then Rw(AtFldTit(ISortFld(I))) = CDate(Rw(AtFldTit(ISortFld(I)))).Date
+                    If Not IsDBNull(Rw(Fld)) Then Rw(Fld) = CDate(Rw(Fld)).Date
                 Next
             End If
             SortStr = SortStr & AtFldTit(ISortFld(I))

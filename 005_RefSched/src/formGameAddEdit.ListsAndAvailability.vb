@@ -529,8 +529,9 @@ Partial Public Class formGameAddEdit
                 Sql = "Select Distinct R.Ref_ID from RS_Refs R Left Join RS_UnAvailableDays U on R.Ref_ID=U.Ref_ID " & _
                       "where  ((U.PartialDay=0 and (" & Dbo.SqlDate(dy) & " = UnavailableDay or (U.MultiDay=1 and " & Dbo.SqlDate(dy) & " >= UnavailableDay and " & Dbo.SqlDate(dy) & " <= UADayEnd))) " & _
                       "or (U.PartialDay=1 and " & Dbo.SqlDateTime(dy) & " >= StartTime and " & Dbo.SqlDateTime(dy) & " <= EndTime)) and R.Chp_ID = " & Chp_ID.ToString
-                ' A full-day entry matches on its date, or on any date of its range. A partial-day entry matches when the
-                ' game time falls within StartTime to EndTime, both ends inclusive.
+                ' A full-day entry matches on its date, or on any date of its range. A partial-day
+                ' entry matches when the game time falls within StartTime to EndTime, both ends
+                ' inclusive.
                 Dr = Dbo.GenGetReader(Sql)
                 While Dr.Read
                     ID = CInt(Dr.Item(0))
